@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents nic_combobox As System.Windows.Forms.ComboBox
+    Friend WithEvents axiadevice As System.Windows.Forms.ComboBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents parent_tabcontrol As System.Windows.Forms.TabControl
+    Friend WithEvents dns As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ipv4_avail_address As System.Windows.Forms.ComboBox
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents delete_device As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents DeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents config_save As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents config_load As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents CopyConfigFromDeviceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UploadToDeviceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearDevicesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefreshAdaptersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents device_temp As System.Windows.Forms.ComboBox
+    Friend WithEvents SaveDeviceConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndockAllTabsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DockAllTabsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMultiAddressToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DeviceInformationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VirtualConfigWithSocketsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VirtualConfigNoSocketsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SourcesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DuplicateSourcesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DevicesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConsoleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllFadersOnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AllOnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,3 @@
+Public Class tzd_sources
+
+End Class
