@@ -256,7 +256,7 @@ Public Class LivewireAdvertismentClient
             ' With no qualifying source nothing is sent, and sourcecount keeps its previous value.
             If atleastone Then
                 Dim arr(sourcecunt - 1) As Source
-                For f = 0 To sourcecunt - 1
+                For f As Integer = 0 To sourcecunt - 1
                     arr(f) = sources(f)
                 Next
                 ' Kept for SendShortAdvertisement, which sends it as NUMS. It stays 0 until a full

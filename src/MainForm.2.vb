@@ -221,7 +221,12 @@ Partial Public Class MainForm
 
     Public Function checkservices() As Boolean
         Dim result As Boolean = False
-        Dim services As ServiceProcess.ServiceController() = ServiceProcess.ServiceController.GetServices
+        Dim services As ServiceProcess.ServiceController() = {}
+        Try
+            services = ServiceProcess.ServiceController.GetServices
+        Catch ex As Exception
+            ' A service list that cannot be read (as under Mono) counts as no such service running.
+        End Try
         For Each service As ServiceProcess.ServiceController In services
             ' And evaluates Status for every service; the loop does not stop at the first match.
             If service.ServiceName.ToLower = "axialwrd" And service.Status = ServiceProcess.ServiceControllerStatus.Running Then
@@ -238,16 +243,16 @@ Partial Public Class MainForm
             Return result
         End If
         Dim dirs As String() = IO.Directory.GetDirectories(location)
-        For Each dir In dirs
+        For Each dir As String In dirs
             Dim subdirs As String() = IO.Directory.GetDirectories(dir)
             For Each subdir In subdirs
                 ' Only a direct subfolder named Template is used. For example
                 ' "Devices\X\Template\a.xml" becomes "a.xml" once the folder path and backslashes
                 ' are stripped.
-                If subdir = dir & "\Template" Then
+                If IO.Path.GetFileName(subdir) = "Template" Then
                     Dim files As String() = IO.Directory.GetFiles(subdir)
                     For Each file In files
-                        file = file.Replace(subdir, "")
+                        file = IO.Path.GetFileName(file)
                         file = file.Replace("\", "")
                         result.Add(file)
                     Next
@@ -265,17 +270,17 @@ Partial Public Class MainForm
             Return result
         End If
         Dim dirs As String() = IO.Directory.GetDirectories(location)
-        For Each dir In dirs
+        For Each dir As String In dirs
             ' The folder name is compared with the device text, which PopulateDevices already
             ' stripped of ".xml".
-            Dim trimmed As String = dir.Replace(location & "\", "")
+            Dim trimmed As String = IO.Path.GetFileName(dir)
             If trimmed = device Then
                 Dim subdirs As String() = IO.Directory.GetDirectories(dir)
                 For Each subdir In subdirs
-                    If subdir = dir & "\Config" Then
+                    If IO.Path.GetFileName(subdir) = "Config" Then
                         Dim files As String() = IO.Directory.GetFiles(subdir)
                         For Each file In files
-                            file = file.Replace(subdir, "")
+                            file = IO.Path.GetFileName(file)
                             file = file.Replace("\", "")
                             result.Add(file)
                         Next

@@ -10,12 +10,12 @@ Partial Public Class MainForm
     ''' handler shows the message, and the device is returned as passed in. The device is filled in
     ''' place and the same instance is returned.
     ''' </summary>
-    Public Function ParseXMLConfigEngine(ByVal ver_device As Device, ByVal device_config As String, Optional ByVal xmlnode As Xml.XmlDocument = Nothing) As Device
+    Public Function ParseXMLConfigEngine(ByVal ver_device As Device, ByVal device_config As String, Optional ByVal xmlnode As System.Xml.XmlDocument = Nothing) As Device
 
         Try
             Dim lwrp As String
             Dim hv As String
-            Dim file_zip As Xml.XmlNode
+            Dim file_zip As System.Xml.XmlNode
 
 
             ' A filesZip node marks a packaged configuration. Its real content is rebuilt from the
@@ -54,7 +54,7 @@ Partial Public Class MainForm
             Dim lwrpcommands = xmlnode.SelectNodes(".//lwrpCommand")
 
             'LOAD THE COMMANDS FROM THE XML FILE
-            For Each lwrpcommand As Xml.XmlNode In lwrpcommands
+            For Each lwrpcommand As System.Xml.XmlNode In lwrpcommands
 
                 hv = lwrpcommand.InnerText 'hv is just a string handle (easy to type)
                 lwrp = hv ' Get the pure LWRP message without the <LWRP advanced control>. Currently the entire message is there. lwrp is the original message
@@ -514,7 +514,7 @@ Partial Public Class MainForm
                     gain.Text = get_utils.get_lwrpval(hv, "GAIN")
                     ' The input is matched on the quoted NAME value. With no match the combobox
                     ' keeps its current selection.
-                    Dim GetVmixInput As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.VmixInput_Lwrp = get_utils.get_lwrpquotes(hv, "NAME")).FirstOrDefault
+                    Dim GetVmixInput As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpquotes(hv, "NAME")).FirstOrDefault
                     Dim SelectedIndex As Int16 = comboboxinput.Items.IndexOf(GetVmixInput)
                     If GetVmixInput IsNot Nothing Then
                         comboboxinput.SelectedIndex = SelectedIndex
@@ -539,11 +539,11 @@ Partial Public Class MainForm
                         ' Column 2 holds the vmode number. Input and mode are only set when a
                         ' matching list item exists, so unknown values leave the cells unchanged.
                         If vmoderow.Cells(2).Value = vmoden Then 'File Name Variable (1.10 LWRP)
-                            Dim group_item As VmodeAudioInput = CType(vmoderow.Cells(3), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioInput).Where(Function(vinput) vinput.lwrpCommand = get_utils.split_dstname_dst(get_utils.get_lwrpquotes(hv, "INPUT"))).FirstOrDefault
+                            Dim group_item As VmodeAudioInput = CType(vmoderow.Cells(3), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioInput).Where(Function(vinput) vinput.lwcpname = get_utils.split_dstname_dst(get_utils.get_lwrpquotes(hv, "INPUT"))).FirstOrDefault
                             If group_item IsNot Nothing Then
                                 vmoderow.Cells(3).Value = group_item.guiname
                             End If
-                            Dim group_mode As VmodeAudioMode = CType(vmoderow.Cells(7), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioMode).Where(Function(vmode) vmode.lwrp_value = get_utils.get_lwrpval(hv, "MODE").Replace("""", "")).FirstOrDefault
+                            Dim group_mode As VmodeAudioMode = CType(vmoderow.Cells(7), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioMode).Where(Function(vmode) vmode.lwcpname = get_utils.get_lwrpval(hv, "MODE").Replace("""", "")).FirstOrDefault
                             If group_mode IsNot Nothing Then
                                 vmoderow.Cells(7).Value = group_mode.guiname
                             End If

@@ -33,11 +33,6 @@ Partial Public Class MainForm
 
     Public NodeMap As String
 
-    ''' <summary>
-    ''' A Public Const is copied into each use when compiled, so another assembly that reads it only
-    ''' sees a new value after it is rebuilt.
-    ''' </summary>
-    Public Const MAPSIZE As Int32 = 128
 
 
 

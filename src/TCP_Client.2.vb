@@ -182,7 +182,7 @@ Partial Public Class TCP_Client
                         If TypeOf _strip Is fader_strip Then
                             With CType(_strip, fader_strip)
                                 If .BackFeed Then
-                                    Dim _name As String = _sources.Find(Function(y) y.sourceID = .fadernum.Value).sourceName
+                                    Dim _name As String = _sources.Find(Function(y) y.primarySourceId = .fadernum.Value).sourceName
                                     ' Backfeed IDs are the fader number plus 200, so fader 5
                                     ' becomes 205. The name is looked up by the same fader number,
                                     ' and the stream type is fixed at "12" in the "To Source"

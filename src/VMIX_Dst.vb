@@ -30,7 +30,7 @@ Public Class VMIX_Dst
     Public Property RealDST As Integer
     Public Property Selector As String
 
-    Public Sub New(ByVal group As Integer, node As Xml.XmlNode, ByVal ver_device As Device)
+    Public Sub New(ByVal group As Integer, node As System.Xml.XmlNode, ByVal ver_device As Device)
         Selector = ""
         Me.Group = group
         ' Every element is required. SelectSingleNode returns Nothing for a missing one, and

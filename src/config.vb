@@ -1,7 +1,6 @@
 Option Compare Text
 Imports System.IO
 Imports System.Xml
-Imports VirtualDeviceManager.MainForm
 ''' <summary>
 ''' Saves every emulated device and the contents of its tabs to one XML file, exports a single
 ''' device as startup command templates, and loads a saved file back. Option Compare Text makes

@@ -6,8 +6,6 @@ Imports System.Threading
 Public Class get_device_config
     Dim readData As String
     Private Delegate Sub UpdateControlDelegate(ctl As Object, ctl_val As String, value As String)
-    Private Delegate Sub UpdateDataGridDelegate(datagrid As DataGridView, row As Integer, cell As Integer, value As String)
-    Private Delegate Function getComoboItem(combo As ComboBox) As String
     Dim ctThread As New Thread(AddressOf getMessage) ' Thread for receiving bytes
     Dim clientSocket As New System.Net.Sockets.TcpClient ' TCP Client Socket
     Dim clientSocketVirt As New System.Net.Sockets.TcpClient ' TCP Client Socket Local Host
@@ -823,38 +821,6 @@ Public Class get_device_config
 
         End If
     End Sub
-
-    ''' <summary>
-    ''' Row and cell are indexes, so the grid must already contain them.
-    ''' </summary>
-    Private Shared Sub InvokeDatagrid(datagrid As DataGridView, row As Integer, cell As Integer, value As String)
-        If datagrid.InvokeRequired Then
-            datagrid.Invoke(New UpdateDataGridDelegate(AddressOf InvokeDatagrid), New Object() {datagrid, row, cell, value})
-
-        Else
-
-            datagrid.Rows(row).Cells(cell).Value = value
-
-        End If
-
-    End Sub
-
-    ''' <summary>
-    ''' Returns "" when nothing is selected.
-    ''' </summary>
-    Private Function getSelectedComboItem(combo As ComboBox) As String
-        If combo.InvokeRequired Then
-            Dim far As getComoboItem = New getComoboItem(AddressOf getSelectedComboItem)
-            Return combo.Invoke(far, New Object() {combo})
-        Else
-            If Not combo.SelectedItem Is Nothing Then
-                Return combo.SelectedItem.ToString()
-            End If
-
-            Return ""
-        End If
-
-    End Function
 
 #End Region
 

@@ -1652,6 +1652,39 @@ Public Class get_utils
             info.SetValue(ctl, Convert.ChangeType(value, info.PropertyType), Nothing)
         End If
     End Sub
+    Private Delegate Sub UpdateDataGridDelegate(datagrid As DataGridView, row As Integer, cell As Integer, value As String)
+    Private Delegate Function getComoboItem(combo As ComboBox) As String
+    ''' <summary>
+    ''' Row and cell are indexes, so the grid must already contain them.
+    ''' </summary>
+    Public Shared Sub InvokeDatagrid(datagrid As DataGridView, row As Integer, cell As Integer, value As String)
+        If datagrid.InvokeRequired Then
+            datagrid.Invoke(New UpdateDataGridDelegate(AddressOf InvokeDatagrid), New Object() {datagrid, row, cell, value})
+
+        Else
+
+            datagrid.Rows(row).Cells(cell).Value = value
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns "" when nothing is selected.
+    ''' </summary>
+    Public Shared Function getSelectedComboItem(combo As ComboBox) As String
+        If combo.InvokeRequired Then
+            Dim far As getComoboItem = New getComoboItem(AddressOf getSelectedComboItem)
+            Return combo.Invoke(far, New Object() {combo})
+        Else
+            If Not combo.SelectedItem Is Nothing Then
+                Return combo.SelectedItem.ToString()
+            End If
+
+            Return ""
+        End If
+
+    End Function
     ''' <summary>
     ''' for consoles coming in, get's console show's
     ''' </summary>

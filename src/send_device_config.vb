@@ -195,7 +195,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     ' Exit For only leaves the innermost loop, so found is checked again at each
@@ -254,7 +254,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     If found = True Then Exit For
@@ -323,7 +323,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     If found = True Then Exit For
@@ -365,7 +365,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     If found = True Then Exit For
@@ -426,7 +426,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     If found = True Then Exit For
@@ -563,7 +563,7 @@ Public Class send_device_config
         Dim cguid As String = guid
         Dim tabcontrol As TabControl = Nothing
         Dim found As Boolean = False
-        For Each f In Application.OpenForms
+        For Each f As Object In Application.OpenForms
             If f.name = "MainForm" Then
                 For Each ctrl As Control In f.controls
                     If found = True Then Exit For

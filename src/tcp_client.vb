@@ -2,6 +2,11 @@ Option Compare Text
 Imports System.Net.Sockets
 Imports System.Net
 Imports System.Threading
+' Shared by TCP_Client (port 93) and TCP_Client4010 (port 4010), so MainForm binds one handler to both.
+Public Delegate Sub whoconEventHandler(whoConnected As String, device As Device)
+Public Delegate Sub whodisconEventHandler(whoDisconnected As String, device As Device)
+Public Delegate Sub datainEventHandler(msg As log_message, key As String)
+Public Delegate Sub dataoutEventHandler(msg As log_message, key As String)
 Partial Public Class TCP_Client
     Public Shared AllClients93 As New System.Collections.Hashtable
     Public Shared AllClient93 As New List(Of TCP_Client)

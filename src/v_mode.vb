@@ -285,10 +285,10 @@ Public Class v_mode
                 ' Option Compare Text makes the guiname match case-insensitive. First throws if
                 ' the cell value is not in the list, so the cell must hold one of the listed
                 ' names.
-                TCP_Client4010.broadcastmessage("EVENT VMODE#" & DataGridView1.Rows(e.RowIndex).Cells(2).Value & " IN_SELECT=" & Chr(34) & (From x As VmodeAudioInput In cell.DataSource.list Where x.guiname = DataGridView1.Rows(e.RowIndex).Cells(3).Value).First.lwcpname & Chr(34) & vbCrLf, guid)
+                TCP_Client4010.broadcastmessage("EVENT VMODE#" & DataGridView1.Rows(e.RowIndex).Cells(2).Value & " IN_SELECT=" & Chr(34) & (From x As VmodeAudioInput In CType(cell.DataSource, BindingSource).List Where x.guiname = DataGridView1.Rows(e.RowIndex).Cells(3).Value).First.lwcpname & Chr(34) & vbCrLf, guid)
             ElseIf e.ColumnIndex = 7 Then
                 Dim cell As DataGridViewComboBoxCell = DataGridView1.Rows(e.RowIndex).Cells(7)
-                TCP_Client4010.broadcastmessage("EVENT VMODE#" & DataGridView1.Rows(e.RowIndex).Cells(2).Value & " AUDIO_MODE=" & (From x As VmodeAudioMode In cell.DataSource.list Where x.guiname = DataGridView1.Rows(e.RowIndex).Cells(7).Value).First.lwcpname & vbCrLf, guid)
+                TCP_Client4010.broadcastmessage("EVENT VMODE#" & DataGridView1.Rows(e.RowIndex).Cells(2).Value & " AUDIO_MODE=" & (From x As VmodeAudioMode In CType(cell.DataSource, BindingSource).List Where x.guiname = DataGridView1.Rows(e.RowIndex).Cells(7).Value).First.lwcpname & vbCrLf, guid)
             Else
 
                 Dim srcnum As String = DataGridView1.Rows(e.RowIndex).Cells(0).Value

@@ -1,4 +1,4 @@
-Public Class Tab_Form
+Public Class TabForm
 
     ''' <summary>
     ''' Each item applies one value of one setting to all sources. The third argument is always 1,
