@@ -1,0 +1,161 @@
+Imports System.Net.Sockets
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once per test run through its own entry point (MainForm's Main, which runs the
+''' default instance), answers the licence dialog as a user would, and hands the tests the running
+''' main window. Everything that touches a control runs on the window's thread through Ui.
+''' </summary>
+Public Class App
+    Private Shared ReadOnly gate As New Object
+    Private Shared started As Boolean
+
+    Public Shared ReadOnly Property Main As MainForm
+        Get
+            Start()
+            Return MainForm.f
+        End Get
+    End Property
+
+    Public Shared Sub Start()
+        SyncLock gate
+            If started Then Return
+            started = True
+            Dim t As New Thread(Sub() GetType(MainForm).GetMethod("Main").Invoke(Nothing, Nothing))
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            ' The licence check runs first: no licence is present, so the dialog is answered the
+            ' way a granted demo answers it (OK).
+            Dim lic As LicenseForm = WaitFor(Function() Application.OpenForms.OfType(Of LicenseForm).FirstOrDefault, 30000)
+            WaitFor(Function() lic.IsHandleCreated AndAlso lic.Visible, 10000)
+            lic.Invoke(Sub() lic.DialogResult = DialogResult.OK)
+            WaitFor(Function() MainForm.f IsNot Nothing AndAlso MainForm.f.IsHandleCreated, 30000)
+            ' Load has finished once the window's thread takes a posted call.
+            MainForm.f.Invoke(Sub() Application.DoEvents())
+            ' At the end of the run the window is closed as File > Exit closes it, so the
+            ' program frees its ports and the runner can end.
+            AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf CloseWindow
+            AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf CloseWindow
+        End SyncLock
+    End Sub
+
+    Private Shared Sub CloseWindow(sender As Object, e As EventArgs)
+        Try
+            If Not MainForm.f.IsDisposed Then MainForm.f.Invoke(Sub() MainForm.f.Close())
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Runs the call on the main window's thread and returns its result.</summary>
+    Public Shared Function Ui(Of T)(f As Func(Of T)) As T
+        Return CType(Main.Invoke(f), T)
+    End Function
+
+    Public Shared Sub Ui(a As Action)
+        Main.Invoke(a)
+    End Sub
+
+    ''' <summary>Polls until the condition holds (Nothing and False count as not yet), else fails.</summary>
+    Public Shared Function WaitFor(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 5000) As T
+        Dim sw = Stopwatch.StartNew()
+        Do
+            Dim r As T = Nothing
+            Try
+                r = f()
+            Catch ex As Exception
+            End Try
+            If r IsNot Nothing AndAlso Not (TypeOf r Is Boolean AndAlso Not CBool(CObj(r))) Then Return r
+            If sw.ElapsedMilliseconds > timeoutMs Then Throw New TimeoutException("condition not met")
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' Adds a device through the left panel and the ADD DEVICE button, as a user does, and returns
+    ''' it. The address must be on lo (tests/run adds 127.0.0.2-127.0.0.99 in its own namespace).
+    ''' </summary>
+    Public Shared Function AddDevice(ip As String, dns As String, type As String, Optional cfg As String = "Default") As Device
+        Ui(Sub()
+               With Main
+                   .nic_combobox.SelectedItem = "lo"
+                   .ipv4_avail_address.SelectedItem = ip
+                   .dns.Text = dns
+                   .axiadevice.SelectedItem = type
+                   .device_temp.SelectedItem = cfg
+                   .Button1.PerformClick()
+               End With
+           End Sub)
+        Return Ui(Function() Main.device_list.FirstOrDefault(Function(d) d.ip = ip))
+    End Function
+
+    ''' <summary>Removes every device, as Edit > Clear Devices does.</summary>
+    Public Shared Sub ClearDevices()
+        Ui(Sub()
+               Main.stop_server("ALL")
+               Main.clear_device("ALL")
+           End Sub)
+    End Sub
+
+    ''' <summary>A port-93 / 4010 client: sends lines and reads what comes back.</summary>
+    Public Class LineClient
+        Implements IDisposable
+        Public ReadOnly Client As TcpClient
+        Private ReadOnly stream As NetworkStream
+        Private ReadOnly buffer As New Text.StringBuilder
+
+        Public Sub New(ip As String, port As Integer, Optional fromIp As String = Nothing)
+            If fromIp Is Nothing Then
+                Client = New TcpClient()
+            Else
+                Client = New TcpClient(New Net.IPEndPoint(Net.IPAddress.Parse(fromIp), 0))
+            End If
+            Dim sw = Stopwatch.StartNew()
+            Do
+                Try
+                    Client.Connect(ip, port)
+                    Exit Do
+                Catch ex As SocketException When sw.ElapsedMilliseconds < 5000
+                    Thread.Sleep(100)
+                End Try
+            Loop
+            stream = Client.GetStream()
+            stream.ReadTimeout = 200
+        End Sub
+
+        Public Sub Send(line As String)
+            Dim b = Text.Encoding.ASCII.GetBytes(line & vbCrLf)
+            stream.Write(b, 0, b.Length)
+        End Sub
+
+        ''' <summary>Reads until the text seen so far contains the marker; returns all of it.</summary>
+        Public Function ReadUntil(marker As String, Optional timeoutMs As Integer = 5000) As String
+            Dim sw = Stopwatch.StartNew()
+            Dim chunk(4095) As Byte
+            While Not buffer.ToString.Contains(marker)
+                If sw.ElapsedMilliseconds > timeoutMs Then Throw New TimeoutException("no """ & marker & """ in: " & buffer.ToString)
+                Try
+                    Dim n = stream.Read(chunk, 0, chunk.Length)
+                    If n = 0 Then Throw New IO.IOException("closed; got: " & buffer.ToString)
+                    buffer.Append(Text.Encoding.ASCII.GetString(chunk, 0, n))
+                Catch ex As IO.IOException When TypeOf ex.InnerException Is SocketException
+                End Try
+            End While
+            Dim all = buffer.ToString
+            buffer.Clear()
+            Return all
+        End Function
+
+        ''' <summary>Sends a line and returns the reply up to the marker.</summary>
+        Public Function Ask(line As String, marker As String) As String
+            Send(line)
+            Return ReadUntil(marker)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Client.Close()
+        End Sub
+    End Class
+End Class
