@@ -217,7 +217,7 @@ Partial Public Class MainForm
                     Dim nGPI As Integer
                     If Integer.TryParse(tempNumGPI, nGPI) AndAlso nGPI > 0 Then
                         For i As Integer = 1 To nGPI
-                            gpiTable.Rows.Add(i.ToString(), "h", "", "h", "", "h", "", "h", "", "h", "", "", "")
+                            gpiTable.Rows.Add(i.ToString(), "h", "", "h", "", "h", "", "h", "", "h", "")
                         Next
                     End If
                 End If

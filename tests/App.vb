@@ -11,6 +11,7 @@ Imports System.Threading
 Public Class App
     Private Shared ReadOnly gate As New Object
     Private Shared started As Boolean
+    Private Shared uiThread As Thread
 
     Public Shared ReadOnly Property Main As MainForm
         Get
@@ -23,10 +24,10 @@ Public Class App
         SyncLock gate
             If started Then Return
             started = True
-            Dim t As New Thread(Sub() GetType(MainForm).GetMethod("Main").Invoke(Nothing, Nothing))
-            t.SetApartmentState(ApartmentState.STA)
-            t.IsBackground = True
-            t.Start()
+            uiThread = New Thread(Sub() GetType(MainForm).GetMethod("Main").Invoke(Nothing, Nothing))
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
             ' The licence check runs first: no licence is present, so the dialog is answered the
             ' way a granted demo answers it (OK).
             Dim lic As LicenseForm = WaitFor(Function() Application.OpenForms.OfType(Of LicenseForm).FirstOrDefault, 30000)
@@ -35,6 +36,9 @@ Public Class App
             WaitFor(Function() MainForm.f IsNot Nothing AndAlso MainForm.f.IsHandleCreated, 30000)
             ' Load has finished once the window's thread takes a posted call.
             MainForm.f.Invoke(Sub() Application.DoEvents())
+            ' The program drops the dialog without disposing it; left to the finalizer, Mono's
+            ' WinForms would lay out the closed window at the end of the run.
+            MainForm.f.Invoke(Sub() lic.Dispose())
             ' At the end of the run the window is closed as File > Exit closes it, so the
             ' program frees its ports and the runner can end.
             AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf CloseWindow
@@ -45,18 +49,35 @@ Public Class App
     Private Shared Sub CloseWindow(sender As Object, e As EventArgs)
         Try
             If Not MainForm.f.IsDisposed Then MainForm.f.Invoke(Sub() MainForm.f.Close())
+            uiThread.Join(10000)
         Catch ex As Exception
         End Try
     End Sub
 
-    ''' <summary>Runs the call on the main window's thread and returns its result.</summary>
-    Public Shared Function Ui(Of T)(f As Func(Of T)) As T
-        Return CType(Main.Invoke(f), T)
+    ''' <summary>
+    ''' Runs the call on the main window's thread and returns its result. A call still blocked after
+    ''' the timeout (a message box left open, say) fails with the texts of the open windows.
+    ''' </summary>
+    Public Shared Function Ui(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 30000) As T
+        Dim ar = Main.BeginInvoke(f)
+        If Not ar.AsyncWaitHandle.WaitOne(timeoutMs) Then
+            Throw New TimeoutException("UI call blocked; open windows: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType.Name & ": " & w.Text & " " & WindowText(w))))
+        End If
+        Return CType(Main.EndInvoke(ar), T)
     End Function
 
-    Public Shared Sub Ui(a As Action)
-        Main.Invoke(a)
+    Public Shared Sub Ui(a As Action, Optional timeoutMs As Integer = 30000)
+        Ui(Function()
+               a()
+               Return True
+           End Function, timeoutMs)
     End Sub
+
+    ''' <summary>The texts a window shows (a message box keeps its message in a field).</summary>
+    Public Shared Function WindowText(w As Form) As String
+        Return String.Join(" ", w.GetType.GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(w))))
+    End Function
 
     ''' <summary>Polls until the condition holds (Nothing and False count as not yet), else fails.</summary>
     Public Shared Function WaitFor(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 5000) As T
