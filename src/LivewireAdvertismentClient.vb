@@ -148,9 +148,7 @@ Public Class LivewireAdvertismentClient
                         End If
 
 
-                        ' Each pass adds two, so only faders 1, 3 and 5 are read (1 → 3 → 5 → 7,
-                        ' and the loop ends once fader passes 5).
-                        fader += 1
+                        ' Faders 1 to 5 are read; the loop ends once fader passes 5.
                         fader += 1
                     Loop Until fader > 5
 
@@ -285,7 +283,7 @@ Public Class LivewireAdvertismentClient
         mcastSocket.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         mcastSocket.ExclusiveAddressUse = False
 
-        Dim localEndPoint As New IPEndPoint(LocalIP, 4001)
+        Dim localEndPoint As New IPEndPoint(MulticastEndpoint.ReceiveAddress(LocalIP), 4001)
 
         mcastSocket.Bind(localEndPoint)
 
@@ -303,8 +301,9 @@ Public Class LivewireAdvertismentClient
             ''begin listen
             Dim mcgroup As New Thread(New ThreadStart(AddressOf BeginListen))
 
-            ' A foreground thread blocked in ReceiveFrom. stop_receive is only checked after a
-            ' datagram arrives, so setting it does not end the loop by itself.
+            ' A background thread blocked in ReceiveFrom, so it never keeps the process alive.
+            ' stop_receive is only checked after a datagram arrives or Close ends the receive.
+            mcgroup.IsBackground = True
             mcgroup.Start()
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -766,9 +765,11 @@ Public Class LivewireAdvertismentClient
 
     ''' <summary>
     ''' Afterwards SendMsg still logs but transmits nothing, and the pending unicast receive ends
-    ''' without rearming. The multicast thread stops only through stop_receive.
+    ''' without rearming. The multicast thread stops as its socket closes.
     ''' </summary>
     Public Sub Close()
+        stop_receive = True
+        mcastSocket.Close()
         If _MulticastUdp IsNot Nothing Then
             _MulticastUdp.DropMulticastGroup(_multicastGroup)
             _MulticastUdp.Close()

@@ -75,12 +75,14 @@ Partial Public Class MainForm
                     ' both raise the limit to 10, while any result not listed exits.
                     If result = DialogResult.Yes Then
                         maxdevicecount = 10
+                        demotimer.Start()
                     ElseIf result = DialogResult.OK Then
                         'proceed like nothing just happened
                     ElseIf result = DialogResult.Ignore Then
                         'proceed like nothing just happened
                     ElseIf result = DialogResult.Abort Then
                         maxdevicecount = 10
+                        demotimer.Start()
                     Else
                         'user closed the form somehow, like escape key
                         Application.Exit()
@@ -117,6 +119,7 @@ Partial Public Class MainForm
                             ' anything else exits.
                             If tlli.ActivateTrial("") = "OK" Then
                                 maxdevicecount = 10
+                                demotimer.Start()
                             Else
                                 'unable to activate trial license
                                 Application.Exit()
@@ -140,6 +143,7 @@ Partial Public Class MainForm
                     ' Here, with no licence object, OK is the result that grants 10 devices and
                     ' Abort exits.
                     maxdevicecount = 10
+                    demotimer.Start()
                 ElseIf result = DialogResult.Ignore Then
                     maxdevicecount = GetDeviceCount(tlli)
                 Else

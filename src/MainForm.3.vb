@@ -272,7 +272,7 @@ Partial Public Class MainForm
                     tabpage_gpi.Name = "gpi"
                     tab_control.TabPages.Add(tabpage_gpi)
                     Dim gpi_panel As New gpipanel(tabpage_gpi, ver_device.guid, ver_device, 0)
-                    tabpage_meter_check.Tag = ver_device.guid
+                    tabpage_gpi.Tag = ver_device.guid
 
                 End If
 
@@ -543,6 +543,8 @@ Partial Public Class MainForm
         vmode_page.Name = "vmode"
 
         vmode_page.Tag = dev.guid
+        AddHandler vmode_page.Enter, AddressOf vmode_tabpage_enter
+        AddHandler vmode_page.Leave, AddressOf vmode_tabpage_exit
 
         tab.TabPages.Add(vmode_page)
         Dim vmode As New v_mode(vmode_page, ip, dev, index)

@@ -126,7 +126,7 @@ Partial Public Class MainForm
                                                     combobox.SelectedItem = get_utils.get_streamtype(get_utils.get_lwrpval(hv, "RTPP"))
                                                 Else
                                                     'In theory this isn't possible for engine devices where all the main vmix inputs are multicasts on Instreams
-                                                    combobox.SelectedValue = "Disabled"
+                                                    combobox.SelectedItem = "Disabled"
                                                 End If
                                             End If
                                         Next
@@ -192,7 +192,7 @@ Partial Public Class MainForm
                                     Dim source_tab = CType(ver_device.tabcontrol.Controls("sources").Controls(0), sourcepanel)
                                     Dim source_grid = CType(source_tab.Controls(0), DataGridView)
                                     If src >= 801 And src <= 864 Then
-                                        hv.Replace(src.ToString, (src - 200).ToString)
+                                        hv = hv.Replace(src.ToString, (src - 200).ToString)
                                     End If
                                     ' A source seen earlier in the file already has a row. Such
                                     ' repeats are passed to Process_Src_Message rather than added
@@ -512,9 +512,10 @@ Partial Public Class MainForm
                     fadeup.Text = get_utils.get_lwrpval(hv, "TIMEUP")
                     fadedown.Text = get_utils.get_lwrpval(hv, "TIMEDOWN")
                     gain.Text = get_utils.get_lwrpval(hv, "GAIN")
-                    ' The input is matched on the quoted NAME value. With no match the combobox
-                    ' keeps its current selection.
-                    Dim GetVmixInput As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpquotes(hv, "NAME")).FirstOrDefault
+                    ' The INPUT value is the device name of the input (device backups) or its
+                    ' shown name (template export). With no match the combobox keeps its current
+                    ' selection.
+                    Dim GetVmixInput As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpval(hv, "INPUT") Or vinput.guiname = get_utils.get_lwrpval(hv, "INPUT")).FirstOrDefault
                     Dim SelectedIndex As Int16 = comboboxinput.Items.IndexOf(GetVmixInput)
                     If GetVmixInput IsNot Nothing Then
                         comboboxinput.SelectedIndex = SelectedIndex
@@ -539,11 +540,11 @@ Partial Public Class MainForm
                         ' Column 2 holds the vmode number. Input and mode are only set when a
                         ' matching list item exists, so unknown values leave the cells unchanged.
                         If vmoderow.Cells(2).Value = vmoden Then 'File Name Variable (1.10 LWRP)
-                            Dim group_item As VmodeAudioInput = CType(vmoderow.Cells(3), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioInput).Where(Function(vinput) vinput.lwcpname = get_utils.split_dstname_dst(get_utils.get_lwrpquotes(hv, "INPUT"))).FirstOrDefault
+                            Dim group_item As VmodeAudioInput = CType(vmoderow.Cells(3), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpval(hv, "SELECTOR")).FirstOrDefault
                             If group_item IsNot Nothing Then
                                 vmoderow.Cells(3).Value = group_item.guiname
                             End If
-                            Dim group_mode As VmodeAudioMode = CType(vmoderow.Cells(7), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioMode).Where(Function(vmode) vmode.lwcpname = get_utils.get_lwrpval(hv, "MODE").Replace("""", "")).FirstOrDefault
+                            Dim group_mode As VmodeAudioMode = CType(vmoderow.Cells(7), DataGridViewComboBoxCell).Items.Cast(Of VmodeAudioMode).Where(Function(vmode) vmode.lwcpname = get_utils.get_lwrpval(hv, "AUDIOMODE")).FirstOrDefault
                             If group_mode IsNot Nothing Then
                                 vmoderow.Cells(7).Value = group_mode.guiname
                             End If
@@ -614,7 +615,7 @@ Partial Public Class MainForm
                     ' has rows.
                     If CInt(output_gpis) > 0 Then
                         For x = 1 To CInt(output_gpis) + 1 - 1 Step 1 'GPI
-                            gridview.Rows.Add(x.ToString, "h", "", "h", "", "h", "", "h", "", "h", "", "", "")
+                            gridview.Rows.Add(x.ToString, "h", "", "h", "", "h", "", "h", "", "h", "")
                         Next
                     End If
 

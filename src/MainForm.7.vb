@@ -57,15 +57,12 @@ Partial Public Class MainForm
             dev.devicetabconfig = If(params Is Nothing, config.findcommondevice(devicetype), CInt(params.InnerText))
         End If
 
-        ' The counts come from the template's VER line; ver is set last because each count setter
-        ' rebuilds it.
+        ' Names come from the template's VER line. The counts are not copied: every row the
+        ' template adds to the Sources, Destinations, GPI and GPO grids counts itself in (RowsAdded),
+        ' so copying them as well would report each row twice.
         Dim ver As XmlNode = If(xml.SelectSingleNode("configuration/VDM/VER"), xml.SelectSingleNode("device_config/config"))
         If ver IsNot Nothing Then
             dev.devn = get_utils.get_lwrpval(ver.InnerText, "DEVN")
-            dev.nsrc = get_utils.get_lwrpval(ver.InnerText, "NSRC")
-            dev.ndst = get_utils.get_lwrpval(ver.InnerText, "NDST")
-            dev.ngpi = get_utils.get_lwrpval(ver.InnerText, "NGPI")
-            dev.ngpo = get_utils.get_lwrpval(ver.InnerText, "NGPO")
             dev.product = get_utils.get_lwrpquotes(ver.InnerText, "PRODUCT")
             dev.model = get_utils.get_lwrpquotes(ver.InnerText, "MODEL")
             dev.ver = ver.InnerText
@@ -177,13 +174,13 @@ Partial Public Class MainForm
             End If
         Next
         For Each client As TCP_Client In TCP_Client.AllClient93.ToArray
-            If guid = "ALL" OrElse client.ver_device.guid = guid Then
-                Dim at As Integer = client.whoConnected.LastIndexOf(":")
-                client.disconnectConnected93Client(client.whoConnected.Substring(0, at), client.whoConnected.Substring(at + 1))
+            ' A copy taken while a socket thread removes a client can hold an empty slot.
+            If client IsNot Nothing AndAlso (guid = "ALL" OrElse client.ver_device.guid = guid) Then
+                client.purgeConnected93Client()
             End If
         Next
         For Each client As TCP_Client4010 In TCP_Client4010.AllClient4010.ToArray
-            If guid = "ALL" OrElse client.ver_device.guid = guid Then
+            If client IsNot Nothing AndAlso (guid = "ALL" OrElse client.ver_device.guid = guid) Then
                 client.purgeConnected4010Client()
             End If
         Next
@@ -218,6 +215,16 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub dataout_changed(ByVal msg As log_message, ByVal key As String)
+        datain_changed(msg, key)
+    End Sub
+
+    ''' <summary>An advertisement message, keyed by the device's address.</summary>
+    Private Sub datainadvd_changed(ByVal msg As log_message, ByVal ip As String)
+        datain_changed(msg, ip)
+    End Sub
+
+    ''' <summary>A multicast GPIO send, keyed by the sending device's guid.</summary>
+    Private Sub mcastout_changed(ByVal msg As log_message, ByVal key As String)
         datain_changed(msg, key)
     End Sub
 #End Region

@@ -36,12 +36,13 @@ Public Class MyHttpServer
                 Dim icon As System.IO.MemoryStream = New System.IO.MemoryStream
                 Dim myBmp1 As Bitmap = get_utils.GetBitmap(My.Resources._64)
                 myBmp1.Save(icon, System.Drawing.Imaging.ImageFormat.Png)
+                icon.Position = 0
                 filestream = icon
 
             End If
             Console.WriteLine("request:    {0}", p.http_url)
 
-            p.writeSuccess("text/html", "")
+            p.writeSuccess("image/png", "")
             p.outputStream.Flush()
             filestream.CopyTo(p.outputStream.BaseStream)
             p.outputStream.BaseStream.Flush()
@@ -284,12 +285,12 @@ $('#myTable tbody').on( 'click', 'tr', function () {
      </tr>
 <tr>
     <td>Port 93 Connections</td>
-    <td><span id=""conn93"">" & ver_device.connections.Count.ToString & "</span><span><a class=""btn btn-default"" href=""#"" onclick=""openModal(""port93"")"">
+    <td><span id=""conn93"">" & ver_device.connections.Count.ToString & "</span><span><a class=""btn btn-default"" href=""#"" onclick=""openModal('port93')"">
   <i class="" fa fa-search fa-lg""></i></a></span></td>
      </tr>
 <tr>
     <td>Port 4010 Connections</td>
-    <td><span id=""conn4010"">" & ver_device.connections4010.Count.ToString & "</span><span><a class=""btn btn-default"" href=""#"" onclick=""openModal(""port4010"")"">
+    <td><span id=""conn4010"">" & ver_device.connections4010.Count.ToString & "</span><span><a class=""btn btn-default"" href=""#"" onclick=""openModal('port4010')"">
   <i class="" fa fa-search fa-lg""></i></a></span></td>
      </tr>
     <tr>
@@ -347,7 +348,7 @@ $('#myTable tbody').on( 'click', 'tr', function () {
                 p.outputStream.WriteLine("<td>
                 <select name=""nchn_" & r.Cells(0).Value & """>
                 <option " & optionSelected(get_utils.get_channelcount_value(r.Cells(4).Value), "2") & " value=2>Stereo</option>
-                <option " & optionSelected(get_utils.get_channelcount_value(r.Cells(4).Value), "0") & " value=0>Mono</option>
+                <option " & optionSelected(get_utils.get_channelcount_value(r.Cells(4).Value), "1") & " value=0>Mono</option>
                 </select></td>")
 
                 p.outputStream.WriteLine("</tr>")

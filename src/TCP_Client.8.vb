@@ -118,7 +118,7 @@ Partial Public Class TCP_Client
     Public Function Process_hostname(msg As String) As Boolean
         Dim hostname As String
         Dim processedcmd As Boolean = False
-        hostname = get_utils.get_lwrpval(msg, "hostname")
+        hostname = get_utils.get_dns(msg, "hostname")
 
         With Me
 
@@ -595,8 +595,8 @@ Partial Public Class TCP_Client
         End With
     End Function
 #End Region
-    Public Function Process_Gpi_Message(msg As String) As Boolean
-        ' GPI 1 <all the switches as a binary string>
+    Public Function Process_Gpi_Message(msg As String, Optional gpx As String = "GPI") As Boolean
+        ' GPI 1 <all the switches as a binary string>; with gpx "GPO" the same on the GPO grid
 
         Dim gpinumber As String
         Dim inputstring As String
@@ -624,7 +624,7 @@ Partial Public Class TCP_Client
             If locked_tabcontrol Is Nothing Then
                 Return False
             End If
-            Dim datagridGpi As DataGridView = TryCast(locked_tabcontrol.Controls.Item("gpi").Controls(0).Controls(0), DataGridView)
+            Dim datagridGpi As DataGridView = TryCast(locked_tabcontrol.Controls.Item(gpx.ToLower).Controls(0).Controls(0), DataGridView)
             For Each row As DataGridViewRow In datagridGpi.Rows
 
 
@@ -685,12 +685,16 @@ Partial Public Class TCP_Client
                         End If
                     Next i
                     If metfout = False Then
-                        Dim b As gpipanel = TryCast(ver_device.tabcontrol.Controls.Item("gpi").Controls(0), gpipanel)
-                        b.process_snakemode(row.Index)
+                        If gpx = "GPI" Then
+                            Dim b As gpipanel = TryCast(ver_device.tabcontrol.Controls.Item("gpi").Controls(0), gpipanel)
+                            b.process_snakemode(row.Index)
+                        End If
                         If nounderscore Then
-                            SendMessage("GPI " & gpinumber & " " & backgroundLocked(0) & backgroundLocked(1) & backgroundLocked(2) & backgroundLocked(3) & backgroundLocked(4) & vbNewLine)
+                            SendMessage(gpx & " " & gpinumber & " " & backgroundLocked(0) & backgroundLocked(1) & backgroundLocked(2) & backgroundLocked(3) & backgroundLocked(4) & vbNewLine)
                         Else
-                            If .subscribedgpi = True Then
+                            If gpx = "GPO" Then
+                                SendGPOCellBroadcast(row.Index, ver_device)
+                            ElseIf .subscribedgpi = True Then
                                 broadcastmessage("GPI " & gpinumber & " " & backgroundLocked(0) & backgroundLocked(1) & backgroundLocked(2) & backgroundLocked(3) & backgroundLocked(4) & vbNewLine, datagridGpi.Tag, get_utils.subscriptiontype.gpi)
                             Else
 

@@ -1,6 +1,36 @@
 Public Class TabForm
 
     ''' <summary>
+    ''' Opens a device's main page in its own window: the page leaves the main tab control (it stays
+    ''' in tabpage_list) and its device TabControl becomes this form's Controls(0).
+    ''' </summary>
+    Public Sub New(page As TabPage)
+        InitializeComponent()
+        Dim tc As TabControl = page.Controls(0)
+        MainForm.f.parent_tabcontrol.TabPages.Remove(page)
+        Me.Controls.Add(tc)
+        Me.Controls.SetChildIndex(tc, 0)
+        Me.Tag = page.Tag
+        Me.Text = page.Text
+        Me.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Docks the TabControl back into the device's page and that page back into the main window. A
+    ''' device cleared meanwhile has no page left in tabpage_list and is not brought back.
+    ''' </summary>
+    Private Sub TabForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each page As TabPage In MainForm.f.tabpage_list
+            If page.Tag = Me.Tag Then
+                page.Controls.Add(Me.Controls(0))
+                MainForm.f.parent_tabcontrol.TabPages.Add(page)
+                MainForm.f.sort_TreeView()
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Each item applies one value of one setting to all sources. The third argument is always 1,
     ''' and Me.Tag is passed on as is.
     ''' </summary>

@@ -429,7 +429,8 @@ Public Class Common
 	Public Shared Function EncodeString(ByVal msg As String, ByVal count As Integer) As Byte()
 		' Zero bytes pad the message up to count: "abc" with count 8 gives 3 text bytes and 5
 		' zeros. Padding is worked out from characters, so non-ASCII text comes out longer than
-		' count. A message longer than count by more than one character throws.
+		' count. A longer message is cut to count characters.
+		If msg.Length > count Then msg = msg.Substring(0, count)
 		Dim padding As Byte() = New Byte(count - msg.Length - 1) {}
 		Dim mbytes As Byte() = System.Text.Encoding.UTF8.GetBytes(msg)
 		Dim combined As Byte() = New Byte(padding.Length + mbytes.Length - 1) {}

@@ -325,10 +325,9 @@ Public Class config
                                     output_file.WriteEndElement()
                                 End If
                                 If TypeOf c Is panel_page Then
-                                    ' Every child of a panel_page is taken to be an
-                                    ' lcd_panel_studio. Any other control leaves tb as Nothing,
-                                    ' and the save stops at the next line.
-                                    For Each v As Control In c.Controls
+                                    ' Each lcd_panel_studio of a panel_page is saved; its
+                                    ' layer radios are not.
+                                    For Each v As Control In c.Controls.OfType(Of lcd_panel_studio)
                                         Dim tb = TryCast(v, lcd_panel_studio)
                                         output_file.WriteStartElement(v.Name)
                                         output_file.WriteString(tb.NumericUpDown1.Value.ToString)
@@ -542,9 +541,8 @@ Public Class config
 
 
             Dim pagecount As Integer = 1
-            ' Templates go under config_location\<selected device type>\Config, the folder the
-            ' template list at the end is rebuilt from.
-            MainForm.f.config_save.InitialDirectory = MainForm.f.config_location & "\" & MainForm.f.axiadevice.SelectedItem & "\Config"
+            ' Templates go under config_location\<device type>\Config.
+            MainForm.f.config_save.InitialDirectory = MainForm.f.config_location & "\" & device_type & "\Config"
             If MainForm.f.config_save.ShowDialog() = DialogResult.OK Then
 
                 Dim output_file = New XmlTextWriter(MainForm.f.config_save.FileName, Text.Encoding.UTF8)
@@ -694,11 +692,9 @@ Public Class config
                                             output_file.WriteStartElement("lwrpCommand")
                                             Dim dst_name_textbox As TextBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_srcname"), TextBox)
                                             Dim dst_num_textbox As TextBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_srcnum"), TextBox)
-                                            ' Replace is case-sensitive, so only a literal "vmix "
-                                            ' prefix is stripped from the control name. A tab
-                                            ' named "vmix 2" gives the quoted name "VMIX 2 in 1"
-                                            ' for the first fader.
-                                            Dim dst_name As String = Chr(34) & "VMIX " & b.Name.Replace("vmix ", "") & " in " & max_tab & Chr(34)
+                                            ' Mixer 2 gives the quoted name "VMIX 2 in 1" for the
+                                            ' first fader.
+                                            Dim dst_name As String = Chr(34) & "VMIX " & tempname & " in " & max_tab & Chr(34)
                                             Dim dst_num As String = dst_num_textbox.Text
                                             Dim dst_ind As String = dst_name_textbox.Text
                                             If dst_ind <> "" Then
@@ -719,10 +715,10 @@ Public Class config
                                         max_tab = 1
                                         For max_tab = 1 To 5
                                             output_file.WriteStartElement("lwrpCommand")
-                                            Dim dst_name_textbox As TextBox = TryCast(panel.Controls("vmix" & pagecount.ToString & "_outsrcnam"), TextBox)
-                                            Dim dst_num_textbox As TextBox = TryCast(panel.Controls("vmix" & pagecount.ToString & "_outsrcnum"), TextBox)
-                                            Dim dst_type_combo As ComboBox = TryCast(panel.Controls("vmix" & pagecount.ToString & "_outsrctype"), ComboBox)
-                                            Dim src_gain_textbox As TextBox = TryCast(panel.Controls("vmix" & pagecount.ToString & "_gain"), TextBox)
+                                            Dim dst_name_textbox As TextBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_outsrcnam"), TextBox)
+                                            Dim dst_num_textbox As TextBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_outsrcnum"), TextBox)
+                                            Dim dst_type_combo As ComboBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_outsrctype"), ComboBox)
+                                            Dim src_gain_textbox As TextBox = TryCast(panel.Controls("vmix" & max_tab.ToString & "_gain"), TextBox)
 
                                             Dim dst_name As String = dst_name_textbox.Text
                                             Dim dst_num As String = dst_num_textbox.Text
@@ -788,7 +784,7 @@ Public Class config
                                         ' value is appended to the address in angle brackets. Cell
                                         ' 1 gives the destination number and cell 5 the address.
                                         If row.Cells(4).Value <> "" Then
-                                            opt = " <" & row.Cells(4).Value & ">"
+                                            opt = " &lt;" & row.Cells(4).Value & "&gt;"
                                         End If
                                         output_file.WriteRaw("DST " & row.Cells(1).Value & " NAME:" & Chr(34) & "Vmode " & row.Cells(2).Value & Chr(34) & " INGN:0" & " ADDR:" & Chr(34) & config.utils.livewire_to_multicast(row.Cells(5).Value, "From Source") & opt & Chr(34) & " NCHN:0 IO:" & Chr(34) & "lwcp://VMODE#" & row.Cells(2).Value & ".IN" & Chr(34))
                                         output_file.WriteEndElement()
@@ -1604,11 +1600,12 @@ Public Class config
                                     End If
                                 Case "System.Windows.Forms.ComboBox"
                                     Dim c As ComboBox = TryCast(v.Controls.Item(item.Name.ToString), ComboBox)
-                                    ' An empty combo element selects "Disabled".
+                                    ' An empty combo element selects "Disabled". The value is the
+                                    ' item's text, which for an input selector is a VmixInput.
                                     If item.ChildNodes(0) Is Nothing Then
                                         c.SelectedItem = "Disabled"
                                     Else
-                                        c.SelectedItem = item.ChildNodes(0).Value
+                                        c.SelectedIndex = c.FindStringExact(item.ChildNodes(0).Value)
                                     End If
                             End Select
                         End If

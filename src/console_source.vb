@@ -38,7 +38,6 @@ Public Class console_source
         bs.Add(New MonitorSource("AUXD", "send4"))
         bs.Add(New MonitorSource("EXT1", "ext1"))
         bs.Add(New MonitorSource("EXT2", "ext2"))
-        bs.Sort = "guiname ASC"
         monitor1.DataSource = bs
         monitor1.ValueMember = "guiname"
         monitor1.DisplayMember = "guiname"
@@ -125,7 +124,7 @@ Public Class console_source
                                         port_instance = TryCast(vmixer.Controls("vmix" & y.ToString & "_outsrcnum"), TextBox).Text
                                     End If
                                     cnt += 1
-                                    Dim item As New ListViewItem(vmixer.vmix1_outsrcnam.Text)
+                                    Dim item As New ListViewItem(vmixer.Controls("vmix" & y.ToString & "_outsrcnam").Text)
                                     item.SubItems.Add(port_instance)
                                     ListView1.Items.Add(item)
                                 End If

@@ -305,7 +305,7 @@ Public Class device_info_tab
                 temp_device_info_tab.PictureBox2.Image = My.Resources.off
                 MainForm.f.statusbar_update(dev, System.EventArgs.Empty)
                 For Each i As Device In MainForm.f.device_list
-                    If i.guid = temp_device_info_tab.Tag Then
+                    If i.guid = temp_device_info_tab.ip_address Then
                         temp_device_info_tab.port93.Text = 0
                         i.connections.Clear()
                         temp_device_info_tab.port4010.Text = 0

@@ -248,7 +248,9 @@ Public Class get_device_config
             ''  Thread was aborted. Go on and close the connection
         Catch exception As Exception
 
-            MsgBox(exception.ToString) ' If there's any error display the error message
+            ' Closing the dialog closes the socket under a blocked Read (where the abort does not
+            ' reach it, as under Mono); only other errors are shown.
+            If Not global_thread Then MsgBox(exception.ToString) ' If there's any error display the error message
         End Try
     End Sub
     ' End Of The Thread For Receiving Bytes 

@@ -1088,7 +1088,7 @@ Public Class get_utils
                                         src_num_l = CInt(TryCast(c_mixer.Controls("vmix" & i.ToString & "_outsrcnum"), TextBox).Text)
                                     End If
                                     src_num = src_num + 1
-                                    l_to_return.Add(New LivewireAdvertismentClient.Source With {.primarySourceId = src_num_l, .sourceName = c_mixer.vmix1_outsrcnam.Text})
+                                    l_to_return.Add(New LivewireAdvertismentClient.Source With {.primarySourceId = src_num_l, .sourceName = c_mixer.Controls("vmix" & i.ToString & "_outsrcnam").Text})
                                 End If
                             End If
                             ' DoEvents keeps the window responsive during long scans, but it also

@@ -184,7 +184,7 @@ Public Class gpipanel
     End Sub
 
     Private Sub DataGridView1_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
-        Me.ver_device.RemoveGpo(e.RowCount)
+        Me.ver_device.RemoveGpi(e.RowCount)
     End Sub
 End Class
 Public Class snakemode

@@ -37,7 +37,7 @@ Public Class menu_device
         For Each p In MainForm.f.mcast_advd_list
             If p.ver_device.guid = tc.Tag Then
                 Dim showmydialog As source_dialog
-                showmydialog = New source_dialog(p.Sources, "", Nothing, Nothing)
+                showmydialog = New source_dialog(p.Sources, "", p.ver_device, Nothing)
                 showmydialog.Show()
                 ' Leaving here after the first match keeps the disabled message below from
                 ' showing.

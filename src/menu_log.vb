@@ -135,9 +135,9 @@ Public Class menu_log
                 MainForm.f.ShowMTRToolStripMenuItem.Checked = False
             End If
             If logcontrol.logshortadvertisement = True Then
-                MainForm.f.ShowShortAdvertisementToolStripMenuItem.Checked = True
+                MainForm.f.ShowShortToolStripMenuItem.Checked = True
             Else
-                MainForm.f.ShowShortAdvertisementToolStripMenuItem.Checked = False
+                MainForm.f.ShowShortToolStripMenuItem.Checked = False
             End If
             If logcontrol.logadvddebug = True Then
                 MainForm.f.ShowCMSGToolStripMenuItem.Checked = True

@@ -12,8 +12,7 @@ Public Class menu_sources
     ''' to column 4 and "stream" to column 5.
     ''' </summary>
     Public Shared Sub control_sources(ctl As String, value As String, mode As Integer, guid As String)
-        Dim tp As TabPage = MainForm.f.parent_tabcontrol.TabPages(MainForm.f.parent_tabcontrol.SelectedIndex)
-        Dim tc As TabControl = tp.Controls(0)
+        Dim tc As TabControl = get_utils.get_form(guid)
         Dim sourcetabpage As TabPage = tc.Controls.Item("Sources")
         Dim sourcepanel2 As sourcepanel = sourcetabpage.Controls(0)
         Dim audiosrcs As DataGridView = sourcepanel2.Controls(0)

@@ -14,11 +14,11 @@ Public Class menu_vmode
    If childp.Text = "Vmode" Then v_tp = childp
   Next
 
-  Dim v_sc As streamcheck = v_tp.Controls(0)
-  Dim dgv As DataGridView = v_sc.Controls(0)
+  Dim v_sc As v_mode = v_tp.Controls(0)
+  Dim dgv As DataGridView = v_sc.DataGridView1
 
   For Each row As DataGridViewRow In dgv.Rows
-   row.Cells(cell).Value = value.ToUpper
+   row.Cells(cell).Value = value
 
   Next
  End Sub

@@ -461,7 +461,7 @@ Public Class send_device_config
         If tabcontrol IsNot Nothing Then
             For Each tp As TabPage In tabcontrol.TabPages
                 If tp.Tag = cguid.ToString Then
-                    If tp.Text.Contains("Sources") Then
+                    If tp.Text = "Sources" Then
                         Dim gp As sourcepanel = tp.Controls(0)
                         Dim dg As DataGridView = gp.Controls(0)
 
@@ -491,8 +491,8 @@ Public Class send_device_config
 
                 For Each tp As TabPage In tabcontrol.TabPages
                     Dim tcounter As Integer = 1
-                    ' tcounter is reset for each page. The page name must hold the lowercase "vmix
-                    ' " for Replace to leave only the mixer number.
+                    ' tcounter is reset for each page. The page name "vmixN" gives the mixer
+                    ' number N.
                     If tp.Name.ToLower.Contains("vmix") Then
                         If tp.Controls.Count < 1 Then
                             ' An empty vmix page ends the whole method, so later vmix and vmode
@@ -500,11 +500,11 @@ Public Class send_device_config
                             Exit Sub
                         End If
 
-                        Dim mixtype As v_mix = tp.Controls("v_mix")
+                        Dim mixtype As v_mix = tp.Controls(0)
                         ' VB adds an Integer and a String numerically, so this is the page's base
                         ' number plus tcounter minus one. For example, a base of 20 with tcounter
                         ' 1 gives 20, and the loop then sends faders 1 to 5 as SRC 20 to 24.
-                        Dim s As Integer = get_src_from_vmix(tp.Name.Replace("vmix ", "")) + (tcounter - 1).ToString
+                        Dim s As Integer = get_src_from_vmix(tp.Name.Replace("vmix", "")) + (tcounter - 1).ToString
                         Dim sn As String
                         Dim ip As String
                         Dim gain As String
@@ -525,7 +525,7 @@ Public Class send_device_config
 
                             ' Every fader source is sent enabled, stereo (NCHN:2), with SHAB, FASM
                             ' and RTPB fixed. IO links the source to that mixer's FADER_OUT#n.
-                            SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:" & gain & " FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix ", "") & ".FADER_OUT#" & tcounter.ToString & Chr(34) & vbCrLf)
+                            SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:" & gain & " FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_OUT#" & tcounter.ToString & Chr(34) & vbCrLf)
                             s = s + 1
                             tcounter = tcounter + 1
 
@@ -533,14 +533,14 @@ Public Class send_device_config
 
                         ' The sub output has its own number lookup and always goes out with input
                         ' gain 0.
-                        s = get_src_from_vmixsub(tp.Name.Replace("vmix ", "")).ToString
+                        s = get_src_from_vmixsub(tp.Name.Replace("vmix", "")).ToString
                         Dim txtsrcname2 As TextBox = mixtype.Controls("vmix_sub_name")
                         Dim txtsrcip2 As TextBox = mixtype.Controls("vmix_sub_srcnum")
                         Dim cmb2 As ComboBox = mixtype.Controls("vmix_sub_outsrctype")
                         sn = txtsrcname2.Text
                         ip = txtsrcip2.Text
                         stream = cmb2.Text
-                        SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:0 FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix ", "") & ".SUB_OUT" & Chr(34) & vbCrLf)
+                        SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:0 FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".SUB_OUT" & Chr(34) & vbCrLf)
 
                     ElseIf tp.Name.ToLower.Contains("vmode") Then
                         Dim vmode As v_mode = tp.Controls("v_mode")
@@ -642,7 +642,7 @@ Public Class send_device_config
                     Dim tcounter As Integer = 1
                     If tp.Name.ToLower.Contains("vmix") Then
 
-                        Dim mixtype As v_mix = tp.Controls("v_mix")
+                        Dim mixtype As v_mix = tp.Controls(0)
                         If mixtype Is Nothing = False Then
                             Dim name As String
                             Dim name_src As String
@@ -653,19 +653,19 @@ Public Class send_device_config
                                     ' For example, a base of 40 with tcounter 3 gives 40 + "2" =
                                     ' 42. Engine-type mixers and other mixer types take their base
                                     ' from different lookups.
-                                    d = get_dst_from_vmix(tp.Name.Replace("vmix ", "")) + (tcounter - 1).ToString
+                                    d = get_dst_from_vmix(tp.Name.Replace("vmix", "")) + (tcounter - 1).ToString
                                 Else
-                                    d = get_dst_from_vmixiport(tp.Name.Replace("vmix ", "")) + (tcounter - 1).ToString
+                                    d = get_dst_from_vmixiport(tp.Name.Replace("vmix", "")) + (tcounter - 1).ToString
                                 End If
                                 Dim txtsrcname As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_srcname")
                                 Dim txtsrcip As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_srcnum")
                                 ' The destination name is always "VMIX n in k". The textbox name
                                 ' is appended to ADDR in angle brackets only when it is not empty.
-                                name = Chr(34) & "VMIX " & tp.Name.Replace("vmix ", "") & " in " & tcounter & Chr(34)
+                                name = Chr(34) & "VMIX " & tp.Name.Replace("vmix", "") & " in " & tcounter & Chr(34)
                                 ip = txtsrcip.Text
                                 name_src = txtsrcname.Text
                                 If name_src <> "" Then name_src = " <" & name_src & ">"
-                                SendMsgTx("DST " & d & " NAME:" & name & " INGN:0 ADDR:" & Chr(34) & livewire_to_multicast(ip, "From Source") & name_src & Chr(34) & " NCHN:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix ", "") & ".FADER_IN#" & tcounter.ToString & Chr(34) & vbCrLf)
+                                SendMsgTx("DST " & d & " NAME:" & name & " INGN:0 ADDR:" & Chr(34) & livewire_to_multicast(ip, "From Source") & name_src & Chr(34) & " NCHN:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_IN#" & tcounter.ToString & Chr(34) & vbCrLf)
                                 d = d + 1
                                 tcounter = tcounter + 1
                             End While
@@ -677,9 +677,8 @@ Public Class send_device_config
                             SendMsgTx("DST " & vmode.DataGridView1.Rows(vmoderow.Index).Cells(1).Value & " NAME:" & Chr(34) & vmode.DataGridView1.Rows(vmoderow.Index).Cells(4).Value & Chr(34) & " INGN:0" & " ADDR:" & Chr(34) & livewire_to_multicast(vmode.DataGridView1.Rows(vmoderow.Index).Cells(5).Value, vmode.DataGridView1.Rows(vmoderow.Index).Cells(6).Value) & Chr(34) & " NCHN:2 IO:" & Chr(34) & "lwcp://VMODE#" & vmode.DataGridView1.Rows(vmoderow.Index).Cells(2).Value & ".IN" & Chr(34) & vbCrLf)
                         Next
                     ElseIf tp.Name.ToLower = "destinations" Then
-                        ' On this path the page's first control must be the DataGridView itself,
-                        ' not a destpanel.
-                        Dim dv As DataGridView = tp.Controls(0)
+                        ' The grid is the first control of the page's destpanel.
+                        Dim dv As DataGridView = tp.Controls(0).Controls(0)
                         For Each vmoderow As DataGridViewRow In dv.Rows
                             SendMsgTx("DST " & dv.Rows(vmoderow.Index).Cells(0).Value & " NAME:" & Chr(34) & dv.Rows(vmoderow.Index).Cells(1).Value & Chr(34) & " INGN:0" & " ADDR:" & Chr(34) & livewire_to_multicast(dv.Rows(vmoderow.Index).Cells(2).Value, dv.Rows(vmoderow.Index).Cells(3).Value) & Chr(34) & " NCHN:2 IO:" & Chr(34) & "lwcp://ENC#" & dv.Rows(vmoderow.Index).Cells(0).Value & ".LW_IN" & Chr(34) & vbCrLf)
                         Next

@@ -10,6 +10,11 @@ Public Class source_dialog
     Public title As String
     Public dev As Device
     Public term As LivewireTerminal
+    ''' <summary>
+    ''' Set for View > Virtual Device Duplicate Sources: only the Livewire numbers that occur more
+    ''' than once are listed.
+    ''' </summary>
+    Public duplicates As Boolean = False
     Public Sub New(Optional sources_ As List(Of LivewireSource) = Nothing, Optional title As String = "", Optional dev As Device = Nothing, Optional terminal As LivewireTerminal = Nothing)
 
         Me.dev = dev
@@ -156,7 +161,7 @@ Public Class source_dialog
                                     count += 1
 
                                     Me.ToolStripStatusLabel1.Text = count.ToString & " Sources"
-                                    Me.DataGridView1.Rows.Add(source_num, mix.vmix1_outsrcnam.Text, sending_dev.dns, sending_dev.ip)
+                                    Me.DataGridView1.Rows.Add(source_num, mix.Controls("vmix" & x.ToString & "_outsrcnam").Text, sending_dev.dns, sending_dev.ip)
                                 End If
                             End If
                             ' DoEvents lets the count label repaint during a long scan. It also
@@ -189,6 +194,15 @@ Public Class source_dialog
             Next
             Application.DoEvents()
         Next
+        If Me.duplicates Then
+            For Each row As DataGridViewRow In Me.DataGridView1.Rows.Cast(Of DataGridViewRow).ToList
+                If row.Cells(0).Value = 0 Or Me.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells(0).Value = row.Cells(0).Value) < 2 Then
+                    Me.DataGridView1.Rows.Remove(row)
+                End If
+            Next
+            Me.DataGridView1.Sort(Me.DataGridView1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
+            Me.ToolStripStatusLabel1.Text = Me.DataGridView1.Rows.Count.ToString & " Sources"
+        End If
     End Sub
 
     Private Sub source_dialog_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown

@@ -41,13 +41,13 @@ Public Class tab_config
             MyData += 32
         End If
 
-        ' The list items are exclusive, so at most one of 64 or 128 is set, and NONE adds neither.
-        ' Option Compare Text makes this match case-insensitive.
+        ' The list items are exclusive. Bit 128 (engine) counts only with bit 64, and NONE adds
+        ' neither. Option Compare Text makes this match case-insensitive.
         If vmixerbox.SelectedItem = "IPORT" Then
             MyData += 64
         End If
         If vmixerbox.SelectedItem = "ENGINE" Then
-            MyData += 128
+            MyData += 64 + 128
         End If
         If vmode.Checked = True Then
             MyData += 256
@@ -68,12 +68,12 @@ Public Class tab_config
         If gpio.Checked = True Then
             MyData += 8192
         End If
-        ' Same rule here: at most one of 16384 or 32768.
+        ' Same rule here: a panel is bit 16384, and bit 32768 with it makes it a studio panel.
         If panelbox.SelectedItem = "STUDIO" Then
-            MyData += 16384
+            MyData += 16384 + 32768
         End If
         If panelbox.SelectedItem = "INTERCOM" Then
-            MyData += 32768
+            MyData += 16384
         End If
         If pdm.Checked = True Then
             MyData += 65536

@@ -122,6 +122,7 @@ Partial Public Class TCP_Client
             For index As Integer = kount To 0 Step -1
                 Try
                 Dim thissource As TCP_Client = TCP_Client.AllClient93.Item(index)
+                If thissource IsNot Me Then Continue For
                 thissource._client.Close()
                 TCP_Client.AllClients93.Remove(thissource._clientIP)
                 TCP_Client.AllClient93.RemoveAt(index)
@@ -149,8 +150,8 @@ Partial Public Class TCP_Client
 
                 TCP_Client.AllClient93.RemoveAt(index)
 
-                whoDisconnected = _clientIP
-                RaiseEvent whodiscon(whoDisconnected, ver_device)
+                whoDisconnected = ip & ":" & port
+                RaiseEvent whodiscon(whoDisconnected, thissource.ver_device)
                 Exit For
             End If
         Next

@@ -81,7 +81,6 @@ Public Class v_mode
         ' Index 7 is the Audio Mode column.
         Dim cb As DataGridViewComboBoxColumn = DataGridView1.Columns(7)
 
-        audiolist.Sort = "guiname ASC"
 
         cb.DataPropertyName = "VmodeAudioMode"
         cb.DataSource = audiolist
@@ -234,7 +233,6 @@ Public Class v_mode
         ' Index 3 is the Input column.
         Dim cb As DataGridViewComboBoxColumn = DataGridView1.Columns(3)
 
-        audiolist.Sort = "guiname ASC"
 
         cb.DataPropertyName = "VmodeAudioInput"
         cb.DataSource = audiolist

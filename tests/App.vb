@@ -79,6 +79,44 @@ Public Class App
             Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(w))))
     End Function
 
+    ''' <summary>Waits for a visible open form of the type that passes the test.</summary>
+    Public Shared Function Shown(Of T As Form)(Optional test As Func(Of T, Boolean) = Nothing) As T
+        Return WaitFor(Function() Ui(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(
+            Function(f) f.Visible AndAlso (test Is Nothing OrElse test(f)))), 10000)
+    End Function
+
+    ''' <summary>
+    ''' Closes a modal window and disposes it: the program and MsgBox leave closed modal windows to
+    ''' the finalizer, where Mono's WinForms fails at the end of the run.
+    ''' </summary>
+    Public Shared Sub Done(dialog As Form)
+        Ui(Sub() dialog.Close())
+        WaitFor(Function() Ui(Function() Not dialog.Visible))
+        Ui(Sub() dialog.Dispose())
+    End Sub
+
+    ''' <summary>Closes the message box that is open and returns its text.</summary>
+    Public Shared Function CloseMessageBox() As String
+        Dim m = Shown(Of Form)(Function(f) f.GetType.Name = "MessageBoxForm")
+        CloseMessageBox = Ui(Function() CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m)))
+        Done(m)
+    End Function
+
+    ''' <summary>Answers the main window's open or save file dialog with a path.</summary>
+    Public Shared Sub AnswerFile(dialog As FileDialog, path As String)
+        Shown(Of Form)(Function(f) f.GetType.Name = "DialogForm")
+        Ui(Sub()
+               Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+               CType(GetType(FileDialog).GetField("fileNameComboBox", hidden).GetValue(dialog), ComboBox).Text = path
+               CType(GetType(FileDialog).GetField("openSaveButton", hidden).GetValue(dialog), Button).PerformClick()
+           End Sub)
+    End Sub
+
+    ''' <summary>The grid of a device page (call it on the window's thread).</summary>
+    Public Shared Function Grid(dev As Device, page As String) As DataGridView
+        Return CType(dev.tabcontrol.Controls(page).Controls(0).Controls(0), DataGridView)
+    End Function
+
     ''' <summary>Polls until the condition holds (Nothing and False count as not yet), else fails.</summary>
     Public Shared Function WaitFor(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 5000) As T
         Dim sw = Stopwatch.StartNew()
