@@ -238,7 +238,7 @@ Partial Public Class MainForm
         Dim match = Function(g As String) guid = "ALL" OrElse g = guid
 
         For Each node As TreeNode In TreeView1.Nodes.Cast(Of TreeNode).ToArray
-            If match(node.Nodes(2).Nodes(0).Text) Then
+            If match(node_guid(node)) Then
                 ip_address.Remove(node.Tag)
                 TreeView1.Nodes.Remove(node)
             End If

@@ -26,9 +26,8 @@ Partial Public Class MainForm
         For Each frm As Form In Application.OpenForms
             If frm.Name = "TabForm" AndAlso frm.Tag = guid Then frm.Text = dns
         Next
-        ' The root node's third child ("GUID") holds the guid.
         For Each node As TreeNode In f.TreeView1.Nodes
-            If node.Nodes.Count > 2 AndAlso node.Nodes(2).Nodes(0).Text = guid Then node.Text = dns
+            If node.Nodes.Count > 2 AndAlso f.node_guid(node) = guid Then node.Text = dns
         Next
         If f.parent_tabcontrol.SelectedTab IsNot Nothing AndAlso f.parent_tabcontrol.SelectedTab.Tag = guid Then
             f.status_dev_dns.Text = dns
