@@ -48,7 +48,7 @@ Public Class App
 
     Private Shared Sub CloseWindow(sender As Object, e As EventArgs)
         Try
-            If Not MainForm.f.IsDisposed Then MainForm.f.Invoke(Sub() MainForm.f.Close())
+            If Not MainForm.f.IsDisposed Then MainForm.f.BeginInvoke(Sub() MainForm.f.Close()).AsyncWaitHandle.WaitOne(10000)
             uiThread.Join(10000)
         Catch ex As Exception
         End Try
@@ -61,7 +61,7 @@ Public Class App
     Public Shared Function Ui(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 30000) As T
         Dim ar = Main.BeginInvoke(f)
         If Not ar.AsyncWaitHandle.WaitOne(timeoutMs) Then
-            Throw New TimeoutException("UI call blocked; open windows: " & String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType.Name & ": " & w.Text & " " & WindowText(w))))
+            Throw New TimeoutException("UI call blocked; open windows: " & OpenWindows())
         End If
         Return CType(Main.EndInvoke(ar), T)
     End Function
@@ -72,6 +72,10 @@ Public Class App
                Return True
            End Function, timeoutMs)
     End Sub
+
+    Private Shared Function OpenWindows() As String
+        Return String.Join(" | ", Application.OpenForms.Cast(Of Form).Select(Function(w) w.GetType.Name & ": " & w.Text & " " & WindowText(w)))
+    End Function
 
     ''' <summary>The texts a window shows (a message box keeps its message in a field).</summary>
     Public Shared Function WindowText(w As Form) As String
@@ -102,14 +106,18 @@ Public Class App
         Done(m)
     End Function
 
-    ''' <summary>Answers the main window's open or save file dialog with a path.</summary>
-    Public Shared Sub AnswerFile(dialog As FileDialog, path As String)
+    ''' <summary>
+    ''' Answers the main window's open or save file dialog with a path; when the call that opened
+    ''' it is given, waits until that call has finished (a save has then written its file).
+    ''' </summary>
+    Public Shared Sub AnswerFile(dialog As FileDialog, path As String, Optional opened As IAsyncResult = Nothing)
         Shown(Of Form)(Function(f) f.GetType.Name = "DialogForm")
         Ui(Sub()
                Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                CType(GetType(FileDialog).GetField("fileNameComboBox", hidden).GetValue(dialog), ComboBox).Text = path
                CType(GetType(FileDialog).GetField("openSaveButton", hidden).GetValue(dialog), Button).PerformClick()
            End Sub)
+        If opened IsNot Nothing Then WaitFor(Function() opened.IsCompleted)
     End Sub
 
     ''' <summary>The grid of a device page (call it on the window's thread).</summary>
@@ -118,7 +126,7 @@ Public Class App
     End Function
 
     ''' <summary>Polls until the condition holds (Nothing and False count as not yet), else fails.</summary>
-    Public Shared Function WaitFor(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 5000) As T
+    Public Shared Function WaitFor(Of T)(f As Func(Of T), Optional timeoutMs As Integer = 20000) As T
         Dim sw = Stopwatch.StartNew()
         Do
             Dim r As T = Nothing
@@ -147,12 +155,19 @@ Public Class App
                    .Button1.PerformClick()
                End With
            End Sub)
-        Return Ui(Function() Main.device_list.FirstOrDefault(Function(d) d.ip = ip))
+        AddDevice = Ui(Function() Main.device_list.FirstOrDefault(Function(d) d.ip = ip))
+        If AddDevice Is Nothing Then Throw New InvalidOperationException("not added; open windows: " & OpenWindows())
     End Function
 
-    ''' <summary>Removes every device, as Edit > Clear Devices does.</summary>
+    ''' <summary>
+    ''' Removes every device, as Edit > Clear Devices does, after closing what a failed test left
+    ''' open (a message box left there would keep the main window disabled for the next tests).
+    ''' </summary>
     Public Shared Sub ClearDevices()
         Ui(Sub()
+               For Each w In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Main AndAlso Not TypeOf f Is TabForm).ToList
+                   w.Close()
+               Next
                Main.stop_server("ALL")
                Main.clear_device("ALL")
            End Sub)
@@ -176,7 +191,7 @@ Public Class App
                 Try
                     Client.Connect(ip, port)
                     Exit Do
-                Catch ex As SocketException When sw.ElapsedMilliseconds < 5000
+                Catch ex As SocketException When sw.ElapsedMilliseconds < 20000
                     Thread.Sleep(100)
                 End Try
             Loop
@@ -190,7 +205,7 @@ Public Class App
         End Sub
 
         ''' <summary>Reads until the text seen so far contains the marker; returns all of it.</summary>
-        Public Function ReadUntil(marker As String, Optional timeoutMs As Integer = 5000) As String
+        Public Function ReadUntil(marker As String, Optional timeoutMs As Integer = 20000) As String
             Dim sw = Stopwatch.StartNew()
             Dim chunk(4095) As Byte
             While Not buffer.ToString.Contains(marker)

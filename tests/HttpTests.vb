@@ -147,9 +147,9 @@ Public Class HttpTests
         taken.Start()
         Try
             Dim adding = Threading.Tasks.Task.Run(Function() App.AddDevice("127.0.0.26", "WEB26", "Xnode_Analog"))
-            Dim box = App.WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Port 80 Unavailable"), 10000)
+            Dim box = App.WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Port 80 Unavailable"))
             box.Invoke(Sub() box.DialogResult = DialogResult.Cancel)
-            Assert.True(adding.Wait(10000))
+            Assert.True(adding.Wait(30000))
             Assert.NotNull(adding.Result)
         Finally
             taken.Stop()

@@ -8,9 +8,9 @@ Public Class MainWindowTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>Clicks a menu item without waiting for the window it opens.</summary>
-    Private Shared Sub Click(item As ToolStripItem)
-        App.Main.BeginInvoke(Sub() item.PerformClick())
-    End Sub
+    Private Shared Function Click(item As ToolStripItem) As IAsyncResult
+        Return App.Main.BeginInvoke(Sub() item.PerformClick())
+    End Function
 
     Private Shared Function Column(dev As Device, page As String, col As Integer) As String()
         Return App.Ui(Function() App.Grid(dev, page).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(col).Value)).ToArray)
@@ -133,8 +133,7 @@ Public Class MainWindowTests
             Dim dev = App.AddDevice("127.0.0.64", "mw64", "Xnode_Analog")
             App.AddDevice("127.0.0.65", "mw65", "PDM")
             App.Ui(Sub() App.Grid(dev, "sources").Rows(0).Cells(1).Value = "Saved64")
-            Click(App.Main.SaveConfigToolStripMenuItem)
-            App.AnswerFile(App.Main.config_save, file)
+            App.AnswerFile(App.Main.config_save, file, Click(App.Main.SaveConfigToolStripMenuItem))
             App.Ui(Sub() App.Main.ClearDevicesToolStripMenuItem.PerformClick())
             Assert.Empty(Pages())
             Assert.True(Port93Closed("127.0.0.64"))
@@ -168,9 +167,7 @@ Public Class MainWindowTests
             App.Ui(Sub() App.Grid(dev, "sources").Rows(0).Cells(1).Value = "Tpl67")
             RightClickNode(dev)
             Assert.True(App.Ui(Function() App.Main.delete_device.Visible AndAlso App.Main.TreeView1.SelectedNode.Text = "mw67"))
-            Click(App.Main.SaveDeviceConfigToolStripMenuItem)
-            App.AnswerFile(App.Main.config_save, file)
-            App.WaitFor(Function() IO.File.Exists(file))
+            App.AnswerFile(App.Main.config_save, file, Click(App.Main.SaveDeviceConfigToolStripMenuItem))
             Dim xml As New System.Xml.XmlDocument
             App.Ui(Sub() xml.Load(file))
             Assert.Equal(App.Ui(Function() CStr(dev.ver)), xml.SelectSingleNode("device_config/config").InnerText)
@@ -198,6 +195,16 @@ Public Class MainWindowTests
                            CType(window.Controls("Button1"), Button).PerformClick()
                        End Sub)
                 App.WaitFor(Function() Column(job.Item2, "sources", 1)(job.Item3) = job.Item4)
+                ' The download lists what it takes in steps of a second or more; closing while a
+                ' step is pending would cut it off. It is over once the list stays the same for 3 s.
+                Dim listed = -1
+                App.WaitFor(Function()
+                                Dim n = App.Ui(Function() CType(window.Controls("ListBox1"), ListBox).Items.Count)
+                                If n = listed Then Return True
+                                listed = n
+                                Threading.Thread.Sleep(3000)
+                                Return False
+                            End Function, 60000)
                 App.Ui(Sub()
                            CType(window.Controls("Button2"), Button).PerformClick()
                            App.Grid(other, "sources").Rows(1).Cells(1).Value = "Down69"

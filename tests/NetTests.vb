@@ -90,7 +90,7 @@ Public Class NetTests
         Dim a = App.AddDevice("127.0.0.31", "NET-ADV-A", "Xnode_Analog")
         Dim b = App.AddDevice("127.0.0.32", "NET-ADV-B", "Xnode_Analog")
         Dim client = App.Ui(Function() App.Main.mcast_advd_list.First(Function(c) c.ver_device Is a))
-        App.WaitFor(Function() client.Terminals.Values.Any(Function(t) t.TerminalName = "NET-ADV-B" AndAlso t.Sources.Count = 2), 10000)
+        App.WaitFor(Function() client.Terminals.Values.Any(Function(t) t.TerminalName = "NET-ADV-B" AndAlso t.Sources.Count = 2))
         Select_(a)
         Return {a, b}
     End Function

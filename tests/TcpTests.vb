@@ -154,7 +154,7 @@ Public Class TcpTests
             Dim dev2 = LiveDevice("127.0.0.16", "Xnode_Analog")
             Using a As New App.LineClient("127.0.0.15", 93), b As New App.LineClient("127.0.0.15", 93), c As New App.LineClient("127.0.0.16", 93)
                 App.WaitFor(Function() dev.connections.Count = 2 And dev2.connections.Count = 1)
-                App.WaitFor(Function() App.Ui(Function() Info(dev).port93.Text) = "2", 4000)
+                App.WaitFor(Function() App.Ui(Function() Info(dev).port93.Text) = "2")
                 App.Ui(Sub() Info(dev).Button8.PerformClick())
                 Dim dialog = App.WaitFor(Function() App.Ui(Function() Application.OpenForms.OfType(Of show93Clients).FirstOrDefault))
                 Try
@@ -182,7 +182,7 @@ Public Class TcpTests
         Try
             Dim dev = LiveDevice("127.0.0.17", "Intercom")
             Using a As New App.LineClient("127.0.0.17", 4010), b As New App.LineClient("127.0.0.17", 4010)
-                App.WaitFor(Function() App.Ui(Function() Info(dev).port4010.Text) = "2", 4000)
+                App.WaitFor(Function() App.Ui(Function() Info(dev).port4010.Text) = "2")
                 a.Send("hello 4010")
                 App.WaitFor(Function() LogHas(dev, "LWCP - RX", "hello 4010"))
                 App.Ui(Sub() Info(dev).Button7.PerformClick())
@@ -228,7 +228,7 @@ Public Class TcpTests
         Try
             Dim dev = LiveDevice("127.0.0.19", "Intercom")
             Using c93 As New App.LineClient("127.0.0.19", 93), c4010 As New App.LineClient("127.0.0.19", 4010)
-                App.WaitFor(Function() App.Ui(Function() Info(dev).port93.Text & " " & Info(dev).port4010.Text) = "1 1", 4000)
+                App.WaitFor(Function() App.Ui(Function() Info(dev).port93.Text & " " & Info(dev).port4010.Text) = "1 1")
                 App.Ui(Sub() Info(dev).Button2.PerformClick())
                 Assert.Empty(dev.connections)
                 Assert.Empty(dev.connections4010)

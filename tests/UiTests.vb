@@ -23,9 +23,7 @@ Public Class UiTests
     Private Shared Function SaveAndReload(dns As String) As Device
         Dim file = IO.Path.Combine(IO.Path.GetTempPath, "ui-virtual.xml")
         Try
-            App.Main.BeginInvoke(Sub() config.save_devices_config())
-            App.AnswerFile(App.Main.config_save, file)
-            App.WaitFor(Function() IO.File.Exists(file))
+            App.AnswerFile(App.Main.config_save, file, App.Main.BeginInvoke(Sub() config.save_devices_config()))
             App.ClearDevices()
             App.Main.BeginInvoke(Sub() config.load_devices_config(True))
             App.AnswerFile(App.Main.config_load, file)
@@ -185,9 +183,7 @@ Public Class UiTests
             Dim names = App.Ui(Function() get_utils.load_virtualdevicesources.Select(Function(s) s.primarySourceId & " " & s.sourceName).ToList)
             Assert.Contains("152 Vmix 1 Out 2", names)
             Assert.Contains("155 Vmix 1 Out 5", names)
-            App.Main.BeginInvoke(Sub() config.save_device_templates(dev.guid, "Engine"))
-            App.AnswerFile(App.Main.config_save, file)
-            App.WaitFor(Function() IO.File.Exists(file) AndAlso App.Ui(Function() App.Main.config_save.FileName = file))
+            App.AnswerFile(App.Main.config_save, file, App.Main.BeginInvoke(Sub() config.save_device_templates(dev.guid, "Engine")))
             Dim lines = App.Ui(Function()
                                    Dim xml As New System.Xml.XmlDocument
                                    xml.Load(file)
