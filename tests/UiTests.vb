@@ -67,6 +67,7 @@ Public Class UiTests
             Dim vm = Mixer(dev, 2)
             App.WaitFor(Function() vm.delay_start)
             Using c As New App.LineClient("127.0.0.41", 93)
+                App.WaitFor(Function() dev.connections.Count = 1)
                 ' A Livewire number keeps only its digits.
                 App.Ui(Sub() vm.vmix1_outsrcnum.Text = "4a07")
                 Assert.Equal("407", App.Ui(Function() vm.vmix1_outsrcnum.Text))
