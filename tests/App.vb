@@ -86,7 +86,7 @@ Public Class App
     ''' <summary>Waits for a visible open form of the type that passes the test.</summary>
     Public Shared Function Shown(Of T As Form)(Optional test As Func(Of T, Boolean) = Nothing) As T
         Return WaitFor(Function() Ui(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(
-            Function(f) f.Visible AndAlso (test Is Nothing OrElse test(f)))), 10000)
+            Function(f) f.Visible AndAlso (test Is Nothing OrElse test(f)))))
     End Function
 
     ''' <summary>

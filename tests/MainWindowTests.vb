@@ -316,6 +316,9 @@ Public Class MainWindowTests
         Assert.True(App.Ui(Function() App.Main.demotimer.Enabled))
         Try
             App.AddDevice("127.0.0.65", "mw65", "Xnode_Analog")
+            ' Port 93 starts on its own thread; the demo ends once it listens.
+            Using New App.LineClient("127.0.0.65", 93)
+            End Using
             App.Main.BeginInvoke(Sub() GetType(Timer).GetMethod("OnTick", Hidden).Invoke(App.Main.demotimer, {EventArgs.Empty}))
             Assert.Contains("demo time is over", App.CloseMessageBox())
             Assert.Equal((0, 0, False), App.Ui(Function() (App.Main.device_list.Count, App.Main.maxdevicecount, App.Main.demotimer.Enabled)))

@@ -13,7 +13,7 @@ Public Class NetTests
     ''' <summary>Runs a window action that opens a modal form and returns that form.</summary>
     Private Shared Function Opens(Of T As Form)(act As Action, Optional title As String = Nothing) As T
         App.Main.BeginInvoke(act)
-        Return App.WaitFor(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (title Is Nothing OrElse x.Text = title)))
+        Return App.Shown(Of T)(Function(x) title Is Nothing OrElse x.Text = title)
     End Function
 
     ''' <summary>A user's double-click on a grid cell.</summary>
@@ -100,10 +100,8 @@ Public Class NetTests
         Try
             TwoAdvertisingDevices()
             Dim found = Opens(Of terminal_dialog)(Sub() App.Main.ShowLearntDevicesToolStripMenuItem.PerformClick())
-            App.Ui(Sub()
-                       Assert.Contains(found.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells(0).Value = "NET-ADV-B" AndAlso r.Cells(1).Value = "127.0.0.32" AndAlso r.Cells(2).Value = 2)
-                       found.Close()
-                   End Sub)
+            App.WaitFor(Function() App.Ui(Function() found.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(0).Value = "NET-ADV-B" AndAlso r.Cells(1).Value = "127.0.0.32" AndAlso r.Cells(2).Value = 2)))
+            App.Ui(Sub() found.Close())
             Dim learnt = Opens(Of source_dialog)(Sub() App.Main.ShowLearntAdvertisementsToolStripMenuItem.PerformClick(), "Advertised Livewire Sources")
             ' Refresh re-reads the sources of the device the list was opened for.
             App.Ui(Sub() learnt.ToolStripDropDownButton1.PerformClick())
@@ -123,7 +121,7 @@ Public Class NetTests
             Dim grid As DataGridView = App.Ui(Function() devs(0).tabcontrol.Controls("destinations").Controls(0).Controls(0))
             App.Ui(Sub() App.Main.UseAdvertisedSourcesToolStripMenuItem.PerformClick())
             Dim pick = Opens(Of source_dialog)(Sub() DoubleClick(grid, 2, 0), "Sources Found By NET-ADV-A")
-            Dim row = App.Ui(Function() pick.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(2).Value = "NET-ADV-B"))
+            Dim row = App.WaitFor(Function() App.Ui(Function() pick.DataGridView1.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) r.Cells(2).Value = "NET-ADV-B")))
             App.Ui(Sub() DoubleClick(pick.DataGridView1, 0, row.Index))
             App.WaitFor(Function() Not pick.Visible)
             Assert.Equal(row.Cells(0).Value.ToString, App.Ui(Function() grid.Rows(0).Cells(2).Value.ToString))
@@ -131,10 +129,8 @@ Public Class NetTests
             App.Ui(Sub() App.Main.UseVirtualDeviceSourcesToolStripMenuItem.PerformClick())
             Assert.False(App.Main.UseAdvertisedSourcesToolStripMenuItem.Checked)
             Dim own = Opens(Of source_dialog)(Sub() DoubleClick(grid, 2, 0), "Virtual Device Sources")
-            App.Ui(Sub()
-                       Assert.Contains(own.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells(2).Value = "NET-ADV-A")
-                       own.Close()
-                   End Sub)
+            App.WaitFor(Function() App.Ui(Function() own.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(2).Value = "NET-ADV-A")))
+            App.Ui(Sub() own.Close())
         Finally
             App.Ui(Sub() App.Main.UseAdvertisedSourcesToolStripMenuItem.PerformClick())
             App.ClearDevices()
