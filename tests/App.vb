@@ -108,12 +108,16 @@ Public Class App
 
     ''' <summary>
     ''' Answers the main window's open or save file dialog with a path; when the call that opened
-    ''' it is given, waits until that call has finished (a save has then written its file).
+    ''' it is given, waits until that call has finished (a save has then written its file). Mono's
+    ''' dialog lists its folder on a thread that fails the process if the dialog closes first.
     ''' </summary>
     Public Shared Sub AnswerFile(dialog As FileDialog, path As String, Optional opened As IAsyncResult = Nothing)
         Shown(Of Form)(Function(f) f.GetType.Name = "DialogForm")
+        Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim field = Function(o As Object, name As String) o.GetType.GetField(name, hidden).GetValue(o)
+        Dim view = GetType(FileDialog).GetField("mwfFileView", hidden).GetValue(dialog)
+        WaitFor(Function() Not CType(field(field(view, "vfs"), "worker"), Thread).IsAlive)
         Ui(Sub()
-               Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                CType(GetType(FileDialog).GetField("fileNameComboBox", hidden).GetValue(dialog), ComboBox).Text = path
                CType(GetType(FileDialog).GetField("openSaveButton", hidden).GetValue(dialog), Button).PerformClick()
            End Sub)

@@ -130,6 +130,7 @@ Public Class MainWindowTests
     Sub SavesClearsAndLoadsTheVirtualConfigWithAndWithoutSockets()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath, "mw-virtual.xml")
         Try
+            IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
             Dim dev = App.AddDevice("127.0.0.64", "mw64", "Xnode_Analog")
             App.AddDevice("127.0.0.65", "mw65", "PDM")
             App.Ui(Sub() App.Grid(dev, "sources").Rows(0).Cells(1).Value = "Saved64")
@@ -162,6 +163,7 @@ Public Class MainWindowTests
     Sub SaveDeviceConfigWritesTheDeviceOfTheTreeNodeAsATemplate()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath, "mw-template.xml")
         Try
+            IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
             App.AddDevice("127.0.0.66", "mw66", "Xnode_Analog")
             Dim dev = App.AddDevice("127.0.0.67", "mw67", "Xnode_Analog")
             App.Ui(Sub() App.Grid(dev, "sources").Rows(0).Cells(1).Value = "Tpl67")

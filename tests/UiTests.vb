@@ -23,6 +23,7 @@ Public Class UiTests
     Private Shared Function SaveAndReload(dns As String) As Device
         Dim file = IO.Path.Combine(IO.Path.GetTempPath, "ui-virtual.xml")
         Try
+            IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
             App.AnswerFile(App.Main.config_save, file, App.Main.BeginInvoke(Sub() config.save_devices_config()))
             App.ClearDevices()
             App.Main.BeginInvoke(Sub() config.load_devices_config(True))
@@ -180,6 +181,7 @@ Public Class UiTests
     Sub VmixOutputsAreExportedAndListedUnderTheirOwnNames()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath, "ui-template.xml")
         Try
+            IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
             Dim dev = App.AddDevice("127.0.0.46", "ui46", "Engine")
             Dim names = App.Ui(Function() get_utils.load_virtualdevicesources.Select(Function(s) s.primarySourceId & " " & s.sourceName).ToList)
             Assert.Contains("152 Vmix 1 Out 2", names)
