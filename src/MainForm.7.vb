@@ -173,9 +173,8 @@ Partial Public Class MainForm
                 Server4010.all_servers.Remove(server)
             End If
         Next
-        For Each client As TCP_Client In TCP_Client.AllClient93.ToArray
-            ' A copy taken while a socket thread removes a client can hold an empty slot.
-            If client IsNot Nothing AndAlso (guid = "ALL" OrElse client.ver_device.guid = guid) Then
+        For Each client As TCP_Client In TCP_Client.Clients93
+            If guid = "ALL" OrElse client.ver_device.guid = guid Then
                 client.purgeConnected93Client()
             End If
         Next

@@ -423,10 +423,7 @@ Public Class device_info_tab
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Try
-            ' Counting down keeps the remaining indexes valid if a purge removes the client from
-            ' AllClient93.
-            For i = TCP_Client.AllClient93.Count - 1 To 0 Step -1
-                Dim temp_client As TCP_Client = TCP_Client.AllClient93(i)
+            For Each temp_client As TCP_Client In TCP_Client.Clients93
                 If temp_client.ver_device.guid = dev.guid Then
                     temp_client.purgeConnected93Client()
 

@@ -9,8 +9,9 @@ Public Class show93Clients
         InitializeComponent()
     End Sub
     Private Sub show93Clients_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        For I = TCP_Client.AllClient93.Count - 1 To 0 Step -1
-            Dim cl = TCP_Client.AllClient93.Item(I)
+        Dim all = TCP_Client.Clients93
+        For I = all.Length - 1 To 0 Step -1
+            Dim cl = all(I)
             If cl.ver_device.guid = dev.guid Then
                 ' whoConnected is expected as "ip:port"; part 0 fills the IP column, part 1 the
                 ' Port column.
@@ -24,8 +25,9 @@ Public Class show93Clients
         ' Column 2 is the Disconnect button; header clicks give row index -1.
         If (e.RowIndex <> -1 And e.ColumnIndex <> -1 And e.ColumnIndex = 2) Then
             If (DataGridView1.Rows(e.RowIndex).Cells(0).Value <> Nothing) Then
-                For I = TCP_Client.AllClient93.Count - 1 To 0 Step -1
-                    Dim cl = TCP_Client.AllClient93.Item(I)
+                Dim all = TCP_Client.Clients93
+                For I = all.Length - 1 To 0 Step -1
+                    Dim cl = all(I)
                     If cl.ver_device.guid = dev.guid Then
                         ' Only the first client bound to this device is asked to drop the clicked
                         ' row's address and port.
@@ -40,8 +42,9 @@ Public Class show93Clients
     Public Sub updatedatagrid()
         ' Rows are rebuilt from scratch, so only clients still in AllClient93 appear.
         DataGridView1.Rows.Clear()
-        For I = TCP_Client.AllClient93.Count - 1 To 0 Step -1
-            Dim cl = TCP_Client.AllClient93.Item(I)
+        Dim all = TCP_Client.Clients93
+        For I = all.Length - 1 To 0 Step -1
+            Dim cl = all(I)
             If cl.ver_device.guid = dev.guid Then
                 Dim currentcostumer = CType(cl.whoConnected, String).Split(":")
                 DataGridView1.Rows.Add(currentcostumer(0), currentcostumer(1), "Disconnect")

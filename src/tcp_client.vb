@@ -34,11 +34,13 @@ Partial Public Class TCP_Client
         _client = client
         'Holds IP address of Connected client since _client.Client.RemoteEndPoint gets disposed when client disconnects
         _clientIP = client.Client.RemoteEndPoint.ToString
-        'Adds the new client connection to a collection of all connected clients
-        AllClients93.Add(_clientIP, Me)
-        AllClient93.Add(Me)
         whoConnected = _clientIP
         ver_device = device
+        'Adds the new client connection to a collection of all connected clients
+        SyncLock AllClient93
+            AllClients93.Add(_clientIP, Me)
+            AllClient93.Add(Me)
+        End SyncLock
         whologgedin = False
 
         RaiseEvent whocon(whoConnected, device)
@@ -64,6 +66,7 @@ Partial Public Class TCP_Client
                     'Closes connection
                     _client.Close()
                     'Removes the user from the list to prevent server from holding old connections
+                    SyncLock AllClient93
                     AllClients93.Remove(_clientIP)
                     whoDisconnected = _clientIP
                     Dim kount As Integer = AllClient93.Count - 1
@@ -75,6 +78,7 @@ Partial Public Class TCP_Client
                             Exit For
                         End If
                     Next
+                    End SyncLock
                     'Any remaining cleanup...
                     _clientIP = Nothing
                     RaiseEvent whodiscon(whoDisconnected, ver_device)
@@ -114,10 +118,18 @@ Partial Public Class TCP_Client
     End Sub
     Public Sub stop_server()
         _client.Close()
-        AllClients93.Remove(_clientIP)
+        SyncLock AllClient93
+            AllClients93.Remove(_clientIP)
+        End SyncLock
     End Sub
+    ''' <summary>A copy of AllClient93 to walk while socket threads add and remove clients.</summary>
+    Public Shared Function Clients93() As TCP_Client()
+        SyncLock AllClient93
+            Return AllClient93.ToArray
+        End SyncLock
+    End Function
     Public Sub purgeConnected93Client()
-
+        SyncLock AllClient93
         Dim kount As Integer = TCP_Client.AllClient93.Count - 1
             For index As Integer = kount To 0 Step -1
                 Try
@@ -135,12 +147,12 @@ Partial Public Class TCP_Client
 
             End Try
             Next
-
+        End SyncLock
 
     End Sub
     Public Sub disconnectConnected93Client(ByVal ip As String, ByVal port As String)
 
-
+        SyncLock AllClient93
         Dim kount As Integer = TCP_Client.AllClient93.Count - 1
         For index As Integer = 0 To kount
             Dim thissource As TCP_Client = TCP_Client.AllClient93.Item(index)
@@ -155,6 +167,7 @@ Partial Public Class TCP_Client
                 Exit For
             End If
         Next
+        End SyncLock
 
     End Sub
     Public Sub SendMessage(ByVal message As String)
@@ -196,9 +209,7 @@ Partial Public Class TCP_Client
 
 
     Public Shared Sub broadcastmessage(ByVal msg As String, ByVal clientip As String, ByVal type As get_utils.subscriptiontype)
-        Dim kount As Integer = TCP_Client.AllClient93.Count - 1
-        For index As Integer = 0 To kount
-            Dim thissource As TCP_Client = TCP_Client.AllClient93.Item(index)
+        For Each thissource As TCP_Client In Clients93()
 
 
             If clientip = thissource.ver_device.guid Then

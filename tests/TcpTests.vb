@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Port 93 (LWRD) and port 4010 (LWCP) of live devices, as a client on loopback and the device's
-''' own pages see them. Devices live on 127.0.0.10-127.0.0.19. A client that binds no source
+''' own pages see them. Devices live on 127.0.0.10-127.0.0.19 and 127.0.0.70-74. A client that binds no source
 ''' comes from 127.0.0.1 and so counts as logged in and subscribed; clients bound to 127.0.0.2/.3
 ''' do not.
 ''' </summary>
@@ -171,6 +171,31 @@ Public Class TcpTests
                 Assert.Empty(dev.connections)
                 Assert.Equal({Who(c)}, dev2.connections.ToArray)
                 Assert.Contains("LWRP", c.Ask("VER", "LWRP"))
+            End Using
+        Finally
+            App.ClearDevices()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub Port93ClientsOfSeveralDevicesAtOnceLeaveTheClientListWhole()
+        Try
+            Dim devs = {"Xnode_Analog", "Engine", "Intercom", "PDM", "Xnode_Analog"}.Select(Function(t, i) LiveDevice("127.0.0.7" & i, t)).ToArray
+            Dim work = devs.Select(Function(d) Threading.Tasks.Task.Factory.StartNew(
+                Sub()
+                    For n = 1 To 15
+                        Using c As New App.LineClient(d.ip, 93)
+                            c.Ask("VER", "LWRP")
+                        End Using
+                    Next
+                End Sub, Threading.Tasks.TaskCreationOptions.LongRunning)).ToArray
+            Threading.Tasks.Task.WaitAll(work)
+            Assert.DoesNotContain(Nothing, TCP_Client.AllClient93.ToArray)
+            Using c As New App.LineClient(devs(0).ip, 93)
+                App.WaitFor(Function() TCP_Client.AllClient93.Count = 1)
+                App.WaitFor(Function() App.Ui(Function() CType(devs(0).tabcontrol.Controls("sources").Controls(0), sourcepanel).delay_start))
+                App.Ui(Sub() App.Grid(devs(0), "sources").Rows(0).Cells(1).Value = "Crowd")
+                Assert.Contains("PSNM:""Crowd""", c.ReadUntil("Crowd"))
             End Using
         Finally
             App.ClearDevices()
