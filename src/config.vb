@@ -1002,8 +1002,6 @@ Public Class config
                                 End If
 
                                 virt_dev.devn = get_utils.get_lwrpval(ver, "DEVN")
-                                virt_dev.nsrc = get_utils.get_lwrpval(ver, "NSRC")
-                                virt_dev.ndst = get_utils.get_lwrpval(ver, "NDST")
                                 virt_dev.product = get_utils.get_lwrpquotes(ver, "PRODUCT")
                                 virt_dev.model = get_utils.get_lwrpquotes(ver, "MODEL")
                                 virt_dev.ip = ip
@@ -1070,16 +1068,11 @@ Public Class config
 
                             Else
                                 ' Devices whose address check failed are added in config mode.
-                                ' This branch also reads NGPI and NGPO, and shows "No Address" for
-                                ' an empty address. Unlike the branch above, the console source
-                                ' lists are not loaded here.
+                                ' This branch shows "No Address" for an empty address. Unlike the
+                                ' branch above, the console source lists are not loaded here.
                                 virt_dev.devicestate = False
                                 virt_dev.config_mode = True
                                 virt_dev.devn = get_utils.get_lwrpval(ver, "DEVN")
-                                virt_dev.nsrc = get_utils.get_lwrpval(ver, "NSRC")
-                                virt_dev.ndst = get_utils.get_lwrpval(ver, "NDST")
-                                virt_dev.ngpi = get_utils.get_lwrpval(ver, "NGPI")
-                                virt_dev.ngpo = get_utils.get_lwrpval(ver, "NGPO")
                                 virt_dev.product = get_utils.get_lwrpquotes(ver, "PRODUCT")
                                 virt_dev.model = get_utils.get_lwrpquotes(ver, "MODEL")
                                 If ip = "" Then

@@ -150,6 +150,8 @@ Public Class MainWindowTests
                 Dim back = App.Ui(Function() App.Main.device_list.First(Function(d) d.dns = "mw64"))
                 Assert.Equal({"mw64", "mw65"}, Pages())
                 Assert.Equal("Saved64", Column(back, "sources", 1)(0))
+                ' the rows count themselves in, as after ADD DEVICE
+                Assert.Contains($"NSRC:{Column(back, "sources", 1).Length} NDST:{Column(back, "destinations", 1).Length} ", App.Ui(Function() CStr(back.ver)))
                 Assert.Equal(If(sockets, "127.0.0.64", "127.0.0.64 (Config Only)"), App.Ui(Function() App.Main.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text))
                 Assert.True(If(sockets, Ver(back).Contains("LWRP"), Port93Closed("127.0.0.64")))
             Next
