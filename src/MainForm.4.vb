@@ -180,11 +180,11 @@ Partial Public Class MainForm
         Next
 
 
-        ' Get number of GPIs and GPOs from VDM/VER XML node
-        Dim tempNumGPI As String = get_utils.get_lwrpval(xmlnode.SelectSingleNode("configuration/VDM/VER").InnerText, "NGPI")
+        ' Get number of GPIs and GPOs from the VER text: VDM/VER, or config in a saved device config
+        Dim tempNumGPI As String = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPI")
         ' NGPI and NGPO are read from the VER text. If either is missing or not a number, no rows
         ' are generated for it.
-        Dim tempNumGPO As String = get_utils.get_lwrpval(xmlnode.SelectSingleNode("configuration/VDM/VER").InnerText, "NGPO")
+        Dim tempNumGPO As String = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPO")
 
         ' GPO initialization (CFG messages may already have added GPO rows)
         If ver_device.tabcontrol.Controls("gpo") IsNot Nothing Then

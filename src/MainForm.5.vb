@@ -579,10 +579,11 @@ Partial Public Class MainForm
             Next
 
 
-            ' The GPI and GPO counts come from the VER text. A missing VER node throws here and
-            ' skips both the port rows and the template fallback.
-            Dim output_gpis = get_utils.get_lwrpval(xmlnode.SelectSingleNode("configuration/VDM/VER").InnerText, "NGPI")
-            Dim input_gpos = get_utils.get_lwrpval(xmlnode.SelectSingleNode("configuration/VDM/VER").InnerText, "NGPO")
+            ' The GPI and GPO counts come from the VER text (VDM/VER, or config in a saved device
+            ' config). A file with neither throws here and skips both the port rows and the
+            ' template fallback.
+            Dim output_gpis = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPI")
+            Dim input_gpos = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPO")
 
             ' Failures while building the port rows, such as a missing gpo or gpi tab, are shown
             ' but do not stop the template fallback below.

@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The main window: adding devices, the page menus, File / Edit / View / Help, the device tree and
-''' tab menus, the demo timer. Devices use 127.0.0.60-69.
+''' tab menus, the demo timer. Devices use 127.0.0.60-69 and 127.0.0.80-81.
 ''' </summary>
 Public Class MainWindowTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -181,6 +181,29 @@ Public Class MainWindowTests
             App.ClearDevices()
             IO.File.Delete(file)
         End Try
+    End Sub
+
+    <Fact>
+    Sub ADeviceConfigSavedInItsTypesConfigFolderAddsTheDeviceBack()
+        For Each type In {"Intercom", "Engine"}
+            Dim file = IO.Path.Combine(App.Main.config_location, type, "Config", "mw-saved.xml")
+            Try
+                IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
+                ' the program's build makes the Config folders beside it; its copy beside the tests has none
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
+                Dim dev = App.AddDevice("127.0.0.80", "mw80", type)
+                App.Ui(Sub() App.Grid(dev, "sources").Rows(0).Cells(1).Value = "Kept80")
+                RightClickNode(dev)
+                App.AnswerFile(App.Main.config_save, file, Click(App.Main.SaveDeviceConfigToolStripMenuItem))
+                App.AddDevice("127.0.0.81", "mw81", type, "mw-saved")
+                Using c As New App.LineClient("127.0.0.81", 93)
+                    Assert.Contains("PSNM:""Kept80""", c.Ask("SRC", "END"))
+                End Using
+            Finally
+                App.ClearDevices()
+                IO.File.Delete(file)
+            End Try
+        Next
     End Sub
 
     <Fact>
