@@ -38,7 +38,7 @@ Partial Public Class TCP_Client
         ver_device = device
         'Adds the new client connection to a collection of all connected clients
         SyncLock AllClient93
-            AllClients93.Add(_clientIP, Me)
+            AllClients93(_clientIP) = Me ' one address and port may be a client of several devices
             AllClient93.Add(Me)
         End SyncLock
         whologgedin = False
@@ -73,7 +73,7 @@ Partial Public Class TCP_Client
                     For index As Integer = 0 To kount
                         Dim thissource As TCP_Client = AllClient93.Item(index)
 
-                        If thissource._clientIP = _clientIP Then
+                        If thissource Is Me Then
                             AllClient93.RemoveAt(index)
                             Exit For
                         End If

@@ -184,11 +184,12 @@ Public Class App
         Private ReadOnly stream As NetworkStream
         Private ReadOnly buffer As New Text.StringBuilder
 
-        Public Sub New(ip As String, port As Integer, Optional fromIp As String = Nothing)
-            If fromIp Is Nothing Then
-                Client = New TcpClient()
-            Else
-                Client = New TcpClient(New Net.IPEndPoint(Net.IPAddress.Parse(fromIp), 0))
+        Public Sub New(ip As String, port As Integer, Optional fromIp As String = Nothing, Optional fromPort As Integer = 0)
+            Client = New TcpClient()
+            If fromIp IsNot Nothing Then
+                ' clients of different devices may share a source port
+                Client.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
+                Client.Client.Bind(New Net.IPEndPoint(Net.IPAddress.Parse(fromIp), fromPort))
             End If
             Dim sw = Stopwatch.StartNew()
             Do

@@ -181,6 +181,10 @@ Public Class TcpTests
     Sub Port93ClientsOfSeveralDevicesAtOnceLeaveTheClientListWhole()
         Try
             Dim devs = {"Xnode_Analog", "Engine", "Intercom", "PDM", "Xnode_Analog"}.Select(Function(t, i) LiveDevice("127.0.0.7" & i, t)).ToArray
+            ' one address and port may be the client of two devices
+            Using a As New App.LineClient(devs(0).ip, 93, "127.0.0.1", 40093), b As New App.LineClient(devs(1).ip, 93, "127.0.0.1", 40093)
+                Assert.All({a, b}, Sub(c) Assert.Contains("LWRP", c.Ask("VER", "LWRP")))
+            End Using
             Dim work = devs.Select(Function(d) Threading.Tasks.Task.Factory.StartNew(
                 Sub()
                     For n = 1 To 15
