@@ -181,10 +181,11 @@ Partial Public Class MainForm
 
 
         ' Get number of GPIs and GPOs from the VER text: VDM/VER, or config in a saved device config
-        Dim tempNumGPI As String = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPI")
+        Dim ver As String = VerNode(xmlnode).InnerText
+        Dim tempNumGPI As String = get_utils.get_lwrpval(ver, "NGPI")
         ' NGPI and NGPO are read from the VER text. If either is missing or not a number, no rows
         ' are generated for it.
-        Dim tempNumGPO As String = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPO")
+        Dim tempNumGPO As String = get_utils.get_lwrpval(ver, "NGPO")
 
         ' GPO initialization (CFG messages may already have added GPO rows)
         If ver_device.tabcontrol.Controls("gpo") IsNot Nothing Then

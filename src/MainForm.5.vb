@@ -582,8 +582,9 @@ Partial Public Class MainForm
             ' The GPI and GPO counts come from the VER text (VDM/VER, or config in a saved device
             ' config). A file with neither throws here and skips both the port rows and the
             ' template fallback.
-            Dim output_gpis = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPI")
-            Dim input_gpos = get_utils.get_lwrpval(If(xmlnode.SelectSingleNode("configuration/VDM/VER"), xmlnode.SelectSingleNode("device_config/config")).InnerText, "NGPO")
+            Dim ver As String = VerNode(xmlnode).InnerText
+            Dim output_gpis = get_utils.get_lwrpval(ver, "NGPI")
+            Dim input_gpos = get_utils.get_lwrpval(ver, "NGPO")
 
             ' Failures while building the port rows, such as a missing gpo or gpi tab, are shown
             ' but do not stop the template fallback below.

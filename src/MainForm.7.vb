@@ -60,7 +60,7 @@ Partial Public Class MainForm
         ' Names come from the template's VER line. The counts are not copied: every row the
         ' template adds to the Sources, Destinations, GPI and GPO grids counts itself in (RowsAdded),
         ' so copying them as well would report each row twice.
-        Dim ver As XmlNode = If(xml.SelectSingleNode("configuration/VDM/VER"), xml.SelectSingleNode("device_config/config"))
+        Dim ver As XmlNode = VerNode(xml)
         If ver IsNot Nothing Then
             dev.devn = get_utils.get_lwrpval(ver.InnerText, "DEVN")
             dev.product = get_utils.get_lwrpquotes(ver.InnerText, "PRODUCT")
@@ -84,6 +84,14 @@ Partial Public Class MainForm
             clear_device(dev.guid)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The VER line of a device file: configuration/VDM/VER in a template or iProbe file, config in a
+    ''' saved device config (device_config); Nothing when the file has neither.
+    ''' </summary>
+    Private Shared Function VerNode(xml As XmlNode) As XmlNode
+        Return If(xml.SelectSingleNode("configuration/VDM/VER"), xml.SelectSingleNode("device_config/config"))
+    End Function
 
     Private Sub axiadevice_SelectedIndexChanged(sender As Object, e As EventArgs) Handles axiadevice.SelectedIndexChanged
         device_temp.Items.Clear()
