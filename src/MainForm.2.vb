@@ -215,7 +215,7 @@ Partial Public Class MainForm
         If e.Button = MouseButtons.Right Then
             ' The menu opens only for a right click on the selected tab's header, and it carries
             ' that page's Tag to the Hide item.
-            If parent_tabcontrol.GetTabRect(parent_tabcontrol.SelectedIndex).Contains(New Point(e.X, e.Y)) Then
+            If parent_tabcontrol.SelectedIndex >= 0 AndAlso parent_tabcontrol.GetTabRect(parent_tabcontrol.SelectedIndex).Contains(New Point(e.X, e.Y)) Then
                 showhide.Show(parent_tabcontrol, e.X, e.Y)
                 showhide.Tag = parent_tabcontrol.TabPages(parent_tabcontrol.SelectedIndex).Tag
                 HideToolStripMenuItem1.Tag = parent_tabcontrol.TabPages(parent_tabcontrol.SelectedIndex).Tag
