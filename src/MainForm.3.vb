@@ -289,7 +289,7 @@ Partial Public Class MainForm
 
                 If (ver_device.config.tzd = True) Then
 
-                    src_out.iport_mode = True
+                    If src_out IsNot Nothing Then src_out.iport_mode = True
                     tabpage_tzd.Text = "TZD"
                     tabpage_tzd.Name = "tzd"
                     tabpage_tzd.Tag = ver_device.guid
