@@ -642,7 +642,7 @@ Partial Public Class MainForm
                             hv = hv.Replace("</config>", "")
                             ver_device.ver = hv
                             ver_device.devn = get_utils.get_lwrpquotes(hv, "DEVN")
-                            ver_device.devn.Replace(ControlChars.Quote, "")
+                            ver_device.devn = ver_device.devn.Replace(ControlChars.Quote, "")
                             ver_device.nsrc = get_utils.get_lwrpval(hv, "NSRC")
                             ' A slash-separated count keeps the part after the slash. For example
                             ' 8/16 gives 16.
