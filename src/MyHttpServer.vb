@@ -30,7 +30,7 @@ Public Class MyHttpServer
 
 
             If System.IO.File.Exists(path) Then
-                filestream = System.IO.File.Open(My.Application.Info.DirectoryPath & "\Devices\" & ver_device.devicetype & "\Icon\" & ver_device.devicetype & ".png", System.IO.FileMode.Open)
+                filestream = System.IO.File.Open(My.Application.Info.DirectoryPath & "\Devices\" & ver_device.devicetype & "\Icon\" & ver_device.devicetype & ".png", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             Else
 
                 Dim icon As System.IO.MemoryStream = New System.IO.MemoryStream
@@ -44,9 +44,12 @@ Public Class MyHttpServer
 
             p.writeSuccess("image/png", "")
             p.outputStream.Flush()
-            filestream.CopyTo(p.outputStream.BaseStream)
-            p.outputStream.BaseStream.Flush()
-            filestream.Close()
+            Try
+                filestream.CopyTo(p.outputStream.BaseStream)
+                p.outputStream.BaseStream.Flush()
+            Finally
+                filestream.Close()
+            End Try
 
 
         ElseIf (p.http_url.Equals("/cgi-bin/cgi_sys")) Then
@@ -471,6 +474,7 @@ $('#myTable tbody').on( 'click', 'tr', function () {
 
         End While
         p.outputStream.Flush()
+        r.Close()
 
     End Sub
 

@@ -51,7 +51,7 @@ Public Class device_info_tab
             End If
         Next
         If System.IO.File.Exists(icon_location) Then
-            Dim ico_filestream As New System.IO.FileStream(icon_location, System.IO.FileMode.Open)
+            Dim ico_filestream As New System.IO.FileStream(icon_location, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim img As Image = Image.FromStream(ico_filestream)
             PictureBox1.Image = img
             ico_filestream.Close()
