@@ -38,8 +38,8 @@ Partial Public Class TCP_Client
                                                                                             " SHAB:0" &
                                                                                             " NCHN:" & get_channelcount_value(row.Cells(4).Value) &
                                                                                             " RTPP:" & get_streamtype_value(row.Cells(5).Value) &
-                                                                                            " INGN:" & row.Cells(6).Value & " FASM:1" & " RPTB:0" &
-                                                                                            " IO: " & Chr(34) & "lwcp: //DEC#" & row.Cells(0).Value & ".LW_OUT" & Chr(34) & vbCrLf)
+                                                                                            " INGN:" & row.Cells(6).Value & " FASM:1" & " RTPB:0" &
+                                                                                            " IO:" & Chr(34) & "lwcp://DEC#" & row.Cells(0).Value & ".LW_OUT" & Chr(34) & vbCrLf)
                 Else
                     SendMessage("SRC " & row.Cells(0).Value & " PSNM:" & Chr(34) & row.Cells(1).Value & Chr(34) & " RTPE:" & get_enabled_value(row.Cells(2).Value) &
                                                                                             " RTPA:" & Chr(34) & livewire_to_multicast(row.Cells(3).Value, "From Source") & Chr(34) &
