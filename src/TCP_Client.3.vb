@@ -225,10 +225,10 @@ Partial Public Class TCP_Client
                     For Each dgwr_tzd As DataGridViewRow In dgw_tzd.Rows
                         If dgwr_tzd.Cells(0).Value = gpio_num Then
                             SendMessage("CFG GPIO#" & dgwr_tzd.Cells(0).Value & " ENAB:" & get_utils.get_enabled_value(dgwr_tzd.Cells(1).Value) & vbCr & vbLf)
-                            SendMessage("END" & vbCr & vbLf)
                             Exit For
                         End If
                     Next
+                    SendMessage("END" & vbCr & vbLf)
                 End If
             End If
         End With
