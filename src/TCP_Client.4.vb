@@ -150,7 +150,7 @@ Partial Public Class TCP_Client
                            " PSU:" + get_utils.get_fpstat_value(fp.psu_box.SelectedItem.ToString) +
                            " POE:" + get_utils.get_fpstat_value(fp.poe_box.SelectedItem.ToString) +
                            " NET0:" + get_utils.get_fpstat_value(fp.net0_box.SelectedItem.ToString) +
-                           " NET1:" + get_utils.get_fpstat_value(fp.net0_box.SelectedItem.ToString) +
+                           " NET1:" + get_utils.get_fpstat_value(fp.net1_box.SelectedItem.ToString) +
                            " LWNET:1" + Chr(13) + Chr(10))
         End With
     End Sub

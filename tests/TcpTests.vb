@@ -55,6 +55,8 @@ Public Class TcpTests
                 Assert.Contains("GPO 1 hhhhh", c.Ask("GPO", "END"))
                 Assert.Contains("BEGIN", c.Ask("MTR", "END"))
                 Assert.Contains("BEGIN", c.Ask("STAT", "END"))
+                App.Ui(Sub() Info(dev).net1_box.SelectedItem = "Inactive")
+                Assert.Contains("NET0:1 NET1:0 ", c.Ask("FPSTAT", "LWNET"))
                 Assert.Contains("IP ADDR:""127.0.0.10""", c.Ask("IP", "hostname"))
                 c.Send("LOGIN")
                 Assert.Contains("ERROR 1000 bad command", c.Ask("FROB 1", "command"))
