@@ -35,7 +35,7 @@ Partial Public Class TCP_Client
             Try
                 dgv = TryCast(tab_control.Controls("sources").Controls(0).Controls(0), DataGridView)
                 For Each dgvr As DataGridViewRow In dgv.Rows
-                    broadcastmessage("SRC " & dgvr.Cells(0).Value & " PSNM:" & Chr(34) & dgvr.Cells(1).Value & Chr(34) & " RTPE:" & get_enabled_value(dgvr.Cells(2).Value) & " RTPA:" & Chr(34) & livewire_to_multicast(dgvr.Cells(3).Value, If(dgvr.Cells(7).Value Is Nothing AndAlso Not dgvr.Cells(7).Value <> False, "From Source", "To Source")) & Chr(34) & " NCHN:" & get_channelcount_value(dgvr.Cells(4).Value) & " RTPP:" & get_streamtype_value(dgvr.Cells(5).Value) & " INGN:" & dgvr.Cells(6).Value & vbCrLf, ver_device.guid, subscriptiontype.src)
+                    broadcastmessage("SRC " & dgvr.Cells(0).Value & " PSNM:" & Chr(34) & dgvr.Cells(1).Value & Chr(34) & " RTPE:" & get_enabled_value(dgvr.Cells(2).Value) & " RTPA:" & Chr(34) & livewire_to_multicast(dgvr.Cells(3).Value, If(dgvr.Cells(7).Value Is Nothing OrElse Not dgvr.Cells(7).Value <> False, "From Source", "To Source")) & Chr(34) & " NCHN:" & get_channelcount_value(dgvr.Cells(4).Value) & " RTPP:" & get_streamtype_value(dgvr.Cells(5).Value) & " INGN:" & dgvr.Cells(6).Value & vbCrLf, ver_device.guid, subscriptiontype.src)
                 Next
             Catch ex As Exception
 
@@ -94,7 +94,7 @@ Partial Public Class TCP_Client
                 If ver_device.config.decoder = True Then
                     dgv = TryCast(tab_control.Controls("decoder").Controls(0).Controls(0), DataGridView)
                     For Each dgvr As DataGridViewRow In dgv.Rows
-                        Dim dstpri As String = dgvr.Cells(2).Value
+                        Dim dstpri As String = dgvr.Cells(2).Value & ""
                         dstpri = dstpri.Replace("mcast://", "").Replace("udp://", "").Replace("tcp://", "")
                         broadcastmessage("DST DEC#" & dgvr.Cells(0).Value & " NAME:" & Chr(34) & dgvr.Cells(1).Value & Chr(34) & " ADDR:" & Chr(34) & dstpri & Chr(34) & vbCrLf, ver_device.guid, subscriptiontype.dst)
                     Next
@@ -255,10 +255,16 @@ Partial Public Class TCP_Client
                             If vmode_row.Cells(0).Value = src_num Then
                                 If .whologgedin Or ._clientIP.ToString().Contains("127.0.0.1") Then
                                     changed = True
-                                    InvokeDatagrid(vmode_dgv, vmode_row.Index, 8, src_name)
-                                    InvokeDatagrid(vmode_dgv, vmode_row.Index, 9, src_livewire)
+                                    If src_name <> "" Then
+                                        InvokeDatagrid(vmode_dgv, vmode_row.Index, 8, src_name)
+                                    End If
+                                    If src_livewire <> "" Then
+                                        InvokeDatagrid(vmode_dgv, vmode_row.Index, 9, src_livewire)
+                                    End If
                                     changed = True
-                                    InvokeDatagrid(vmode_dgv, vmode_row.Index, 10, src_streamtype)
+                                    If src_streamtype <> "" Then
+                                        InvokeDatagrid(vmode_dgv, vmode_row.Index, 10, src_streamtype)
+                                    End If
                                     changed = True
                                 End If
                             End If

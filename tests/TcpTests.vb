@@ -77,7 +77,8 @@ Public Class TcpTests
             Using c As New App.LineClient("127.0.0.11", 93), other As New App.LineClient("127.0.0.11", 93)
                 App.WaitFor(Function() dev.connections.Count = 2)
                 c.Send("SRC 1 PSNM:""Mic 7""")
-                Assert.Contains("SRC 1 PSNM:""Mic 7""", other.ReadUntil("Mic 7"))
+                ' every source is sent on; one whose Backfeed is unchecked with its From Source address
+                Assert.Contains("SRC 1 PSNM:""Mic 7"" RTPE:1 RTPA:""239.192.0.101""", other.ReadUntil("SRC 2"))
                 App.WaitFor(Function() Cell(dev, "sources", 0, 1) = "Mic 7")
                 c.Send("DST 2 NAME:""Studio"" ADDR:""239.192.0.105""")
                 App.WaitFor(Function() Cell(dev, "destinations", 1, 1) = "Studio")
