@@ -35,7 +35,7 @@ Partial Public Class TCP_Client
                 Dim byteArr As Byte() = System.Text.Encoding.Unicode.GetBytes(arrx(1))
 
                 srctype = CStr(byteArr(0))
-                sndnumber = CStr(byteArr(1))
+                sndnumber = If(arrx(1).Length > 1, CStr(arrx(1)(1)), "0")
             Else
             End If
 
@@ -381,9 +381,9 @@ Partial Public Class TCP_Client
         If words.Length = 1 Then
             ' query, return all mix devices
             If ver_device.mixers.Count > 0 Then
-                For n As Integer = 0 To ver_device.mixers.Count - 1
-                    returnMsg.Append($"MIX {n + 1} ")
-                    For Each tup As Tuple(Of Integer, Integer) In ver_device.mixers(n + 1)
+                For Each key As Integer In ver_device.mixers.Keys.OrderBy(Function(k) k)
+                    returnMsg.Append($"MIX {key} ")
+                    For Each tup As Tuple(Of Integer, Integer) In ver_device.mixers(key)
                         returnMsg.Append($"{tup.Item1}:{tup.Item2} ")
                     Next
                     returnMsg.AppendLine()
@@ -638,25 +638,25 @@ Partial Public Class TCP_Client
                             If backgroundLocker = "x" Then
                                 backgroundLocked(i - 1) = "x"
                             End If
-                            If backgroundLocker = "L" Then
-                                If backgroundLocker = "L" And row.Cells(i + i - 1).Value <> "l" Then
+                            If String.Equals(backgroundLocker, "L") Then
+                                If String.Equals(backgroundLocker, "L") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "l") Then
                                     backgroundLocked(i - 1) = backgroundLocker
                                 Else
                                     backgroundLocked(i - 1) = "l"
                                 End If
 
-                            ElseIf backgroundLocker = "H" Then
+                            ElseIf String.Equals(backgroundLocker, "H") Then
 
-                                If backgroundLocker = "H" And row.Cells(i + i - 1).Value <> "h" Then
+                                If String.Equals(backgroundLocker, "H") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "h") Then
                                     backgroundLocked(i - 1) = backgroundLocker
                                 Else
                                     backgroundLocked(i - 1) = "h"
                                 End If
-                            ElseIf backgroundLocker <> row.Cells(i + i - 1).Value Then
-                                If backgroundLocker = "l" Then
+                            ElseIf Not String.Equals(backgroundLocker, CStr(row.Cells(i + i - 1).Value)) Then
+                                If String.Equals(backgroundLocker, "l") Then
                                     backgroundLocked(i - 1) = "L"
                                 End If
-                                If backgroundLocker = "h" Then
+                                If String.Equals(backgroundLocker, "h") Then
                                     backgroundLocked(i - 1) = "H"
                                 End If
                             Else

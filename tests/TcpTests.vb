@@ -84,8 +84,8 @@ Public Class TcpTests
                 App.WaitFor(Function() Cell(dev, "destinations", 1, 1) = "Studio")
                 Assert.Contains("DST 2 NAME:""Studio""", c.Ask("DST", "END"))
                 c.Send("GPO 1 lhxxl")
-                Assert.Contains("GPO 1 lhhhl", other.ReadUntil("GPO 1"))
-                Assert.Equal("l", Cell(dev, "gpo", 0, 1))
+                Assert.Contains("GPO 1 LhhhL", other.ReadUntil("GPO 1"))
+                Assert.Equal("L", Cell(dev, "gpo", 0, 1))
                 c.Send("GPI 1 hlhlh")
                 App.WaitFor(Function() Cell(dev, "gpi", 0, 3).ToLower = "l")
                 Assert.Contains("GPI 1 hlhlh", c.Ask("GPI 1", "GPI 1"))
@@ -106,7 +106,7 @@ Public Class TcpTests
                 a.Ask("ADD GPO", "END")
                 a.Send("LOGIN")
                 a.Send("GPO 1 lxxxx")
-                Assert.Contains("GPO 1 lhhhh", a.ReadUntil("GPO 1"))
+                Assert.Contains("GPO 1 Lhhhh", a.ReadUntil("GPO 1"))
                 ' b neither subscribed: its next reply comes without the GPO line before it
                 Assert.DoesNotContain("GPO 1", b.Ask("VER", "LWRP"))
             End Using
