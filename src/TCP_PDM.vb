@@ -18,6 +18,7 @@ Public Class gpio_timer
         Me.datagrid = datagrid
         Me.duration = duration
         Me.ver_device = ver_device
+        timer.SynchronizingObject = datagrid
         AddHandler timer.Elapsed, AddressOf gpio_reset
         ' Duration must be numeric text above zero, else this throws.
         timer.Interval = CInt(duration)
