@@ -40,7 +40,7 @@ Public Class TabDragger
     End Sub
 
     Private Sub tabControl_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        If _dragBehavior = TabDragBehavior.None Then
+        If DragBehavior = TabDragBehavior.None Then
             Exit Sub
         End If
 
