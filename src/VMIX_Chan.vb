@@ -38,7 +38,7 @@ Public Class VMIX_Chan
                 Case "PSID"
                     sourceaddress = Mid(par, 21)
                 Case "PSNM"
-                    name = Mid(par, 22)
+                    name = Mid(par, 21)
                 Case "enable"
                     enable = Mid(par, 21)
                 Case "FAST"
