@@ -30,7 +30,6 @@ Public Class VMODE_Chan67
         End If
 
         Me.Audio_Mode = node.SelectSingleNode("Audio_Mode").InnerText
-        Me.Stream_Type = node.SelectSingleNode("Stream_Type").InnerText
         Me.Input_Selector = node.SelectSingleNode("Input_Selector").InnerText
         ' Outside channels 1–16 the lookup returns an empty string. That string cannot convert to
         ' the Integer RealDST, so construction throws.
@@ -133,7 +132,6 @@ Public Class VMODE_Chan
             End If
 
             Me.Audio_Mode = node.SelectSingleNode("Audio_Mode").InnerText
-            Me.Stream_Type = node.SelectSingleNode("Stream_Type").InnerText
             Me.Input_Selector = node.SelectSingleNode("Input_Selector").InnerText
 
             If ver_device.config.vmix = Device.vmix_type.iport Then
