@@ -25,7 +25,7 @@ Public Class VmixState
             If Not isChecked = value Then
                 isChecked = value
                 If IsHandleCreated Then
-                    SendMessage(BM_SETCHECK, If(value, 1, 0), 0)
+                    SendMessage(Handle.ToInt32(), BM_SETCHECK, If(value, 1, 0))
                 End If
                 Invalidate()
                 Update()
@@ -55,7 +55,7 @@ Public Class VmixState
         If IsHandleCreated Then
             ' Reapplies the stored state to a new handle, since the setter only sends it while a
             ' handle exists.
-            SendMessage(BM_SETCHECK, If(isChecked, 1, 0), 0)
+            SendMessage(Handle.ToInt32(), BM_SETCHECK, If(isChecked, 1, 0))
         End If
     End Sub
 
@@ -77,8 +77,8 @@ Public Class VmixState
                         If sibling IsNot Me AndAlso TypeOf sibling Is RadioButton Then
                             Dim siblingButton As RadioButton = CType(sibling, RadioButton)
                             ' Siblings with AutoCheck off keep their state.
-                            If siblingButton.AutoCheck AndAlso siblingButton.Checked Then
-                                Dim propertyDescriptor As System.ComponentModel.PropertyDescriptor = ComponentModel.TypeDescriptor.GetProperties(Me)("Checked")
+                            If siblingButton.AutoCheck AndAlso If(TypeOf siblingButton Is VmixState, DirectCast(siblingButton, VmixState).Checked, siblingButton.Checked) Then
+                                Dim propertyDescriptor As System.ComponentModel.PropertyDescriptor = ComponentModel.TypeDescriptor.GetProperties(siblingButton)("Checked")
                                 siblingButton.Checked = False
                                 propertyDescriptor.SetValue(siblingButton, False)
                             End If
