@@ -22,13 +22,13 @@ Public Class async_4010
     Public Sub connect()
         Try
             If Not m_sock Is Nothing Then
-                ' Close the socket if it is still open
+                ' Shut down the socket if it is still open, then close it
                 If m_sock.Connected() Then
 
                     m_sock.Shutdown(SocketShutdown.Both)
                     Thread.Sleep(10)
-                    m_sock.Close()
                 End If
+                m_sock.Close()
             End If
             ' Create the socket object
             m_sock = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
@@ -102,11 +102,14 @@ Public Class async_4010
             Else
                 ' If no data was recieved then the connection is probably dead
                 Console.WriteLine("Client {0}, disconnected", sock.RemoteEndPoint)
+                Connected = False
                 sock.Shutdown(SocketShutdown.Both)
                 sock.Close()
             End If
 
         Catch ex As Exception
+            Connected = False
+            sock.Close()
             MessageBox.Show(ex.Message, "Unusual error druing Recieve!")
         End Try
     End Sub
@@ -125,7 +128,10 @@ Public Class async_4010
         Dim msglines() As String = msg.Split(Chr(13) & Chr(13))
         ' Option Compare Text makes this header match case-insensitive.
         If msglines(0) = "INDI AppControl ShowProfList=%BeginEncap%" Then
-            Dim parsed As XElement = parseConsole(msglines, getEndofArray(msglines))
+            Dim endIndex As Integer = getEndofArray(msglines)
+            If endIndex >= 0 Then
+                Dim parsed As XElement = parseConsole(msglines, endIndex)
+            End If
         End If
     End Sub
 
