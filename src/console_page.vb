@@ -41,6 +41,7 @@ Public Class console_page
                 ' removes Fader_strip20 and Fader_strip19.
                 Dim removedStrip As fader_strip = Me.Controls("Fader_strip" + (count - deletecount).ToString)
                 Me.Controls.Remove(removedStrip)
+                removedStrip?.Dispose()
             Next
         ElseIf totalcount > count Then
             ' The upper bound reduces to totalcount - 1, so only numbers count+1 through
