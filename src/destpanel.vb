@@ -35,8 +35,11 @@ Public Class destpanel
                     sender.Rows(e.RowIndex).Cells(2).Value = sel.source_num
                     If sel.backfeed Then
                         sender.Rows(e.RowIndex).Cells(3).Value = "To Source"
+                    Else
+                        sender.Rows(e.RowIndex).Cells(3).Value = "From Source"
                     End If
                 End If
+                sel.Dispose()
             Else
 
 
@@ -53,6 +56,7 @@ Public Class destpanel
                                 sender.Rows(e.RowIndex).Cells(3).Value = "From Source"
                             End If
                         End If
+                        sel.Dispose()
                         Exit For
                     End If
                 Next
@@ -116,6 +120,7 @@ Public Class destpanel
                         End Select
 
                     End If
+                    increment_val.Dispose()
                 End If
             End If
 
