@@ -87,6 +87,7 @@ Public Class device_info
                                 End If
 
                             End If
+                            ipcat.Dispose()
                         End If
                     Next
                 Else
@@ -102,16 +103,17 @@ Public Class device_info
 
                         If ipcat.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-                            Dim trans As String = ipcat.MyData
+                            Dim trans As String = If(ipcat.MyData, "").Trim
                             If trans <> "" Then
 
                                 sender.Rows(1).Cells(1).Value = trans.Trim
-                                devn.dns = ipcat.MyData
+                                devn.dns = trans
                                 MainForm.f.update_dns(devn.guid, devn.dns)
                             Else
                                 MsgBox("DNS Cannot be Blank")
                             End If
                         End If
+                        ipcat.Dispose()
 
                     End If
                 Next

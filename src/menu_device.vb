@@ -14,13 +14,13 @@ Public Class menu_device
                 Dim a = New address_changer("Assign DNS Name", "DNS Change", 0)
                 If a.ShowDialog() = DialogResult.OK Then
 
-                    ' A blank name is refused and the stored name is kept. Any other text updates
-                    ' the device list entry first and is then passed to update_dns.
-                    Select Case (a.MyData)
+                    ' A blank name is refused and the stored name is kept. Any other text, trimmed,
+                    ' updates the device list entry first and is then passed to update_dns.
+                    Select Case If(a.MyData, "").Trim
                         Case ""
                             MsgBox("DNS Cannot be Blank")
                         Case Else
-                            p.dns = a.MyData
+                            p.dns = a.MyData.Trim
                             MainForm.f.update_dns(p.guid, p.dns)
                     End Select
 
