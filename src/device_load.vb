@@ -24,6 +24,8 @@ Public Class device_load
         Dim c_guid As String = ""
         Dim c_show As Boolean = True
         For Each node In xmlnode
+            c_guid = ""
+            c_show = True
             If node.SelectSingleNode("guid") IsNot Nothing Then c_guid = node.SelectSingleNode("guid").InnerText
             If node.SelectSingleNode("show") IsNot Nothing Then c_show = CBool(node.SelectSingleNode("show").InnerText)
             ' Each Device must have ver, dns and ip children; if one is missing, this throws.
