@@ -1,6 +1,7 @@
 Public Class device_report
 
     Public mode As Integer
+    Private file_icons As New List(Of Bitmap)
 
     Sub New(ByVal title As String, ByVal report As Integer)
 
@@ -30,7 +31,10 @@ Public Class device_report
             Dim bm As Bitmap
 
             If System.IO.File.Exists(icon_path) = True Then
-                bm = New Bitmap(My.Application.Info.DirectoryPath + "\Devices\" + dev.devicetype + "\Icon\" + dev.devicetype + ".png")
+                Using src As New Bitmap(My.Application.Info.DirectoryPath + "\Devices\" + dev.devicetype + "\Icon\" + dev.devicetype + ".png")
+                    bm = New Bitmap(src)
+                End Using
+                file_icons.Add(bm)
             Else
                 bm = get_utils.GetBitmap(My.Resources._64)
             End If
@@ -53,8 +57,18 @@ Public Class device_report
     Private Sub ToolStripDropDownButton1_Click(sender As Object, e As EventArgs) Handles ToolStripDropDownButton1.Click
 
         DataGridView1.Rows.Clear()
+        dispose_icons()
         generate_report()
 
+    End Sub
+    Private Sub dispose_icons()
+        For Each b As Bitmap In file_icons
+            b.Dispose()
+        Next
+        file_icons.Clear()
+    End Sub
+    Private Sub device_report_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        dispose_icons()
     End Sub
 
 End Class
