@@ -22,6 +22,7 @@ Public Class get_device_config
 
     Dim finish_flag As Boolean = False
     Dim parse_data_ok As Boolean = False
+    Dim partial_line As String = "" ' Unterminated tail of the previous read
 
     Public ip As String = ""
     Public guid As String
@@ -53,7 +54,13 @@ Public Class get_device_config
         Dim con_test As System.Net.Sockets.TcpClient = New System.Net.Sockets.TcpClient
         ' A throwaway client probes port 93 with a 2000 ms limit, so an unreachable host is
         ' reported after at most two seconds.
-        If con_test.ConnectAsync(device.Text, 93).Wait(2000) = True Then
+        Dim reachable As Boolean = False
+        Try
+            reachable = con_test.ConnectAsync(device.Text, 93).Wait(2000)
+        Catch ex As Exception
+            reachable = False
+        End Try
+        If reachable = True Then
 
             con_test.Close()
             If clientSocket.Connected = True Then
@@ -63,6 +70,7 @@ Public Class get_device_config
             ' disconnect sets global_thread to True. It must be reset here before the new thread
             ' starts, or getMessage would leave its loop at once.
             global_thread = False
+            partial_line = ""
             Dim node = MainForm.f.TreeView1.SelectedNode
 
             Me.ListBox1.Items.Clear()
@@ -227,14 +235,16 @@ Public Class get_device_config
                 Dim buffSize As Integer
 
                 ' VB array bounds are inclusive, so this buffer holds 1,500,025 bytes and is
-                ' allocated again on every pass. The count returned by Read is not used and the
-                ' whole buffer is decoded, so the string ends in NUL characters after the last
+                ' allocated again on every pass. A count of zero from Read ends the loop; otherwise
+                ' the whole buffer is decoded, so the string ends in NUL characters after the last
                 ' line feed that arrived.
                 Dim inStreamTx(1500024) As Byte ' Byte array for received bytes
                 buffSize = clientSocket.ReceiveBufferSize
 
                 ' Read Data From The Stream And Store It In The Array
-                serverStream.Read(inStreamTx, 0, inStreamTx.Length) 'Read and store data
+                If serverStream.Read(inStreamTx, 0, inStreamTx.Length) = 0 Then 'Read and store data
+                    Exit While ' The device closed the connection
+                End If
 
                 Dim returndata As String = System.Text.Encoding.ASCII.GetString(inStreamTx)
                 ' readData is shared with msg. Invoke waits until msg has finished on the UI
@@ -264,14 +274,16 @@ Public Class get_device_config
                 Dim instring As String
                 Dim outerArray() As String
 
-                outerArray = Split(readData, vbLf)
+                outerArray = Split(partial_line + readData, vbLf)
+                ' The unterminated tail is kept and put in front of the next read.
+                partial_line = outerArray(outerArray.Count - 1).Replace(Chr(0), "")
 
                 ' This runs on the UI thread, so the form does not respond during this one-second
                 ' pause on every received chunk.
                 System.Threading.Thread.Sleep(1000)
 
                 ' Stopping at Count - 2 skips the piece after the last line feed, which holds the
-                ' NUL padding and any line not yet terminated. Example: "VER ...\nSRC 1 ...\n"
+                ' NUL padding and any line not yet terminated, kept above. Example: "VER ...\nSRC 1 ...\n"
                 ' plus padding splits into three pieces, and only the first two are handled.
                 For j As Integer = 0 To outerArray.Count - 2
 
@@ -433,7 +445,7 @@ Public Class get_device_config
     End Sub
 
     Private Sub get_device_config_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Me.Dispose()
+        close_disconnect()
     End Sub
 
 #Region "Processes live Wire Messages"
