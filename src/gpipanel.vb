@@ -134,7 +134,7 @@ Public Class gpipanel
             If sel_rowindex <> -1 And sel_colindex <> -1 Then
 
                 ' Both "h" and "H" become "L", and any other value becomes "H".
-                If DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value.ToString.ToLower = "h" Then
+                If Convert.ToString(DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value).ToLower = "h" Then
 
                     DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value = "L"
                     Call TCP_Client.SendGPICellBroadcast(sel_rowindex, ver_device)

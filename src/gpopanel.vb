@@ -133,7 +133,7 @@ Public Class gpopanel
             If Not sel_rowindex = -1 And Not sel_colindex = -1 Then
                 ' Any value other than "h" or "H" becomes "H". The new value is written in upper
                 ' case.
-                If DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value.ToString.ToLower = "h" Then
+                If Convert.ToString(DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value).ToLower = "h" Then
                     DataGridView1.Rows(sel_rowindex).Cells(sel_colindex).Value = "L"
                     TCP_Client.SendGPOCellBroadcast(sel_rowindex, ver_device)
                 Else
