@@ -71,6 +71,7 @@ Public Class iport_tzd
                 Dim tmp = form.MyData()
                 DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tmp
             End If
+            form.Dispose()
         End If
 
         If e.ColumnIndex = 2 Then
@@ -79,6 +80,7 @@ Public Class iport_tzd
                 Dim tmp = form.MyData()
                 DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tmp
             End If
+            form.Dispose()
         End If
     End Sub
 
