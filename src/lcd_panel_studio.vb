@@ -73,7 +73,7 @@ Public Class lcd_panel_studio
 
     End Sub
     Private Sub mouse_down_event(sender As Button, e As MouseEventArgs)
-        TryCast(sender, PanelButton).KeyState = False
+        TryCast(sender, PanelButton).KeyState = True
         TCP_Client4010.broadcastmessage("EVENT " & GetButtonText() & ".BUT#" & GetButtonNumber(sender) & " KEY=DOWN" & vbCrLf, guid)
     End Sub
 
@@ -84,7 +84,8 @@ Public Class lcd_panel_studio
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         For i = 0 To 12
             If but_state(i) = "FLASH" Then
-                Dim but As Button = Me.Controls.Item("BUT" & Convert.ToDouble(i + buttonstartindex.Value) + 1.ToString())
+                Dim but As Button = Me.Controls.Item("BUT" & Convert.ToDouble(i - buttonstartindex.Value + 1).ToString())
+                If but Is Nothing Then Continue For
                 If but.BackColor = but_on_color(i) Then
                     but.BackColor = but_off_color(i)
                 Else
