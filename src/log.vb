@@ -183,7 +183,7 @@ Public Class log
     Private Sub ExportToFileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportToFileToolStripMenuItem.Click
         Dim ver_device As Device = Me.ver_device
         ' build the default file name
-        Dim trimstr = Trim(System.DateTime.Now & "_" & ver_device.dns & "_" & ver_device.ip).Replace(": ", "")
+        Dim trimstr = Trim(System.DateTime.Now & "_" & ver_device.dns & "_" & ver_device.ip).Replace(": ", "").Replace(":", "")
         ' remove slashes
         save_log.FileName = trimstr.Replace("/", "")
         If save_log.ShowDialog = System.Windows.Forms.DialogResult.OK Then
