@@ -60,11 +60,11 @@ Partial Public Class meters
                 row.Cells(2).Value = "-" + randnum
             ElseIf row.Cells(3).Value = "Sweep Stereo" Then
                 ' Sweep Stereo reads only the left level and writes the result to both sides.
-                Dim LVL As String = row.Cells(1).Value
+                Dim LVL As String = Convert.ToString(row.Cells(1).Value)
                 LVL = LVL.Replace("-", "")
                 ' The string is compared as a number. Each tick the magnitude drops by 25 and
                 ' wraps to -1000 once it reaches 25 or less, e.g. "-60", "-35", "-10", "-1000".
-                If LVL <= 25 Then
+                If Val(LVL) <= 25 Then
                     row.Cells(1).Value = "-1000"
                     row.Cells(2).Value = "-1000"
                 Else
@@ -72,18 +72,18 @@ Partial Public Class meters
                     row.Cells(2).Value = "-" & (CInt(LVL) - 25)
                 End If
             ElseIf row.Cells(3).Value = "Sweep Left" Then
-                Dim LVL As String = row.Cells(1).Value
+                Dim LVL As String = Convert.ToString(row.Cells(1).Value)
                 LVL = LVL.Replace("-", "")
-                If LVL <= 25 Then
+                If Val(LVL) <= 25 Then
                     row.Cells(1).Value = "-1000"
                 Else
                     row.Cells(1).Value = "-" & (CInt(LVL) - 25)
                 End If
 
             ElseIf row.Cells(3).Value = "Sweep Right" Then
-                Dim LVL As String = row.Cells(2).Value
+                Dim LVL As String = Convert.ToString(row.Cells(2).Value)
                 LVL = LVL.Replace("-", "")
-                If LVL <= 25 Then
+                If Val(LVL) <= 25 Then
                     row.Cells(2).Value = "-1000"
                 Else
                     row.Cells(2).Value = "-" & (CInt(LVL) - 25)
