@@ -45,21 +45,26 @@ Public Class send_device_config
     Dim ndst As String
     Private Sub Connect()
         ' Each upload opens a fresh connection, because a closed TcpClient cannot be reconnected.
+        ' The previous connection is closed first, which also ends its reader thread.
+        If serverStream IsNot Nothing Then serverStream.Close()
+        clientSocket.Close()
         clientSocket = New System.Net.Sockets.TcpClient()
         ctThread = New Thread(AddressOf getMessage)
-        ' This needs a node selected in the main tree whose first child has children of its own.
-        ' Otherwise it throws here, outside the Try, and the upload does not start.
+        ' This lookup only runs when a node is selected in the main tree whose first child has
+        ' children of its own.
         Dim selected_node As TreeNode = MainForm.f.TreeView1.SelectedNode
-        For Each server In all_servers
-            With server
-                If .localIP_Address.ToString = selected_node.Nodes(0).LastNode.Text Then
-                    same_device_type = .client_device.devn
-                    nsrc = .client_device.nsrc
-                    ndst = .client_device.ndst
-                End If
-            End With
-        Next
-        Dim ip As String = selected_node.Nodes(0).LastNode.Text
+        If selected_node IsNot Nothing AndAlso selected_node.Nodes.Count > 0 AndAlso selected_node.Nodes(0).LastNode IsNot Nothing Then
+            For Each server In all_servers
+                With server
+                    If .localIP_Address.ToString = selected_node.Nodes(0).LastNode.Text Then
+                        same_device_type = .client_device.devn
+                        nsrc = .client_device.nsrc
+                        ndst = .client_device.ndst
+                    End If
+                End With
+            Next
+            Dim ip As String = selected_node.Nodes(0).LastNode.Text
+        End If
         Try
             ' Connects to the address shown in the device box, on port 93 (LWRP), not to the
             ' tree-node address read above.
@@ -102,15 +107,16 @@ Public Class send_device_config
     ''' raised when close_disconnect closes the socket, ends the loop silently.
     ''' </summary>
     Private Sub getMessage()
+        Dim client As TcpClient = clientSocket
         Try
             While global_thread = False
-                serverStream = clientSocket.GetStream()
+                Dim stream As NetworkStream = client.GetStream()
                 Dim buffSize As Integer
                 ' An upper bound of 10024 gives 10025 bytes. The whole buffer is decoded into
                 ' readData, not just the bytes that Read returned.
                 Dim inStream(10024) As Byte
                 buffSize = clientSocket.ReceiveBufferSize
-                serverStream.Read(inStream, 0, inStream.Length)
+                If stream.Read(inStream, 0, inStream.Length) = 0 Then Exit While
                 Dim rx As String = System.Text.Encoding.ASCII.GetString(inStream)
                 readData = "" & rx
                 msg()
@@ -495,9 +501,9 @@ Public Class send_device_config
                     ' number N.
                     If tp.Name.ToLower.Contains("vmix") Then
                         If tp.Controls.Count < 1 Then
-                            ' An empty vmix page ends the whole method, so later vmix and vmode
-                            ' pages are not sent.
-                            Exit Sub
+                            ' An empty vmix page is skipped, and later vmix and vmode pages are
+                            ' still sent.
+                            Continue For
                         End If
 
                         Dim mixtype As v_mix = tp.Controls(0)
