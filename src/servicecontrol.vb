@@ -58,7 +58,7 @@ Public Class servicecontrol
 
     Private Sub start_service(servicename As String)
         ' Start returns without waiting, so the Status column catches up on a later one-second
-        ' tick. Any failure here ends with no message.
+        ' tick. Any failure here is shown in a message.
         Try
             Dim list() As System.ServiceProcess.ServiceController = System.ServiceProcess.ServiceController.GetServices
             For Each item As System.ServiceProcess.ServiceController In list
@@ -68,6 +68,7 @@ Public Class servicecontrol
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -82,10 +83,12 @@ Public Class servicecontrol
                 End If
             Next
         Catch ex As Exception
-            ' Only an access-denied error, found in the inner exception's text, is reported; other
-            ' failures show nothing.
-            If ex.InnerException.ToString.ToLower.Contains("access is denied") Then
+            ' An access-denied error, found in the inner exception's text, gets the administrator
+            ' note; other failures show their own message.
+            If ex.InnerException IsNot Nothing AndAlso ex.InnerException.ToString.ToLower.Contains("access is denied") Then
                 MsgBox("Access Denied - VDM Needs to be run as Administrator" & vbCrLf & "Please try disabling services from Windows Services")
+            Else
+                MsgBox(ex.Message)
             End If
         End Try
     End Sub
