@@ -98,7 +98,7 @@ Public Class sourcepanel
             If e.ColumnIndex = 3 And e.RowIndex <> -1 Then
                 ' Column 3 is the Livewire number; every character that is not a digit is
                 ' stripped.
-                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Regex.Replace(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, "[^\d]", "")
+                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Regex.Replace(Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value), "[^\d]", "")
             End If
             ' Sends the changed row to clients, then makes every advertiser of this same device,
             ' matched by guid, re-announce it in full.
