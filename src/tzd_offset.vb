@@ -3,6 +3,7 @@ Public Class tzd_offset
     Public mode As Integer = 0
     Public Sub New(ByVal formtext As String, ByVal mode As Integer, ByVal value As String)
         InitializeComponent()
+        Me.KeyPreview = True
         Me.mode = mode
         Dim arr() As String = Nothing
         ' Value must hold at least hours and minutes, and four parts are read as h:m:s.f. Each
