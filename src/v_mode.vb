@@ -300,10 +300,9 @@ Public Class v_mode
                 Dim outstreamtype As String = DataGridView1.Rows(e.RowIndex).Cells(10).Value
 
                 ' Keeps only the digits of the channel text, e.g. "Ch 4005" becomes "4005". A cell
-                ' left as Nothing makes Regex.Replace throw, so both channel cells need a value
-                ' before any other column in the row is edited.
-                mcast = System.Text.RegularExpressions.Regex.Replace(mcast, "[^\d]", "")
-                outmcast = System.Text.RegularExpressions.Regex.Replace(outmcast, "[^\d]", "")
+                ' left as Nothing is treated as an empty channel.
+                mcast = System.Text.RegularExpressions.Regex.Replace(If(mcast, ""), "[^\d]", "")
+                outmcast = System.Text.RegularExpressions.Regex.Replace(If(outmcast, ""), "[^\d]", "")
                 ' The output name is sent inside a quoted field of a CRLF-terminated command. A
                 ' quote would end the field early and a line break would split the command.
                 outputname = Replace(Replace(Replace(outputname, Chr(34), ""), vbCr, ""), vbLf, "")
