@@ -118,10 +118,9 @@ Public Class source_dialog
                         'get source number
                         If con2.Rows(row.Index).Cells(2).Value <> "Disabled" And con2.Rows(row.Index).Cells(3).Value <> "" And con2.Rows(row.Index).Cells(3).Value <> "0" Then
                             Dim source_num As Integer = 0
-                            System.Text.RegularExpressions.Regex.Replace(con2.Rows(row.Index).Cells(3).Value, "[^\d]", "")
-                            ' The cell text is converted to Integer implicitly, so it must hold
-                            ' only digits or the conversion throws.
-                            If con2.Rows(row.Index).Cells(3).Value <> "" Then source_num = con2.Rows(row.Index).Cells(3).Value
+                            Dim srcdigits As String = System.Text.RegularExpressions.Regex.Replace(con2.Rows(row.Index).Cells(3).Value, "[^\d]", "")
+                            ' Only the digits of the cell text are converted to Integer.
+                            If srcdigits <> "" Then source_num = srcdigits
 
                             count += 1
 
@@ -139,8 +138,8 @@ Public Class source_dialog
                         If TryCast(mix.Controls("vmix_sub_outsrctype"), ComboBox).SelectedItem <> Nothing Then
                             If TryCast(mix.Controls("vmix_sub_outsrctype"), ComboBox).SelectedItem.ToString.ToLower <> "disabled" Then
                                 Dim source_num As Integer = 0
-                                System.Text.RegularExpressions.Regex.Replace(mix.vmix_sub_srcnum.Text, "[^\d]", "")
-                                If mix.vmix_sub_srcnum.Text <> "" Then source_num = mix.vmix_sub_srcnum.Text
+                                Dim subdigits As String = System.Text.RegularExpressions.Regex.Replace(mix.vmix_sub_srcnum.Text, "[^\d]", "")
+                                If subdigits <> "" Then source_num = subdigits
 
                                 count += 1
 
@@ -179,8 +178,8 @@ Public Class source_dialog
                         If datagrd.Rows(row.Index).Cells(10).Value <> "Disabled" Then
 
                             Dim source_num As Integer = 0
-                            System.Text.RegularExpressions.Regex.Replace(datagrd.Rows(row.Index).Cells(9).Value, "[^\d]", "")
-                            If datagrd.Rows(row.Index).Cells(9).Value <> "" Then source_num = datagrd.Rows(row.Index).Cells(9).Value
+                            Dim vmodedigits As String = System.Text.RegularExpressions.Regex.Replace(datagrd.Rows(row.Index).Cells(9).Value, "[^\d]", "")
+                            If vmodedigits <> "" Then source_num = vmodedigits
 
                             count += 1
                             Me.ToolStripStatusLabel1.Text = count.ToString & " Sources"

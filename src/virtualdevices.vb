@@ -686,13 +686,13 @@ Public Class virtualdevicesource
 
                     Dim num As Integer = 0
 
-                    Regex.Replace(CStr(srcgridview.Rows(row.Index).Cells(3).Value), "[^\d]", "")
+                    Dim srcdigits As String = Regex.Replace(CStr(srcgridview.Rows(row.Index).Cells(3).Value), "[^\d]", "")
 
-                    If srcgridview.Rows(row.Index).Cells(3).Value <> "" Then
+                    If srcdigits <> "" Then
 
-                        ' A non-numeric number cell throws here, and the Catch then ends the whole
-                        ' grid section.
-                        num = srcgridview.Rows(row.Index).Cells(3).Value
+                        ' A number too large for Integer throws here, and the Catch then ends the
+                        ' whole grid section.
+                        num = srcdigits
 
                     End If
 
@@ -719,11 +719,11 @@ Public Class virtualdevicesource
 
                         Dim num As Integer = 0
 
-                        Regex.Replace(vmixer.vmix_sub_srcnum.Text, "[^\d]", "")
+                        Dim subdigits As String = Regex.Replace(vmixer.vmix_sub_srcnum.Text, "[^\d]", "")
 
-                        If vmixer.vmix_sub_srcnum.Text <> "" Then
+                        If subdigits <> "" Then
 
-                            num = vmixer.vmix_sub_srcnum.Text
+                            num = subdigits
 
                         End If
 
@@ -782,11 +782,11 @@ Public Class virtualdevicesource
 
                     Dim num As Integer = 0
 
-                    Regex.Replace(CStr(srcgridview.Rows(row.Index).Cells(9).Value), "[^\d]", "")
+                    Dim vmodedigits As String = Regex.Replace(CStr(srcgridview.Rows(row.Index).Cells(9).Value), "[^\d]", "")
 
-                    If srcgridview.Rows(row.Index).Cells(9).Value <> "" Then
+                    If vmodedigits <> "" Then
 
-                        num = srcgridview.Rows(row.Index).Cells(9).Value
+                        num = vmodedigits
 
                     End If
 
