@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Network area (issue 5): adapter pickers, DNS names, advertisements between two devices,
+''' Network area: adapter pickers, DNS names, advertisements between two devices,
 ''' multicast GPIO and adapter configuration. Devices use 127.0.0.30-127.0.0.39 only.
 ''' </summary>
 Public Class NetTests
