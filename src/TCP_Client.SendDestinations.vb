@@ -23,7 +23,7 @@ Partial Public Class TCP_Client
         ' and the rest can still be sent.
         Try
             If Not ver_device.config.vmix = Device.vmix_type.engine Then
-                Dim dstgrid As DataGridView = CType(CType(tabControl1.Controls("destinations").Controls(0).Controls.Item(0), DataGridView), DataGridView)
+                Dim dstgrid As DataGridView = CType(tabControl1.Controls("destinations").Controls(0).Controls.Item(0), DataGridView)
                 For Each row As DataGridViewRow In dstgrid.Rows
                     ' ADDR is the multicast address built from the cell, followed by the
                     ' destination name taken from that same cell.
@@ -65,7 +65,7 @@ Partial Public Class TCP_Client
         Next
         Try
             If ver_device.config.vmode = True Then
-                Dim dstgrid As DataGridView = CType(CType(tabControl1.Controls("vmode").Controls(0).Controls.Item(0), DataGridView), DataGridView)
+                Dim dstgrid As DataGridView = CType(tabControl1.Controls("vmode").Controls(0).Controls.Item(0), DataGridView)
                 For Each row As DataGridViewRow In dstgrid.Rows
                     ' Columns 5 and 6 give the stream number and type for the VMode input address.
                     SendMessage("DST " & row.Cells(1).Value & " NAME:" & """" & "VMode " & row.Cells(2).Value & """" & " INGN:0" & " ADDR:" & """" & get_utils.livewire_to_multicast(row.Cells(5).Value, row.Cells(6).Value) & """" & " NCHN:2" & " IO:" & """" & "lwcp://VMODE#" & row.Cells(2).Value & ".IN" & """" & vbNewLine)
@@ -79,7 +79,7 @@ Partial Public Class TCP_Client
             If ver_device.config.encoder = True Then
                 ' The encoder lines read the "destinations" grid, using column 0 as both the DST
                 ' number and the ENC# index.
-                For Each row As DataGridViewRow In CType(CType(tabControl1.Controls("destinations").Controls(0).Controls.Item(0), DataGridView), DataGridView).Rows
+                For Each row As DataGridViewRow In CType(tabControl1.Controls("destinations").Controls(0).Controls.Item(0), DataGridView).Rows
                     SendMessage("DST " & row.Cells(0).Value & " NAME:" & """" & row.Cells(1).Value & """" & " INGN:0" & " ADDR:" & """" & get_utils.livewire_to_multicast(row.Cells(2).Value, row.Cells(3).Value) & """" & " NCHN:2" & " IO:" & """" & "lwcp://ENC#" & row.Cells(0).Value & ".LW_IN" & """" & vbNewLine)
                 Next
             End If
@@ -89,7 +89,7 @@ Partial Public Class TCP_Client
 
         Try
             If ver_device.config.decoder = True Then
-                Dim tempgrid As DataGridView = CType(CType(tabControl1.Controls("decoder").Controls(0).Controls.Item(0), DataGridView), DataGridView)
+                Dim tempgrid As DataGridView = CType(tabControl1.Controls("decoder").Controls(0).Controls.Item(0), DataGridView)
                 For Each decoderrow As DataGridViewRow In tempgrid.Rows
                     ' With Option Compare Text, "Enabled" also matches "enabled" or "ENABLED".
                     If decoderrow.Cells(1).Value = "Enabled" Then
@@ -119,7 +119,7 @@ Partial Public Class TCP_Client
         If tabControl1 Is Nothing Then
             Exit Sub
         End If
-        Dim dg As DataGridView = CType(CType(tabControl1.Controls("metercheck").Controls(0).Controls.Item(0), DataGridView), DataGridView)
+        Dim dg As DataGridView = CType(tabControl1.Controls("metercheck").Controls(0).Controls.Item(0), DataGridView)
         ' A change in either column 8 or column 9 resends both the clip and low states for both
         ' channels.
         If col_index = 8 Or col_index = 9 Then
@@ -150,7 +150,7 @@ Partial Public Class TCP_Client
         If tabControl1 Is Nothing Then
             Exit Sub
         End If
-        For Each row As DataGridViewRow In CType(CType(tabControl1.Controls("gpo").Controls(0).Controls.Item(0), DataGridView), DataGridView).Rows
+        For Each row As DataGridViewRow In CType(tabControl1.Controls("gpo").Controls(0).Controls.Item(0), DataGridView).Rows
             ' If no row has this index, nothing is broadcast.
             If row.Index = row_index Then
                 ' With an empty name the NAME field is left out of the message.
@@ -168,7 +168,7 @@ Partial Public Class TCP_Client
     Public Shared Sub SendGPICellBroadcast(row_index As Integer, ver_device As Device)
         Dim tabControl1 As TabControl = ver_device.tabcontrol
         If tabControl1 Is Nothing Then Exit Sub
-        For Each row As DataGridViewRow In CType(CType(tabControl1.Controls("gpi").Controls(0).Controls.Item(0), DataGridView), DataGridView).Rows
+        For Each row As DataGridViewRow In CType(tabControl1.Controls("gpi").Controls(0).Controls.Item(0), DataGridView).Rows
             If row.Index = row_index Then
                 ' The state is columns 1, 3, 5, 7 and 9 joined with no separator, one character or
                 ' token per pin.
@@ -180,7 +180,7 @@ Partial Public Class TCP_Client
     Public Shared Sub SendGPOCellBroadcast(row_index As Integer, ver_device As Device)
         Dim tabControl1 As TabControl = ver_device.tabcontrol
         If tabControl1 Is Nothing Then Exit Sub
-        For Each row As DataGridViewRow In CType(CType(tabControl1.Controls("gpo").Controls(0).Controls.Item(0), DataGridView), DataGridView).Rows
+        For Each row As DataGridViewRow In CType(tabControl1.Controls("gpo").Controls(0).Controls.Item(0), DataGridView).Rows
             If row.Index = row_index Then
                 broadcastmessage("GPO " & row.Cells(0).Value & " " & row.Cells(1).Value & row.Cells(3).Value & row.Cells(5).Value & row.Cells(7).Value & row.Cells(9).Value & vbNewLine, ver_device.guid, get_utils.subscriptiontype.gpo)
                 Exit For
@@ -209,7 +209,7 @@ Partial Public Class TCP_Client
     Public Shared Sub SendStreamCellBroadcast(row_index As Integer, ver_device As Device)
         Dim tabControl1 As TabControl = ver_device.tabcontrol
         If tabControl1 Is Nothing Then Exit Sub
-        Dim tempgrid As DataGridView = CType(CType(tabControl1.Controls("streamcheck").Controls(0).Controls.Item(0), DataGridView), DataGridView)
+        Dim tempgrid As DataGridView = CType(tabControl1.Controls("streamcheck").Controls(0).Controls.Item(0), DataGridView)
         For Each row As DataGridViewRow In tempgrid.Rows
             If row.Index = row_index Then
                 ' Only the row at row_index is sent, to clients subscribed to stream status.

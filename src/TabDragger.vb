@@ -100,7 +100,7 @@ Public Class TabDragger
     Private Function TabUnderMouse() As TabPage
         ' Hit-tests at the current cursor position, converted to client coordinates.
         Dim info As New NativeMethods.TCHITTESTINFO(tabControl.PointToClient(Cursor.Position))
-        Dim index As Integer = NativeMethods.SendMessage(tabControl.Handle, &H130D, IntPtr.Zero, info)
+        Dim index As Integer = NativeMethods.SendMessage(tabControl.Handle, NativeMethods.TCM_HITTEST, IntPtr.Zero, info)
         If index = -1 Then
             Return Nothing
         Else

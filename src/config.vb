@@ -767,7 +767,7 @@ Public Class config
                                     End If
                                 ElseIf b.Text.ToLower.Contains("vmode") Then
                                     Dim panel As v_mode = TryCast(b.Controls("v_mode"), v_mode)
-                                    Dim table As DataGridView = TryCast(panel.DataGridView1, DataGridView)
+                                    Dim table As DataGridView = panel.DataGridView1
                                     ' All source lines are written before all destination lines,
                                     ' so each group appears in one block in the template. Cells
                                     ' used: 0 source number, 8 name, 9 address, 10 stream type, 2
@@ -1632,7 +1632,7 @@ Public Class config
                         Dim child = TryCast(page.Controls.Item(fader.Name.ToString), fader_strip)
                         For Each item As XmlNode In fader
                             If item.Name.ToString = "button_state" Then
-                                If CType(item.ChildNodes(0).Value, String).ToLower = "true" Then
+                                If item.ChildNodes(0).Value.ToLower = "true" Then
                                     child.set_on()
                                 Else
                                     child.set_off()

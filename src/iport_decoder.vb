@@ -33,7 +33,7 @@ Public Class iport_decoder
         Dim num = 16
         If hdmode = True Then num = 64
         For i As Integer = 1 To num
-            DataGridView1.Rows.Add(CInt(i.ToString), "Enabled", "", "", "", "", "", "")
+            DataGridView1.Rows.Add(i, "Enabled", "", "", "", "", "", "")
         Next
     End Sub
     Private Sub DataGridView1_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridView1.RowsAdded

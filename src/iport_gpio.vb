@@ -33,7 +33,7 @@ Public Class iport_gpio
         ' There are 128 rows, numbered 1 to 128, and each starts as "Enabled". A row's index is
         ' its number minus one.
         For i = 1 To 128
-            DataGridView1.Rows.Add(CInt(i.ToString), "Enabled")
+            DataGridView1.Rows.Add(i, "Enabled")
         Next
     End Sub
 End Class

@@ -53,7 +53,7 @@ Public Class iport_tzd
 
         ' Each Add raises RowsAdded, so the device gets one delay entry per grid row.
         For i As Integer = 1 To num_of_rows
-            DataGridView1.Rows.Add(CInt(i.ToString), "Enabled", "8:0", "0:0:0.0", "AACLC", "48", "192", "Stereo")
+            DataGridView1.Rows.Add(i, "Enabled", "8:0", "0:0:0.0", "AACLC", "48", "192", "Stereo")
         Next
     End Sub
 

@@ -9,7 +9,6 @@ Partial Public Class multicast_panel
     Public Sub New(tab As TabPage, ip As String, ver_device As Device)
 
         Me.ip = ip
-        Me.port = port
         Me.ver_device = ver_device
 
         InitializeComponent()

@@ -5,7 +5,6 @@ Public Class show93Clients
     Public dev As Device
     Sub New(dev As Device)
         Me.dev = dev
-        clients = clients
         InitializeComponent()
     End Sub
     Private Sub show93Clients_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -15,8 +14,8 @@ Public Class show93Clients
             If cl.ver_device.guid = dev.guid Then
                 ' whoConnected is expected as "ip:port"; part 0 fills the IP column, part 1 the
                 ' Port column.
-                Dim currentcostumer = CType(cl.whoConnected, String).Split(":")
-                DataGridView1.Rows.Add(currentcostumer(0), currentcostumer(1), "Disconnect")
+                Dim ipport() As String = cl.whoConnected.Split(":")
+                DataGridView1.Rows.Add(ipport(0), ipport(1), "Disconnect")
             End If
         Next
     End Sub
@@ -46,8 +45,8 @@ Public Class show93Clients
         For I = all.Length - 1 To 0 Step -1
             Dim cl = all(I)
             If cl.ver_device.guid = dev.guid Then
-                Dim currentcostumer = CType(cl.whoConnected, String).Split(":")
-                DataGridView1.Rows.Add(currentcostumer(0), currentcostumer(1), "Disconnect")
+                Dim ipport() As String = cl.whoConnected.Split(":")
+                DataGridView1.Rows.Add(ipport(0), ipport(1), "Disconnect")
             End If
         Next
     End Sub
