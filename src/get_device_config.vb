@@ -15,7 +15,7 @@ Public Class get_device_config
     Dim same_device As Boolean
     Dim same_device_type As String
     Dim nsrc, ndst As String
-    Dim global_thread As Boolean = False
+    Dim stop_thread As Boolean = False
 
     Dim send_flag = True
     Dim config_only As Boolean = False
@@ -67,9 +67,9 @@ Public Class get_device_config
                 disconnect()
             End If
 
-            ' disconnect sets global_thread to True. It must be reset here before the new thread
+            ' disconnect sets stop_thread to True. It must be reset here before the new thread
             ' starts, or getMessage would leave its loop at once.
-            global_thread = False
+            stop_thread = False
             partial_line = ""
             Dim node = MainForm.f.TreeView1.SelectedNode
 
@@ -85,8 +85,7 @@ Public Class get_device_config
             '' fix for config only
             If node.Nodes.Item(0).Nodes.Item(0).Text.Contains("(Config Only)") = False Then
                 config_only = False
-                For Each qwe In Module1.all_servers
-                    Dim server As Module1 = qwe
+                For Each server As Module1 In Module1.all_servers
                     If server.localIP_Address.ToString = node.Nodes.Item(0).Nodes.Item(0).Text Then
                         same_device_type = server.client_device.devn
                         nsrc = server.client_device.nsrc
@@ -228,7 +227,7 @@ Public Class get_device_config
         Try
 
 
-            While Not global_thread
+            While Not stop_thread
 
                 serverStream = clientSocket.GetStream() ' Assign stream to the ServerStream
 
@@ -260,7 +259,7 @@ Public Class get_device_config
 
             ' Closing the dialog closes the socket under a blocked Read (where the abort does not
             ' reach it, as under Mono); only other errors are shown.
-            If Not global_thread Then MsgBox(exception.ToString) ' If there's any error display the error message
+            If Not stop_thread Then MsgBox(exception.ToString) ' If there's any error display the error message
         End Try
     End Sub
     ' End Of The Thread For Receiving Bytes 
@@ -342,13 +341,13 @@ Public Class get_device_config
                             ' lines are written into the editor tables and every other accepted
                             ' line is just listed.
                             If config_only = True Then
-                                Dim vasya = Split(outerArray(j), " ")
+                                Dim words = Split(outerArray(j), " ")
                                 ' With Option Compare Text this match ignores case. Split removed
                                 ' the line feed, so CR LF is appended before parsing or
                                 ' forwarding.
-                                If vasya(0) = "SRC" Then
+                                If words(0) = "SRC" Then
                                     Process_Src_Message(outerArray(j) + Chr(13) + Chr(10))
-                                ElseIf vasya(0) = "DST" Then
+                                ElseIf words(0) = "DST" Then
                                     Process_Dst_Message(outerArray(j) + Chr(13) + Chr(10))
                                 End If
                             Else
@@ -387,13 +386,13 @@ Public Class get_device_config
     End Sub
 
     ''' <summary>
-    ''' global_thread is set before Abort so the receive loop ends even if the abort is not
+    ''' stop_thread is set before Abort so the receive loop ends even if the abort is not
     ''' delivered at once. The Nothing checks cover Close pressed before any Get, and Dispose runs
     ''' on both paths so the form always goes away.
     ''' </summary>
     Private Sub close_disconnect()
         Try
-            global_thread = True
+            stop_thread = True
             ctThread.Abort() ' Abort Thread if found
 
             clientSocket.Close() ' Close Client Socket
@@ -422,7 +421,7 @@ Public Class get_device_config
     ''' </summary>
     Private Sub disconnect()
         Try
-            global_thread = True
+            stop_thread = True
             ctThread.Abort() ' Abort Thread if found
             clientSocket.Close() ' Close Client Socket
             serverStream.Close() ' Close Stream
@@ -456,7 +455,7 @@ Public Class get_device_config
     ''' least one field was written, and False when that device has no tab control.
     ''' </summary>
     Public Shared Function Process_Dst_Message(msg As String, Optional ver_device As Device = Nothing) As Boolean
-        Dim num_dst, name_dst, channel_count, source_dst, address_dst, lwNum, backfeed As String
+        Dim num_dst, name_dst, channel_count, gain_dst, address_dst, lwNum, backfeed As String
         Dim return_val As Boolean = False
 
         num_dst = get_utils.get_num(msg, "DST")
@@ -479,7 +478,7 @@ Public Class get_device_config
 
         channel_count = get_utils.channelcount(get_utils.get_lwrpval(msg, "NCHN"))
 
-        source_dst = get_utils.get_lwrpval(msg, "OUGN")
+        gain_dst = get_utils.get_lwrpval(msg, "OUGN")
 
         backfeed = get_utils.get_backfeed(get_utils.split_multicast_dst(get_utils.get_lwrpquotes(msg, "ADDR")))
 
@@ -520,8 +519,8 @@ Public Class get_device_config
                         InvokeDatagrid(destinationGrid, row.Index, 5, channel_count)
                         return_val = True
                     End If
-                    If Not source_dst Is "" Then
-                        InvokeDatagrid(destinationGrid, row.Index, 4, source_dst)
+                    If Not gain_dst Is "" Then
+                        InvokeDatagrid(destinationGrid, row.Index, 4, gain_dst)
                         return_val = True
                     End If
                 End If
@@ -615,8 +614,8 @@ Public Class get_device_config
                             InvokeDatagrid(dst_datagrid, row.Index, 5, channel_count)
                             return_val = True
                         End If
-                        If Not source_dst Is "" Then
-                            InvokeDatagrid(dst_datagrid, row.Index, 4, source_dst)
+                        If Not gain_dst Is "" Then
+                            InvokeDatagrid(dst_datagrid, row.Index, 4, gain_dst)
                             return_val = True
                         End If
                     End If
@@ -649,14 +648,14 @@ Public Class get_device_config
     Public Shared Function Process_Src_Message(msg As String, Optional ver_device As Device = Nothing) As Boolean
 
 
-        Dim num_src, duplex, channel_count, psn_src, address_src, backfeed, instream As String
+        Dim num_src, enabled_src, channel_count, psn_src, address_src, streamtype_src, gain_src As String
         Dim return_val As Boolean = False
         num_src = get_utils.get_num(msg, "SRC")
 
         psn_src = get_utils.get_lwrpquotes(msg, "PSNM")
         psn_src = psn_src.Replace(Chr(34), "")
 
-        duplex = get_utils.get_ch_enabled(get_utils.get_lwrpval(msg, "RTPE"))
+        enabled_src = get_utils.get_ch_enabled(get_utils.get_lwrpval(msg, "RTPE"))
 
         channel_count = get_utils.channelcount(get_utils.get_lwrpval(msg, "NCHN"))
 
@@ -666,9 +665,9 @@ Public Class get_device_config
         Else
             address_src = get_utils.get_livewirenumber(get_utils.get_lwrpquotes(msg, "RTPA"))
         End If
-        backfeed = get_utils.get_streamtype(get_utils.get_lwrpval(msg, "RTPP"))
+        streamtype_src = get_utils.get_streamtype(get_utils.get_lwrpval(msg, "RTPP"))
 
-        instream = get_utils.get_lwrpval(msg, "INGN")
+        gain_src = get_utils.get_lwrpval(msg, "INGN")
 
 
         If ver_device Is Nothing Then
@@ -699,8 +698,8 @@ Public Class get_device_config
                         InvokeDatagrid(sourceGrid, row.Index, 1, psn_src)
                         return_val = True
                     End If
-                    If Not duplex Is "" Then
-                        InvokeDatagrid(sourceGrid, row.Index, 2, duplex)
+                    If Not enabled_src Is "" Then
+                        InvokeDatagrid(sourceGrid, row.Index, 2, enabled_src)
                         return_val = True
                     End If
                     If Not address_src Is "" Then
@@ -711,12 +710,12 @@ Public Class get_device_config
                         InvokeDatagrid(sourceGrid, row.Index, 4, channel_count)
                         return_val = True
                     End If
-                    If Not backfeed Is "" Then
-                        InvokeDatagrid(sourceGrid, row.Index, 5, backfeed)
+                    If Not streamtype_src Is "" Then
+                        InvokeDatagrid(sourceGrid, row.Index, 5, streamtype_src)
                         return_val = True
                     End If
-                    If Not instream Is "" Then
-                        InvokeDatagrid(sourceGrid, row.Index, 6, instream)
+                    If Not gain_src Is "" Then
+                        InvokeDatagrid(sourceGrid, row.Index, 6, gain_src)
                         return_val = True
                     End If
                 End If
@@ -762,9 +761,9 @@ Public Class get_device_config
                     return_val = True
                 End If
 
-                If Not backfeed Is "" Then
+                If Not streamtype_src Is "" Then
                     vmix_stream_box = vmixtab.Controls("vmix" + vmix_num.ToString + "_outsrctype")
-                    InvokeControl(vmix_stream_box, "SelectedItem", backfeed)
+                    InvokeControl(vmix_stream_box, "SelectedItem", streamtype_src)
                     return_val = True
                 End If
 
@@ -787,9 +786,9 @@ Public Class get_device_config
                     return_val = True
                 End If
 
-                If Not backfeed Is "" Then
+                If Not streamtype_src Is "" Then
                     vmix_stream_box = vmixtab.Controls("vmix_sub_outsrctype")
-                    InvokeControl(vmix_stream_box, "SelectedItem", backfeed)
+                    InvokeControl(vmix_stream_box, "SelectedItem", streamtype_src)
                     return_val = True
                 End If
             ElseIf vmname = "vmode" Then
@@ -803,7 +802,7 @@ Public Class get_device_config
                         InvokeDatagrid(sourceGrid, row.Index, 8, psn_src)
                         InvokeDatagrid(sourceGrid, row.Index, 9, address_src)
                         return_val = True
-                        InvokeDatagrid(sourceGrid, row.Index, 10, backfeed)
+                        InvokeDatagrid(sourceGrid, row.Index, 10, streamtype_src)
                         return_val = True
                     End If
                 Next

@@ -101,15 +101,15 @@ Public Class send_device_config
             MsgBox(ex.ToString)
         End Try
     End Sub
-    Dim global_thread As Boolean = False
+    Dim stop_thread As Boolean = False
     ''' <summary>
-    ''' Runs on the background thread until global_thread is set. Any exception, including the one
+    ''' Runs on the background thread until stop_thread is set. Any exception, including the one
     ''' raised when close_disconnect closes the socket, ends the loop silently.
     ''' </summary>
     Private Sub getMessage()
         Dim client As TcpClient = clientSocket
         Try
-            While global_thread = False
+            While stop_thread = False
                 Dim stream As NetworkStream = client.GetStream()
                 Dim buffSize As Integer
                 ' An upper bound of 10024 gives 10025 bytes. The whole buffer is decoded into
@@ -702,7 +702,7 @@ Public Class send_device_config
     ''' </summary>
     Private Sub close_disconnect()
         Try
-            global_thread = True
+            stop_thread = True
             ctThread.Abort()
             clientSocket.Close()
             If serverStream IsNot Nothing Then
