@@ -15,7 +15,7 @@ Partial Public Class TCP_Client
 
     Public Function Process_SrcEnc_Message(msg As String) As Boolean
         Dim srcidx As String
-        Dim srcanme As String
+        Dim srcname As String
         Dim srctype As String
         Dim enabled As String
         Dim sndnumber As String
@@ -41,7 +41,7 @@ Partial Public Class TCP_Client
 
         End If
 
-        srcanme = get_utils.get_lwrpquotes(msg, "PSNM").Replace("""", "")
+        srcname = get_utils.get_lwrpquotes(msg, "PSNM").Replace("""", "")
         enabled = get_utils.get_ch_enabled(get_utils.get_lwrpval(msg, "RTPE"))
         Dim streamaddress As String = get_utils.get_lwrpquotes(msg, "RTPA").Replace("""", "")
 
@@ -144,7 +144,7 @@ Partial Public Class TCP_Client
     End Function
 
     Public Function Process_Tzd_Message(msg As String) As Boolean
-        Dim encidx As String
+        Dim tzd_num As String
         Dim encanme As String
         Dim enabled As String
         Dim enctype As String
@@ -152,7 +152,7 @@ Partial Public Class TCP_Client
         Dim configoffset As String
         Dim processedcmd As Boolean = False
 
-        encidx = get_utils.get_num(msg, "TZD")
+        tzd_num = get_utils.get_num(msg, "TZD")
         enabled = get_utils.get_ch_enabled(get_utils.get_lwrpval(msg, "ENAB"))
         configstore = get_utils.get_lwrpquotes(msg, "STORE").Replace("""", "")
         configoffset = get_utils.get_lwrpquotes(msg, "OFFSET").Replace("""", "")
@@ -168,7 +168,7 @@ Partial Public Class TCP_Client
 
 
             For Each datagridviewrow As DataGridViewRow In datagridTally.Rows
-                If datagridviewrow.Cells(0).Value = encidx Then
+                If datagridviewrow.Cells(0).Value = tzd_num Then
                     If .whologgedin Or (._clientIP.ToString.Contains("127.0.0.1")) Then
                         If (enabled IsNot "") Then
                             InvokeDatagrid(datagridTally, datagridviewrow.Index, 1, enabled)
@@ -199,26 +199,26 @@ Partial Public Class TCP_Client
 
     End Function
     Public Function Process_cfggpo_Message(msg As String) As Boolean
-        Dim encidx As String
-        Dim encanme As String
-        Dim encnameupdate As String
+        Dim gpo_num As String
+        Dim gpo_name As String
+        Dim gpo_srca As String
         Dim encsrcaupdate As String
         Dim processedcmd As Boolean = False
         Dim wholecmd As Boolean = False
 
 
-        encidx = get_utils.get_num(msg, "CFG GPO")
-        encanme = get_utils.get_lwrpquotes(msg, "NAME")
-        encanme = encanme.Replace("""", "")
-        encnameupdate = get_utils.get_lwrpquotes(msg, "SRCA")
-        encnameupdate = encnameupdate.Replace("""", "")
+        gpo_num = get_utils.get_num(msg, "CFG GPO")
+        gpo_name = get_utils.get_lwrpquotes(msg, "NAME")
+        gpo_name = gpo_name.Replace("""", "")
+        gpo_srca = get_utils.get_lwrpquotes(msg, "SRCA")
+        gpo_srca = gpo_srca.Replace("""", "")
         Dim words As String() = Split(msg, " ")
         Dim v As String = words(2)
-        Dim noname As Boolean
+        Dim is_query As Boolean
         If words.Count < 4 Then
-            noname = True
+            is_query = True
         Else
-            noname = False
+            is_query = False
         End If
 
 
@@ -233,13 +233,13 @@ Partial Public Class TCP_Client
 
 
             For Each datagridviewrow As DataGridViewRow In datagridTally.Rows
-                If datagridviewrow.Cells(0).Value = encidx Then
+                If datagridviewrow.Cells(0).Value = gpo_num Then
                     If .whologgedin Or (._clientIP.ToString.Contains("127.0.0.1")) Then
                         If msg.ToLower.Contains("name:") Then
-                            InvokeDatagrid(datagridTally, datagridviewrow.Index, 11, encanme)
+                            InvokeDatagrid(datagridTally, datagridviewrow.Index, 11, gpo_name)
                         End If
                         If msg.ToLower.Contains("srca:") Then
-                            InvokeDatagrid(datagridTally, datagridviewrow.Index, 12, encnameupdate)
+                            InvokeDatagrid(datagridTally, datagridviewrow.Index, 12, gpo_srca)
                             processedcmd = True
                         End If
                         processedcmd = True
@@ -249,7 +249,7 @@ Partial Public Class TCP_Client
                         End If
                     End If
                     If wholecmd = False Then
-                        If noname Then
+                        If is_query Then
                             If datagridviewrow.Cells(11).Value = "" Then
                                 Me.SendMessage("CFG GPO " & datagridviewrow.Cells(0).Value & " SRCA:" & Chr(34) & datagridviewrow.Cells(12).Value & Chr(34) & vbNewLine)
                             Else
@@ -545,7 +545,7 @@ Partial Public Class TCP_Client
         End If
     End Function
     Public Function Process_cfggpio_Message(msg As String) As Boolean
-        Dim encnumber As String
+        Dim gpio_number As String
         Dim enabled As String
         Dim nohash As Boolean
         Dim processedcmd As Boolean = False
@@ -554,9 +554,9 @@ Partial Public Class TCP_Client
         'CFG GPIO 932 ENAB:0
         If msg.Contains("GPIO") Then
             'get the hash/number
-            encnumber = get_utils.get_lwrphash(msg, "GPIO")
+            gpio_number = get_utils.get_lwrphash(msg, "GPIO")
         Else
-            encnumber = ""
+            gpio_number = ""
         End If
 
         enabled = get_utils.get_ch_enabled(get_utils.get_lwrpval(msg, "ENAB"))
@@ -577,7 +577,7 @@ Partial Public Class TCP_Client
 
             Dim datagridTally As DataGridView = TryCast(locked_tabcontrol.Controls.Item("gpio").Controls(0).Controls(0), DataGridView)
             For Each datagridviewrow As DataGridViewRow In datagridTally.Rows
-                If Regex.Replace(datagridviewrow.Cells(0).Value, "[^\d]", "") = encnumber Then
+                If Regex.Replace(datagridviewrow.Cells(0).Value, "[^\d]", "") = gpio_number Then
                     If (enabled IsNot "") Then
                         InvokeDatagrid(datagridTally, datagridviewrow.Index, 1, enabled)
                         processedcmd = True
@@ -601,20 +601,20 @@ Partial Public Class TCP_Client
         Dim gpinumber As String
         Dim inputstring As String
         Dim words As String() = Split(msg, " ")
-        Dim backgroundLocker As String
-        Dim backgroundLocked(4) As String
+        Dim pin_char As String
+        Dim pin_states(4) As String
         Dim processedcmd As Boolean = False
-        Dim metfout As Boolean = False
-        Dim nounderscore As Boolean = False
+        Dim has_error As Boolean = False
+        Dim is_query As Boolean = False
 
         gpinumber = words(1)
         If words.Count > 2 Then
             inputstring = words(2)
-            If inputstring.Length > backgroundLocked.Length Then
-                inputstring = inputstring.Substring(0, backgroundLocked.Length)
+            If inputstring.Length > pin_states.Length Then
+                inputstring = inputstring.Substring(0, pin_states.Length)
             End If
         Else
-            nounderscore = True
+            is_query = True
             inputstring = ""
         End If
         With Me
@@ -631,71 +631,71 @@ Partial Public Class TCP_Client
                 If row.Cells(0).Value = gpinumber Then
                     For i = 1 To inputstring.Length
                         If (.whologgedin Or (._clientIP.ToString.Contains("127.0.0.1"))) Then
-                            backgroundLocker = GetChar(inputstring, i)
+                            pin_char = GetChar(inputstring, i)
                             If row.Cells(i + i - 1).Value = "L" Or row.Cells(i + i - 1).Value = "H" Then
-                                backgroundLocked(i - 1) = row.Cells(i + i - 1).Value.ToString.ToLower
+                                pin_states(i - 1) = row.Cells(i + i - 1).Value.ToString.ToLower
                             End If
-                            If backgroundLocker = "x" Then
-                                backgroundLocked(i - 1) = "x"
+                            If pin_char = "x" Then
+                                pin_states(i - 1) = "x"
                             End If
-                            If String.Equals(backgroundLocker, "L") Then
-                                If String.Equals(backgroundLocker, "L") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "l") Then
-                                    backgroundLocked(i - 1) = backgroundLocker
+                            If String.Equals(pin_char, "L") Then
+                                If String.Equals(pin_char, "L") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "l") Then
+                                    pin_states(i - 1) = pin_char
                                 Else
-                                    backgroundLocked(i - 1) = "l"
+                                    pin_states(i - 1) = "l"
                                 End If
 
-                            ElseIf String.Equals(backgroundLocker, "H") Then
+                            ElseIf String.Equals(pin_char, "H") Then
 
-                                If String.Equals(backgroundLocker, "H") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "h") Then
-                                    backgroundLocked(i - 1) = backgroundLocker
+                                If String.Equals(pin_char, "H") And Not String.Equals(CStr(row.Cells(i + i - 1).Value), "h") Then
+                                    pin_states(i - 1) = pin_char
                                 Else
-                                    backgroundLocked(i - 1) = "h"
+                                    pin_states(i - 1) = "h"
                                 End If
-                            ElseIf Not String.Equals(backgroundLocker, CStr(row.Cells(i + i - 1).Value)) Then
-                                If String.Equals(backgroundLocker, "l") Then
-                                    backgroundLocked(i - 1) = "L"
+                            ElseIf Not String.Equals(pin_char, CStr(row.Cells(i + i - 1).Value)) Then
+                                If String.Equals(pin_char, "l") Then
+                                    pin_states(i - 1) = "L"
                                 End If
-                                If String.Equals(backgroundLocker, "h") Then
-                                    backgroundLocked(i - 1) = "H"
+                                If String.Equals(pin_char, "h") Then
+                                    pin_states(i - 1) = "H"
                                 End If
                             Else
-                                backgroundLocked(i - 1) = backgroundLocker
+                                pin_states(i - 1) = pin_char
                             End If
                         Else
                             If inputstring <> "" Then
-                                metfout = True
+                                has_error = True
                             End If
                             InvokeDatagrid(datagridGpi, row.Index, (i + i - 1), row.Cells(i + i - 1).Value.ToString.ToLower)
-                            backgroundLocked(i - 1) = CStr(row.Cells(i + i - 1).Value)
+                            pin_states(i - 1) = CStr(row.Cells(i + i - 1).Value)
                         End If
                     Next i
                     For i = inputstring.Length + 1 To 5
                         InvokeDatagrid(datagridGpi, row.Index, (i + i - 1), row.Cells(i + i - 1).Value.ToString.ToLower)
-                        backgroundLocked(i - 1) = CStr(row.Cells(i + i - 1).Value)
+                        pin_states(i - 1) = CStr(row.Cells(i + i - 1).Value)
                     Next i
 
                     For i = 1 To 5
-                        If backgroundLocked(i - 1) = "x" Then
+                        If pin_states(i - 1) = "x" Then
 
                             InvokeDatagrid(datagridGpi, row.Index, (i + i - 1), row.Cells(i + i - 1).Value.ToString.ToLower)
-                            backgroundLocked(i - 1) = CStr(row.Cells(i + i - 1).Value)
+                            pin_states(i - 1) = CStr(row.Cells(i + i - 1).Value)
                         Else
-                            row.Cells(i + i - 1).Value = backgroundLocked(i - 1)
+                            row.Cells(i + i - 1).Value = pin_states(i - 1)
                         End If
                     Next i
-                    If metfout = False Then
+                    If has_error = False Then
                         If gpx = "GPI" Then
                             Dim b As gpipanel = TryCast(ver_device.tabcontrol.Controls.Item("gpi").Controls(0), gpipanel)
                             b.process_snakemode(row.Index)
                         End If
-                        If nounderscore Then
-                            SendMessage(gpx & " " & gpinumber & " " & backgroundLocked(0) & backgroundLocked(1) & backgroundLocked(2) & backgroundLocked(3) & backgroundLocked(4) & vbNewLine)
+                        If is_query Then
+                            SendMessage(gpx & " " & gpinumber & " " & pin_states(0) & pin_states(1) & pin_states(2) & pin_states(3) & pin_states(4) & vbNewLine)
                         Else
                             If gpx = "GPO" Then
                                 SendGPOCellBroadcast(row.Index, ver_device)
                             ElseIf .subscribedgpi = True Then
-                                broadcastmessage("GPI " & gpinumber & " " & backgroundLocked(0) & backgroundLocked(1) & backgroundLocked(2) & backgroundLocked(3) & backgroundLocked(4) & vbNewLine, datagridGpi.Tag, get_utils.subscriptiontype.gpi)
+                                broadcastmessage("GPI " & gpinumber & " " & pin_states(0) & pin_states(1) & pin_states(2) & pin_states(3) & pin_states(4) & vbNewLine, datagridGpi.Tag, get_utils.subscriptiontype.gpi)
                             Else
 
                             End If
@@ -708,7 +708,7 @@ Partial Public Class TCP_Client
 
 
         End With
-        If metfout = False Then
+        If has_error = False Then
             Return True
         Else
             Return False
