@@ -127,9 +127,9 @@ Partial Public Class MainForm
                 Dim tabpage_gpi As New TabPage
                 Dim tabpage_gpo As New TabPage
                 Dim tabpage_log As New TabPage
-                Dim tabpage_dxp As New TabPage
+                Dim tabpage_pdm As New TabPage
                 Dim tabpage_mcast As New TabPage
-                Dim tabpage_tod As New TabPage
+                Dim tabpage_devinfo As New TabPage
                 Dim tabpage_console As New TabPage
                 Dim tabpage_console_src As New TabPage
                 Dim tabpage_panel As New TabPage
@@ -177,7 +177,7 @@ Partial Public Class MainForm
                 tabpage_gpi.Tag = ver_device.guid
                 tabpage_gpo.Tag = ver_device.guid
                 tabpage_log.Tag = ver_device.guid
-                tabpage_dxp.Tag = ver_device.guid
+                tabpage_pdm.Tag = ver_device.guid
                 tabpage_mcast.Tag = ver_device.guid
                 ' The device keeps this reference so that its function tabs can be reached later
                 ' without going through the main tab control.
@@ -189,37 +189,37 @@ Partial Public Class MainForm
                     If (My.Settings.deviceadvertisement) Then
 
 
-                        Dim mcast_someone As New MulticastEndpoint(ver_device)
-                        mcast_someone.localInterfaceList.Add(IPAddress.Parse(ip))
-                        mcast_someone.bindAddress = IPAddress.Parse(ip)
-                        mcast_someone.multicastJoinList.Add(IPAddress.Parse("239.192.255.4"))
-                        mcast_someone.Create(2055, 1024)
-                        mcast_list.Add(mcast_someone)
-                        Dim mcast_remove As New MulticastEndpoint(ver_device)
-                        mcast_remove.localInterfaceList.Add(IPAddress.Parse(ip))
-                        mcast_remove.bindAddress = IPAddress.Parse(ip)
-                        mcast_remove.multicastJoinList.Add(IPAddress.Parse("239.192.255.4"))
-                        mcast_remove.Create(2060, 1024)
-                        mcast_list.Add(mcast_remove)
+                        Dim mcast_2055 As New MulticastEndpoint(ver_device)
+                        mcast_2055.localInterfaceList.Add(IPAddress.Parse(ip))
+                        mcast_2055.bindAddress = IPAddress.Parse(ip)
+                        mcast_2055.multicastJoinList.Add(IPAddress.Parse("239.192.255.4"))
+                        mcast_2055.Create(2055, 1024)
+                        mcast_list.Add(mcast_2055)
+                        Dim mcast_2060 As New MulticastEndpoint(ver_device)
+                        mcast_2060.localInterfaceList.Add(IPAddress.Parse(ip))
+                        mcast_2060.bindAddress = IPAddress.Parse(ip)
+                        mcast_2060.multicastJoinList.Add(IPAddress.Parse("239.192.255.4"))
+                        mcast_2060.Create(2060, 1024)
+                        mcast_list.Add(mcast_2060)
 
                     End If
                 End If
 
 
 
-                tabpage_tod.Text = "Device Info"
-                tabpage_tod.Name = "devpanel"
-                tab_control.TabPages.Add(tabpage_tod)
+                tabpage_devinfo.Text = "Device Info"
+                tabpage_devinfo.Name = "devpanel"
+                tab_control.TabPages.Add(tabpage_devinfo)
 
-                tabpage_tod.Tag = ver_device.guid
+                tabpage_devinfo.Tag = ver_device.guid
 
                 ' The icon path is built from the application folder, not from config_location, so
                 ' icons live under Devices\<type>\Icon.
-                Dim info As New device_info_tab(tabpage_tod, ver_device.guid, ver_device, My.Application.Info.DirectoryPath & "\Devices\" & devicetype & "\Icon\" & devicetype & ".png")
+                Dim info As New device_info_tab(tabpage_devinfo, ver_device.guid, ver_device, My.Application.Info.DirectoryPath & "\Devices\" & devicetype & "\Icon\" & devicetype & ".png")
                 info_list.Add(info)
 
-                AddHandler tabpage_tod.Enter, AddressOf dev_tabpage_enter
-                AddHandler tabpage_tod.Leave, AddressOf dev_tabpage_exit
+                AddHandler tabpage_devinfo.Enter, AddressOf dev_tabpage_enter
+                AddHandler tabpage_devinfo.Leave, AddressOf dev_tabpage_exit
                 If (ver_device.config.source = True) Then
                     tabpage_sources.Text = "Sources"
                     tabpage_sources.Name = "sources"
@@ -392,11 +392,11 @@ Partial Public Class MainForm
                 End If
                 If (ver_device.config.pdm = True) Then
 
-                    tabpage_dxp.Text = "PDM"
-                    tabpage_dxp.Name = "pdm"
-                    tabpage_dxp.Tag = ver_device.guid
-                    tab_control.TabPages.Add(tabpage_dxp)
-                    Dim pdm_obj As New PDM(tabpage_dxp, ver_device.guid, ver_device)
+                    tabpage_pdm.Text = "PDM"
+                    tabpage_pdm.Name = "pdm"
+                    tabpage_pdm.Tag = ver_device.guid
+                    tab_control.TabPages.Add(tabpage_pdm)
+                    Dim pdm_obj As New PDM(tabpage_pdm, ver_device.guid, ver_device)
                     ' Each PDM panel is also kept in f.pdms, in addition to living on its tab.
                     f.pdms.Add(pdm_obj)
 

@@ -60,7 +60,7 @@ Partial Public Class MainForm
     ''' </summary>
     Public Function ParseXMLConfig(ver_device As Device, device_config As String, Optional xmlnode As XmlNode = Nothing) As Device
         ' This is untyped so it can hold the gpopanel first and then the gpipanel.
-        Dim nicCombo = Nothing
+        Dim ioPanel = Nothing
 
         If xmlnode IsNot Nothing Then
             ' DNS and VER are copied only when their nodes exist. Otherwise the device keeps its
@@ -189,9 +189,9 @@ Partial Public Class MainForm
 
         ' GPO initialization (CFG messages may already have added GPO rows)
         If ver_device.tabcontrol.Controls("gpo") IsNot Nothing Then
-            nicCombo = TryCast(ver_device.tabcontrol.Controls("gpo").Controls(0), gpopanel)
-            If nicCombo IsNot Nothing Then
-                Dim gpoTable As DataGridView = TryCast(nicCombo.Controls(0), DataGridView)
+            ioPanel = TryCast(ver_device.tabcontrol.Controls("gpo").Controls(0), gpopanel)
+            If ioPanel IsNot Nothing Then
+                Dim gpoTable As DataGridView = TryCast(ioPanel.Controls(0), DataGridView)
                 ' CFG lines above may already have filled this table. Rows are generated only when
                 ' it is still empty, so they are not duplicated.
                 If gpoTable IsNot Nothing AndAlso gpoTable.Rows.Count = 0 Then
@@ -210,9 +210,9 @@ Partial Public Class MainForm
 
         ' GPI initialization
         If ver_device.tabcontrol.Controls("gpi") IsNot Nothing Then
-            nicCombo = TryCast(ver_device.tabcontrol.Controls("gpi").Controls(0), gpipanel)
-            If nicCombo IsNot Nothing Then
-                Dim gpiTable As DataGridView = TryCast(nicCombo.Controls(0), DataGridView)
+            ioPanel = TryCast(ver_device.tabcontrol.Controls("gpi").Controls(0), gpipanel)
+            If ioPanel IsNot Nothing Then
+                Dim gpiTable As DataGridView = TryCast(ioPanel.Controls(0), DataGridView)
                 ' There is no emptiness check here. Each call appends another nGPI rows.
                 If gpiTable IsNot Nothing Then
                     Dim nGPI As Integer

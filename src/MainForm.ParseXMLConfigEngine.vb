@@ -495,18 +495,18 @@ Partial Public Class MainForm
                 ElseIf lwrparr(0).ToLower = "vmix" Then   '-------------------v_mix input---------------------------
                     ' The second word names the vmix tab and FADER names the input controls on it.
                     ' A tab or control that is missing raises an exception and stops the restore.
-                    Dim nomix As String = lwrparr(1)
-                    Dim noin As String = get_utils.get_lwrpval(hv, "FADER")
+                    Dim mix_num As String = lwrparr(1)
+                    Dim input_num As String = get_utils.get_lwrpval(hv, "FADER")
 
-                    Dim vmix_mix = CType(ver_device.tabcontrol.Controls("vmix" & nomix).Controls(0), v_mix)
-                    Dim fadeup As TextBox = CType(vmix_mix.Controls("vmix" & noin & "_fadeup"), TextBox)
-                    Dim fadedown As TextBox = CType(vmix_mix.Controls("vmix" & noin & "_fadedown"), TextBox)
-                    Dim gain As TextBox = CType(vmix_mix.Controls("vmix" & noin & "_gain"), TextBox)
+                    Dim vmix_mix = CType(ver_device.tabcontrol.Controls("vmix" & mix_num).Controls(0), v_mix)
+                    Dim fadeup As TextBox = CType(vmix_mix.Controls("vmix" & input_num & "_fadeup"), TextBox)
+                    Dim fadedown As TextBox = CType(vmix_mix.Controls("vmix" & input_num & "_fadedown"), TextBox)
+                    Dim gain As TextBox = CType(vmix_mix.Controls("vmix" & input_num & "_gain"), TextBox)
 
-                    Dim comboboxinput As ComboBox = CType(vmix_mix.Controls("vmix" & noin & "_ip"), ComboBox)
-                    Dim panel_radiobutton As Panel = CType(vmix_mix.Controls("vmix" & noin & "_panel"), Panel)
-                    Dim radonn As RadioButton = CType(panel_radiobutton.Controls("vmix" & noin & "_on"), RadioButton)
-                    Dim radbutoff As RadioButton = CType(panel_radiobutton.Controls("vmix" & noin & "_off"), RadioButton)
+                    Dim comboboxinput As ComboBox = CType(vmix_mix.Controls("vmix" & input_num & "_ip"), ComboBox)
+                    Dim panel_radiobutton As Panel = CType(vmix_mix.Controls("vmix" & input_num & "_panel"), Panel)
+                    Dim radonn As RadioButton = CType(panel_radiobutton.Controls("vmix" & input_num & "_on"), RadioButton)
+                    Dim radbutoff As RadioButton = CType(panel_radiobutton.Controls("vmix" & input_num & "_off"), RadioButton)
 
 
                     fadeup.Text = get_utils.get_lwrpval(hv, "TIMEUP")
@@ -515,9 +515,9 @@ Partial Public Class MainForm
                     ' The INPUT value is the device name of the input (device backups) or its
                     ' shown name (template export). With no match the combobox keeps its current
                     ' selection.
-                    Dim GetVmixInput As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpval(hv, "INPUT") Or vinput.guiname = get_utils.get_lwrpval(hv, "INPUT")).FirstOrDefault
-                    Dim SelectedIndex As Int16 = comboboxinput.Items.IndexOf(GetVmixInput)
-                    If GetVmixInput IsNot Nothing Then
+                    Dim matched_input As VmixInput = comboboxinput.Items.Cast(Of VmixInput).Where(Function(vinput) vinput.lwcpname = get_utils.get_lwrpval(hv, "INPUT") Or vinput.guiname = get_utils.get_lwrpval(hv, "INPUT")).FirstOrDefault
+                    Dim SelectedIndex As Int16 = comboboxinput.Items.IndexOf(matched_input)
+                    If matched_input IsNot Nothing Then
                         comboboxinput.SelectedIndex = SelectedIndex
                     End If
 
@@ -567,8 +567,8 @@ Partial Public Class MainForm
 
                     For Each tab As Control In ver_device.tabcontrol.Controls 'TabControl with all the meter subscription information
                         If tab.Text = "Meter Check" Then
-                            Dim metertab = CType(tab.Controls(0), meters)
-                            Dim gridview = CType(metertab.Controls(0), DataGridView)
+                            Dim meter_panel = CType(tab.Controls(0), meters)
+                            Dim gridview = CType(meter_panel.Controls(0), DataGridView)
                             gridview.Rows.Add(lwrparrx(0) & " " & lwrparrx(1), peekvar(0), peekvar(1), get_utils.get_meteraudio(0), 0, 60000, 0, 60000)
                             ' Only the first Meter Check tab receives the row.
                             Exit For
@@ -583,24 +583,23 @@ Partial Public Class MainForm
             ' config). A file with neither throws here and skips both the port rows and the
             ' template fallback.
             Dim ver As String = VerNode(xmlnode).InnerText
-            Dim output_gpis = get_utils.get_lwrpval(ver, "NGPI")
-            Dim input_gpos = get_utils.get_lwrpval(ver, "NGPO")
+            Dim gpi_count = get_utils.get_lwrpval(ver, "NGPI")
+            Dim gpo_count = get_utils.get_lwrpval(ver, "NGPO")
 
             ' Failures while building the port rows, such as a missing gpo or gpi tab, are shown
             ' but do not stop the template fallback below.
             Try
                 Dim gpoTab As gpopanel = CType(ver_device.tabcontrol.Controls("gpo").Controls(0), gpopanel)
                 If gpoTab IsNot Nothing Then
-                    Dim gpotab2 = CType(ver_device.tabcontrol.Controls("gpo").Controls(0), gpopanel)
-                    Dim gridview = CType(gpotab2.Controls(0), DataGridView)
+                    Dim gridview = CType(gpoTab.Controls(0), DataGridView)
                     ' The GPO grid is only filled when it is still empty. A count of 0 or less
                     ' adds nothing.
                     If gridview.Rows.Count = 0 Then
 
 
-                        If CInt(input_gpos) > 0 Then
+                        If CInt(gpo_count) > 0 Then
                             ' x runs from 1 to the NGPO count, giving one row per port.
-                            For x = 1 To CInt(input_gpos) + 1 - 1 Step 1
+                            For x = 1 To CInt(gpo_count) + 1 - 1 Step 1
                                 gridview.Rows.Add(x.ToString, "h", "", "h", "", "h", "", "h", "", "h", "", "", "")
                             Next
                         End If
@@ -610,13 +609,12 @@ Partial Public Class MainForm
 
                 Dim gpiTab As gpipanel = CType(ver_device.tabcontrol.Controls("gpi").Controls(0), gpipanel)
                 If gpiTab IsNot Nothing Then
-                    Dim gpitab2 = CType(ver_device.tabcontrol.Controls("gpi").Controls(0), gpipanel)
-                    Dim gridview = CType(gpitab2.Controls(0), DataGridView)
+                    Dim gridview = CType(gpiTab.Controls(0), DataGridView)
 
                     ' Unlike the GPO grid, GPI rows are appended whether or not the grid already
                     ' has rows.
-                    If CInt(output_gpis) > 0 Then
-                        For x = 1 To CInt(output_gpis) + 1 - 1 Step 1 'GPI
+                    If CInt(gpi_count) > 0 Then
+                        For x = 1 To CInt(gpi_count) + 1 - 1 Step 1 'GPI
                             gridview.Rows.Add(x.ToString, "h", "", "h", "", "h", "", "h", "", "h", "")
                         Next
                     End If
