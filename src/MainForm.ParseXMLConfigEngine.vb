@@ -348,9 +348,9 @@ Partial Public Class MainForm
 
                         Else
                             If hv.Contains("DST DEC#") Then
-                                Dim source_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
-                                Dim source_grid = CType(source_tab.Controls(0), DataGridView)
-                                source_grid.Rows.Add(
+                                Dim dest_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
+                                Dim dest_grid = CType(dest_tab.Controls(0), DataGridView)
+                                dest_grid.Rows.Add(
                                     get_num(hv, "DST"),
                                     get_lwrpquotes(hv, "NAME").Replace(ControlChars.Quote, ""),
                                     get_livewirenumber(split_multicast_dst(get_lwrpquotes(hv, "ADDR"))),
@@ -362,14 +362,14 @@ Partial Public Class MainForm
                                 If CInt(get_num(hv, "DST")) < 135 Or CInt(get_num(hv, "DST")) > 423 Then
                                     ' Destinations below 135 or above 423 go to the grid. 135-423
                                     ' are forwarded, possibly renumbered.
-                                    Dim source_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
-                                    Dim source_grid = CType(source_tab.Controls(0), DataGridView)
+                                    Dim dest_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
+                                    Dim dest_grid = CType(dest_tab.Controls(0), DataGridView)
                                     ' A repeated DST updates its existing row through
                                     ' Process_Dst_Message instead of adding a second row.
-                                    If does_value_exsist(source_grid, get_num(hv, "DST"), 0) Then
+                                    If does_value_exsist(dest_grid, get_num(hv, "DST"), 0) Then
                                         get_device_config.Process_Dst_Message(lwrp, ver_device)
                                     Else
-                                        source_grid.Rows.Add(
+                                        dest_grid.Rows.Add(
                                             get_num(hv, "DST"),
                                             get_lwrpquotes(hv, "NAME").Replace(ControlChars.Quote, ""),
                                             get_livewirenumber(split_multicast_dst(get_lwrpquotes(hv, "ADDR"))),
@@ -433,9 +433,9 @@ Partial Public Class MainForm
                         End If
                     Else
                         If hv.Contains("DST DEC#") Then
-                            Dim source_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
-                            Dim source_grid = CType(source_tab.Controls(0), DataGridView)
-                            source_grid.Rows.Add(
+                            Dim dest_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
+                            Dim dest_grid = CType(dest_tab.Controls(0), DataGridView)
+                            dest_grid.Rows.Add(
                                 get_num(hv, "DST"),
                                 get_lwrpquotes(hv, "NAME").Replace(ControlChars.Quote, ""),
                                 get_livewirenumber(split_multicast_dst(get_lwrpquotes(hv, "ADDR"))),
@@ -446,12 +446,12 @@ Partial Public Class MainForm
                             ' When the second word contains DEC, only the lower bound applies;
                             ' every DST from 135 up is forwarded.
                             If CInt(get_num(hv, "DST")) < 135 Then
-                                Dim source_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
-                                Dim source_grid = CType(source_tab.Controls(0), DataGridView)
-                                If does_value_exsist(source_grid, get_num(hv, "DST"), 0) Then
+                                Dim dest_tab = CType(ver_device.tabcontrol.Controls("destinations").Controls(0), destpanel)
+                                Dim dest_grid = CType(dest_tab.Controls(0), DataGridView)
+                                If does_value_exsist(dest_grid, get_num(hv, "DST"), 0) Then
                                     get_device_config.Process_Dst_Message(lwrp, ver_device)
                                 Else
-                                    source_grid.Rows.Add(
+                                    dest_grid.Rows.Add(
                                         get_num(hv, "DST"),
                                         get_lwrpquotes(hv, "NAME").Replace(ControlChars.Quote, ""),
                                         get_livewirenumber(split_multicast_dst(get_lwrpquotes(hv, "ADDR"))),
