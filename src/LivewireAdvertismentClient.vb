@@ -77,7 +77,7 @@ Public Class LivewireAdvertismentClient
             Dim sources(300) As Source
             ''go get the data from the sources tab
             Dim atleastone As Boolean = False
-            Dim sourcecunt As Integer = 0
+            Dim entry_count As Integer = 0
 
             Try
                 ' The grid is expected as the first child of the first child of the sources tab.
@@ -92,20 +92,20 @@ Public Class LivewireAdvertismentClient
                     ' empty column 2 throws and ends the grid scan.
                     If row.Cells(2).Value.ToString.ToLower <> "disabled" And (row.Cells(3).Value <> "" And row.Cells(3).Value <> "0") Then
                         atleastone = True
-                        sources(sourcecunt).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(3).Value, "To Source"))
-                        sources(sourcecunt).basm = 7
-                        sources(sourcecunt).bast = 7
-                        sources(sourcecunt).fasm = 7
-                        sources(sourcecunt).fast = 7
+                        sources(entry_count).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(3).Value, "To Source"))
+                        sources(entry_count).basm = 7
+                        sources(entry_count).bast = 7
+                        sources(entry_count).fasm = 7
+                        sources(entry_count).fast = 7
                         ' The cell value is converted to Integer implicitly; a non-numeric value
                         ' throws and ends the grid scan.
-                        sources(sourcecunt).lwProtocolId = row.Cells(3).Value
-                        sources(sourcecunt).primarySourceId = row.Cells(3).Value
-                        sources(sourcecunt).shareable = 1
-                        sources(sourcecunt).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(3).Value, "From Source"))
-                        sources(sourcecunt).sourceName = row.Cells(1).Value
-                        sources(sourcecunt).stpl = 7
-                        sourcecunt += 1
+                        sources(entry_count).lwProtocolId = row.Cells(3).Value
+                        sources(entry_count).primarySourceId = row.Cells(3).Value
+                        sources(entry_count).shareable = 1
+                        sources(entry_count).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(3).Value, "From Source"))
+                        sources(entry_count).sourceName = row.Cells(1).Value
+                        sources(entry_count).stpl = 7
+                        entry_count += 1
                     End If
                 Next
            
@@ -133,18 +133,18 @@ Public Class LivewireAdvertismentClient
                         ' A type at index 3 or an empty number excludes the fader.
                         If cb.SelectedIndex <> 3 And sourcenum <> "" Then
                             atleastone = True
-                            sources(sourcecunt).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(sourcenum, "To Source"))
-                            sources(sourcecunt).basm = 7
-                            sources(sourcecunt).bast = 7
-                            sources(sourcecunt).fasm = 7
-                            sources(sourcecunt).fast = 7
-                            sources(sourcecunt).lwProtocolId = sourcenum
-                            sources(sourcecunt).primarySourceId = sourcenum
-                            sources(sourcecunt).shareable = 1
-                            sources(sourcecunt).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(sourcenum, "From Source"))
-                            sources(sourcecunt).sourceName = sourcenam
-                            sources(sourcecunt).stpl = 7
-                            sourcecunt += 1
+                            sources(entry_count).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(sourcenum, "To Source"))
+                            sources(entry_count).basm = 7
+                            sources(entry_count).bast = 7
+                            sources(entry_count).fasm = 7
+                            sources(entry_count).fast = 7
+                            sources(entry_count).lwProtocolId = sourcenum
+                            sources(entry_count).primarySourceId = sourcenum
+                            sources(entry_count).shareable = 1
+                            sources(entry_count).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(sourcenum, "From Source"))
+                            sources(entry_count).sourceName = sourcenam
+                            sources(entry_count).stpl = 7
+                            entry_count += 1
                         End If
 
 
@@ -166,18 +166,18 @@ Public Class LivewireAdvertismentClient
                         If backfeed = "" Then
                             backfeed = "0"
                         End If
-                        sources(sourcecunt).backfeedAddress = System.Net.IPAddress.Parse(backfeed)
-                        sources(sourcecunt).basm = 7
-                        sources(sourcecunt).bast = 7
-                        sources(sourcecunt).fasm = 7
-                        sources(sourcecunt).fast = 7
-                        sources(sourcecunt).lwProtocolId = If(sourcenum = "", 0, CInt(sourcenum))
-                        sources(sourcecunt).primarySourceId = If(sourcenum = "", 0, CInt(sourcenum))
-                        sources(sourcecunt).shareable = 1
-                        sources(sourcecunt).sourceAddress = System.Net.IPAddress.Parse(backfeed)
-                        sources(sourcecunt).sourceName = sourcenam
-                        sources(sourcecunt).stpl = 7
-                        sourcecunt += 1
+                        sources(entry_count).backfeedAddress = System.Net.IPAddress.Parse(backfeed)
+                        sources(entry_count).basm = 7
+                        sources(entry_count).bast = 7
+                        sources(entry_count).fasm = 7
+                        sources(entry_count).fast = 7
+                        sources(entry_count).lwProtocolId = If(sourcenum = "", 0, CInt(sourcenum))
+                        sources(entry_count).primarySourceId = If(sourcenum = "", 0, CInt(sourcenum))
+                        sources(entry_count).shareable = 1
+                        sources(entry_count).sourceAddress = System.Net.IPAddress.Parse(backfeed)
+                        sources(entry_count).sourceName = sourcenam
+                        sources(entry_count).stpl = 7
+                        entry_count += 1
                     End If
                 Next
             Catch ex As Exception
@@ -191,18 +191,18 @@ Public Class LivewireAdvertismentClient
                     For Each row As System.Windows.Forms.DataGridViewRow In datagrid.Rows
                         If row.Cells(10).Value.ToString.ToLower <> "disabled" And (row.Cells(9).Value <> "" And row.Cells(9).Value <> "0") Then
                             atleastone = True
-                            sources(sourcecunt).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(9).Value, "To Source"))
-                            sources(sourcecunt).basm = 7
-                            sources(sourcecunt).bast = 7
-                            sources(sourcecunt).fasm = 7
-                            sources(sourcecunt).fast = 7
-                            sources(sourcecunt).lwProtocolId = row.Cells(9).Value
-                            sources(sourcecunt).primarySourceId = row.Cells(9).Value
-                            sources(sourcecunt).shareable = 1
-                            sources(sourcecunt).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(9).Value, "From Source"))
-                            sources(sourcecunt).sourceName = row.Cells(8).Value
-                            sources(sourcecunt).stpl = 7
-                            sourcecunt += 1
+                            sources(entry_count).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(9).Value, "To Source"))
+                            sources(entry_count).basm = 7
+                            sources(entry_count).bast = 7
+                            sources(entry_count).fasm = 7
+                            sources(entry_count).fast = 7
+                            sources(entry_count).lwProtocolId = row.Cells(9).Value
+                            sources(entry_count).primarySourceId = row.Cells(9).Value
+                            sources(entry_count).shareable = 1
+                            sources(entry_count).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(row.Cells(9).Value, "From Source"))
+                            sources(entry_count).sourceName = row.Cells(8).Value
+                            sources(entry_count).stpl = 7
+                            entry_count += 1
                         End If
                     Next
 
@@ -220,18 +220,18 @@ Public Class LivewireAdvertismentClient
                             Dim strip As fader_strip = TryCast(controls, fader_strip)
                             If strip.BackFeed = True Then
                                 atleastone = True
-                                sources(sourcecunt).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(strip.livewirenum.Value.ToString, "To Source"))
-                                sources(sourcecunt).basm = 7
-                                sources(sourcecunt).bast = 7
-                                sources(sourcecunt).fasm = 7
-                                sources(sourcecunt).fast = 7
+                                sources(entry_count).backfeedAddress = System.Net.IPAddress.Parse(livewire_to_multicast(strip.livewirenum.Value.ToString, "To Source"))
+                                sources(entry_count).basm = 7
+                                sources(entry_count).bast = 7
+                                sources(entry_count).fasm = 7
+                                sources(entry_count).fast = 7
                                 ' Console backfeeds use fader number + 200 as PSID and LPID (fader
                                 ' 3 gives 203), not the Livewire channel. Both addresses come from
                                 ' the channel's To Source address.
-                                sources(sourcecunt).lwProtocolId = (strip.fadernum.Value + 200).ToString
-                                sources(sourcecunt).primarySourceId = (strip.fadernum.Value + 200).ToString
-                                sources(sourcecunt).shareable = 1
-                                sources(sourcecunt).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(strip.livewirenum.Value.ToString, "To Source"))
+                                sources(entry_count).lwProtocolId = (strip.fadernum.Value + 200).ToString
+                                sources(entry_count).primarySourceId = (strip.fadernum.Value + 200).ToString
+                                sources(entry_count).shareable = 1
+                                sources(entry_count).sourceAddress = System.Net.IPAddress.Parse(livewire_to_multicast(strip.livewirenum.Value.ToString, "To Source"))
                                 ' Me.Sources is needed because Visual Basic names are
                                 ' case-insensitive, so the local array sources hides the Sources
                                 ' property. The lookup takes the name of a known terminal source
@@ -240,9 +240,9 @@ Public Class LivewireAdvertismentClient
                                 ' takes _TerminalsSync and can drop lapsed terminals while
                                 ' source_lock is held.
                                 Dim s As LivewireSource = Me.Sources.Find(Function(c As LivewireSource) c.sourceaddress.ToString = System.Net.IPAddress.Parse(livewire_to_multicast(strip.livewirenum.Value.ToString, "From Source")).ToString)
-                                sources(sourcecunt).sourceName = "To Source: " + If(s Is Nothing, "", s.name)
-                                sources(sourcecunt).stpl = 7
-                                sourcecunt += 1
+                                sources(entry_count).sourceName = "To Source: " + If(s Is Nothing, "", s.name)
+                                sources(entry_count).stpl = 7
+                                entry_count += 1
                             End If
                         End If
                     Next
@@ -253,13 +253,13 @@ Public Class LivewireAdvertismentClient
 
             ' With no qualifying source nothing is sent, and sourcecount keeps its previous value.
             If atleastone Then
-                Dim arr(sourcecunt - 1) As Source
-                For f As Integer = 0 To sourcecunt - 1
+                Dim arr(entry_count - 1) As Source
+                For f As Integer = 0 To entry_count - 1
                     arr(f) = sources(f)
                 Next
                 ' Kept for SendShortAdvertisement, which sends it as NUMS. It stays 0 until a full
                 ' advertisement with at least one source has gone out.
-                sourcecount = sourcecunt
+                sourcecount = entry_count
                 LivewireAdvertismentClient.SendFullAdvertisement(False, System.Net.IPAddress.Parse(ver_device.ip), System.Net.IPAddress.Parse(ver_device.ip), ver_device.dns, arr, ver_device.guid)
             End If
            
@@ -299,12 +299,12 @@ Public Class LivewireAdvertismentClient
         advdv_version = 1
         Try
             ''begin listen
-            Dim mcgroup As New Thread(New ThreadStart(AddressOf BeginListen))
+            Dim listen_thread As New Thread(New ThreadStart(AddressOf BeginListen))
 
             ' A background thread blocked in ReceiveFrom, so it never keeps the process alive.
             ' stop_receive is only checked after a datagram arrives or Close ends the receive.
-            mcgroup.IsBackground = True
-            mcgroup.Start()
+            listen_thread.IsBackground = True
+            listen_thread.Start()
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
@@ -987,16 +987,16 @@ Public Class LivewireAdvertismentClient
                     ' that differs from the others.
 
                     Dim tempAddress() As Byte = terminalIp.GetAddressBytes()
-                    Dim tempCounter() As Byte = New Byte(1) {}
+                    Dim hwid_bytes() As Byte = New Byte(1) {}
                     Array.Reverse(tempAddress)
 
-                    tempCounter(0) = tempAddress(0)
-                    tempCounter(1) = tempAddress(1)
+                    hwid_bytes(0) = tempAddress(0)
+                    hwid_bytes(1) = tempAddress(1)
 
 
                     Dim indi As New CMsgPacket("INDI")
                     indi.Values.Add("ADVV", c.advdv_version)
-                    indi.Values.Add("HWID", BitConverter.ToInt16(tempCounter, 0))
+                    indi.Values.Add("HWID", BitConverter.ToInt16(hwid_bytes, 0))
                     indi.Values.Add("INIP", Common.EncodeIp(localIp))
                     indi.Values.Add("UDPC", Convert.ToUInt16(4000))
                     ' Receivers such as ProcessFullAdvertisment wait for exactly this many S
@@ -1057,16 +1057,16 @@ Public Class LivewireAdvertismentClient
                 ' that differs from the others.
 
                 Dim tempAddress() As Byte = terminalIp.GetAddressBytes()
-                Dim tempCounter() As Byte = New Byte(1) {}
+                Dim hwid_bytes() As Byte = New Byte(1) {}
 
                 Array.Reverse(tempAddress)
 
-                tempCounter(0) = tempAddress(0)
-                tempCounter(1) = tempAddress(1)
+                hwid_bytes(0) = tempAddress(0)
+                hwid_bytes(1) = tempAddress(1)
 
                 Dim indi As New CMsgPacket("INDI")
                 indi.Values.Add("ADVV", c.advdv_version)
-                ' tempAddress is already reversed, so this reads the same two bytes as tempCounter
+                ' tempAddress is already reversed, so this reads the same two bytes as hwid_bytes
                 ' in SendFullAdvertisement.
                 indi.Values.Add("HWID", BitConverter.ToInt16(tempAddress, 0))
                 indi.Values.Add("INIP", Common.EncodeIp(localIp))

@@ -185,7 +185,7 @@ Partial Public Class MainForm
         AddHandler MulticastEndpoint.mcastin, AddressOf mcastin_changed
         AddHandler mcast_sender.mcastout, AddressOf mcastout_changed
 
-        Dim dragDemo As New TabDragger(parent_tabcontrol, TabDragBehavior.TabDragOut)
+        Dim tab_dragger As New TabDragger(parent_tabcontrol, TabDragBehavior.TabDragOut)
         ' This lets the TCP and multicast handlers update controls from their own threads without
         ' raising InvalidOperationException.
         Control.CheckForIllegalCrossThreadCalls = False
@@ -196,8 +196,8 @@ Partial Public Class MainForm
             If MessageBox.Show("Virtual Device has Detected Axia Services Running" & vbNewLine &
                "Would you like to load Service Control", "Load Service Control?",
                                           MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                Dim servicerunning As New servicecontrol
-                Dim sresult As DialogResult = servicerunning.ShowDialog
+                Dim service_dialog As New servicecontrol
+                Dim sresult As DialogResult = service_dialog.ShowDialog
 
                 If sresult = DialogResult.OK Then
                 Else

@@ -13,12 +13,12 @@ Public Class menu_vmix
    If childp.Text.Contains("Vmix") Then
     v_tp = childp
     vm = v_tp.Controls(0)
-    Dim destcombo As ComboBox
+    Dim outtype_combo As ComboBox
 
     ' Covers selectors vmix1_outsrctype through vmix5_outsrctype.
     For i = 1 To 5
-     destcombo = vm.Controls("vmix" + i.ToString + "_outsrctype")
-     destcombo.SelectedItem = "Disabled"
+     outtype_combo = vm.Controls("vmix" + i.ToString + "_outsrctype")
+     outtype_combo.SelectedItem = "Disabled"
     Next
    End If
   Next

@@ -31,7 +31,7 @@ Public Class Module1
         Try
             ' Blocks until StopListening closes the socket.
             While True
-                Dim listen = New TCP_Client(listener.AcceptTcpClient(), client_device)
+                Dim client = New TCP_Client(listener.AcceptTcpClient(), client_device)
             End While
         Catch ex As Exception
 

@@ -33,7 +33,7 @@ Public Class Server4010
             ' Listen blocks here. The loop ends only when AcceptTcpClient throws, for example
             ' after StopListening.
             While True
-                Dim listen = New TCP_Client4010(listener.AcceptTcpClient(), client_device)
+                Dim client = New TCP_Client4010(listener.AcceptTcpClient(), client_device)
             End While
         Catch ex As Exception
 

@@ -180,7 +180,7 @@ Public Class console_source
             ' Duplicates are matched on channel number, the ListView1 "CH #" subitem against the
             ' ListView2 "CH #" column. True means the channel is not yet assigned.
             If FindSubItem(itm.SubItems(1).ToString) = True Then
-                Dim item As New ListViewItem(GetUnqiueEntry(ListView2)) ' source id
+                Dim item As New ListViewItem(GetUniqueEntry(ListView2)) ' source id
                 item.SubItems.Add(itm.SubItems(0))
                 item.SubItems.Add(itm.SubItems(1))
                 ListView2.Items.Add(item)
@@ -194,7 +194,7 @@ Public Class console_source
     ''' ids 1, 2, 4 it returns 3. The default profile's "-3" never matches, and non-numeric text in
     ''' column 0 throws in CInt.
     ''' </summary>
-    Private Function GetUnqiueEntry(lv As ListView) As Integer
+    Private Function GetUniqueEntry(lv As ListView) As Integer
         Dim cnt As Integer = 1
         Dim doneflg As Boolean = False
         Dim matchflag As Boolean = False
@@ -248,7 +248,7 @@ Public Class console_source
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         If TextBox1.Text <> "" Then
-            Dim item As New ListViewItem(GetUnqiueEntry(ListView3))
+            Dim item As New ListViewItem(GetUniqueEntry(ListView3))
             item.SubItems.Add(TextBox1.Text)
             ListView3.Items.Add(item)
         Else

@@ -72,22 +72,22 @@ Public Class device_info
                 If sender.Rows.Item(4).Cells(1).Value.ToString.ToLower = "true" Then
                     For Each devn In MainForm.f.device_list
                         If devn.guid = sender.Rows(3).Cells(1).Value Then
-                            Dim ipcat As New address_changer("Assign New Address", "IP Address Change", 0)
+                            Dim address_dialog As New address_changer("Assign New Address", "IP Address Change", 0)
 
 
-                            If ipcat.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                                Dim ipaddress As String = ipcat.MyData
+                            If address_dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                                Dim ipaddress As String = address_dialog.MyData
                                 ' The literal "Config Only" is accepted in addition to a valid IP
                                 ' address.
                                 If MainForm.f.IsValidIPAddress(ipaddress) Or ipaddress = "Config Only" Then
-                                    sender.Rows(0).Cells(1).Value = ipcat.MyData
-                                    devn.ip = ipcat.MyData
+                                    sender.Rows(0).Cells(1).Value = address_dialog.MyData
+                                    devn.ip = address_dialog.MyData
                                 Else
                                     MsgBox("Invalid IP Address")
                                 End If
 
                             End If
-                            ipcat.Dispose()
+                            address_dialog.Dispose()
                         End If
                     Next
                 Else
@@ -99,21 +99,21 @@ Public Class device_info
 
                 For Each devn In MainForm.f.device_list
                     If devn.guid = sender.Rows(3).Cells(1).Value Then
-                        Dim ipcat As New address_changer("Assign DNS Name", "DNS Change", 0)
+                        Dim address_dialog As New address_changer("Assign DNS Name", "DNS Change", 0)
 
-                        If ipcat.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                        If address_dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
-                            Dim trans As String = If(ipcat.MyData, "").Trim
-                            If trans <> "" Then
+                            Dim dns_name As String = If(address_dialog.MyData, "").Trim
+                            If dns_name <> "" Then
 
-                                sender.Rows(1).Cells(1).Value = trans.Trim
-                                devn.dns = trans
+                                sender.Rows(1).Cells(1).Value = dns_name.Trim
+                                devn.dns = dns_name
                                 MainForm.f.update_dns(devn.guid, devn.dns)
                             Else
                                 MsgBox("DNS Cannot be Blank")
                             End If
                         End If
-                        ipcat.Dispose()
+                        address_dialog.Dispose()
 
                     End If
                 Next

@@ -6,19 +6,18 @@ Imports System.Threading
 ''' the labels every 3000 ms from MainForm.f.device_list.
 ''' </summary>
 Public Class device_info_tab
-    Public ip_address As String
+    Public device_guid As String
     Public dev As Device
     Public guid As String
     Public master As Boolean = False
     Public source_advert_period As Integer
     Public advdlog As advdlog
     ''' <summary>
-    ''' The lookups below compare Device.guid with ip_address, so the caller must pass the device's
-    ''' guid as ip_address. Otherwise the connection counts and the Timer1 refresh never match a
-    ''' device.
+    ''' The lookups below compare Device.guid with device_guid. Any other value, and the connection
+    ''' counts and the Timer1 refresh never match a device.
     ''' </summary>
-    Sub New(ByVal tab As TabPage, ByVal ip_address As String, ByVal ver_device As Device, ByVal icon_location As String)
-        Me.ip_address = ip_address
+    Sub New(ByVal tab As TabPage, ByVal device_guid As String, ByVal ver_device As Device, ByVal icon_location As String)
+        Me.device_guid = device_guid
         Me.dev = ver_device
         InitializeComponent()
         tab.Controls.Add(Me)
@@ -45,7 +44,7 @@ Public Class device_info_tab
 
         End If
         For Each i As Device In MainForm.f.device_list
-            If i.guid = ip_address Then
+            If i.guid = device_guid Then
                 port93.Text = i.connections.Count.ToString
                 port4010.Text = i.connections4010.Count.ToString
             End If
@@ -114,7 +113,7 @@ Public Class device_info_tab
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         For Each i As Device In MainForm.f.device_list
-            If i.guid = Me.ip_address Then
+            If i.guid = Me.device_guid Then
                 ' Quotes are stripped from the type name here, but not in the constructor.
                 Me.device_type.Text = i.devn.Replace("""", "")
                 Me.dns.Text = i.dns
@@ -305,7 +304,7 @@ Public Class device_info_tab
                 temp_device_info_tab.PictureBox2.Image = My.Resources.off
                 MainForm.f.statusbar_update(dev, System.EventArgs.Empty)
                 For Each i As Device In MainForm.f.device_list
-                    If i.guid = temp_device_info_tab.ip_address Then
+                    If i.guid = temp_device_info_tab.device_guid Then
                         temp_device_info_tab.port93.Text = 0
                         i.connections.Clear()
                         temp_device_info_tab.port4010.Text = 0
@@ -337,7 +336,7 @@ Public Class device_info_tab
         PictureBox2.Image = My.Resources.off
         MainForm.f.statusbar_update(Me, System.EventArgs.Empty)
         For Each i As Device In MainForm.f.device_list
-            If i.guid = ip_address Then
+            If i.guid = device_guid Then
                 port93.Text = 0
                 i.connections.Clear()
                 port4010.Text = 0

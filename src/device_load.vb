@@ -16,22 +16,22 @@ Public Class device_load
         ToolStripStatusLabel1.Text = ""
         ' Insert any initialization after the InitializeComponent() call.
         xmldoc.Load(file)
-        Dim xmlnode As XmlNodeList
+        Dim device_nodes As XmlNodeList
         Dim node As XmlNode
-        Dim postvalue As String
-        xmlnode = xmldoc.SelectNodes("/Devices/Device")
+        Dim ver_text As String
+        device_nodes = xmldoc.SelectNodes("/Devices/Device")
 
         Dim c_guid As String = ""
         Dim c_show As Boolean = True
-        For Each node In xmlnode
+        For Each node In device_nodes
             c_guid = ""
             c_show = True
             If node.SelectSingleNode("guid") IsNot Nothing Then c_guid = node.SelectSingleNode("guid").InnerText
             If node.SelectSingleNode("show") IsNot Nothing Then c_show = CBool(node.SelectSingleNode("show").InnerText)
             ' Each Device must have ver, dns and ip children; if one is missing, this throws.
-            postvalue = node.SelectSingleNode("ver").InnerText
+            ver_text = node.SelectSingleNode("ver").InnerText
             ' Every row starts with Load checked.
-            DataGridView1.Rows.Add(node.SelectSingleNode("dns").InnerText, node.SelectSingleNode("ip").InnerText, get_utils.get_lwrpval(postvalue, "DEVN"), True, c_guid, c_show)
+            DataGridView1.Rows.Add(node.SelectSingleNode("dns").InnerText, node.SelectSingleNode("ip").InnerText, get_utils.get_lwrpval(ver_text, "DEVN"), True, c_guid, c_show)
 
         Next
         ' AllowUserToAddRows is off, so Rows.Count includes no blank new row and equals the number

@@ -198,10 +198,10 @@ Public Class snakemode
     ''' <summary>
     ''' The argument order is gpo_ip, then gpi_ip.
     ''' </summary>
-    Public Sub New(gpiport As Integer, gpoport As Integer, gpo_ip As String, gpi_ip As String, ver_devic As Device, gpo As gpopanel, rowindex As Integer)
+    Public Sub New(gpiport As Integer, gpoport As Integer, gpo_ip As String, gpi_ip As String, ver_device As Device, gpo As gpopanel, rowindex As Integer)
         Me.gpiport = gpiport
         Me.gpoport = gpoport
-        Me.ver_device = ver_devic
+        Me.ver_device = ver_device
         Me.gpo = gpo
         Me.rowindex = rowindex
         Me.gpi_ip = gpi_ip

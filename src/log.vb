@@ -114,18 +114,18 @@ Public Class log
     ''' May be called from any thread. Invoke runs it on the UI thread and blocks the caller until
     ''' it finishes.
     ''' </summary>
-    Private Sub add2(ByVal itemName As log_message)
+    Private Sub add2(ByVal entry As log_message)
 
         ' Make sure the call is on the thread the ListBox was created on.
         If ListBox1.InvokeRequired Then
             Dim del As New UpdateListDelegate(AddressOf add2)
-            ListBox1.Invoke(del, New Object() {itemName})
+            ListBox1.Invoke(del, New Object() {entry})
         Else
             ' Do the thread-unsafe operation.
 
             ListBox1.BeginUpdate()
 
-            ListBox1.Items.Add(itemName.datetime & " - " & itemName.process & " - " & itemName.type & " - " & itemName.toaddr & " - " & itemName.fromaddr & " - " & itemName.msg)
+            ListBox1.Items.Add(entry.datetime & " - " & entry.process & " - " & entry.type & " - " & entry.toaddr & " - " & entry.fromaddr & " - " & entry.msg)
 
             ListBox1.EndUpdate()
 
@@ -170,7 +170,7 @@ Public Class log
 
     End Sub
 
-    Private Delegate Sub UpdateListDelegate(ByVal itemName As log_message)
+    Private Delegate Sub UpdateListDelegate(ByVal entry As log_message)
 
     Private Sub ClearLogToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearLogToolStripMenuItem.Click
         Try

@@ -8,9 +8,9 @@ Public Class menu_console
         ' feature pages are looked up inside it.
         Dim tp As TabPage = MainForm.f.parent_tabcontrol.TabPages(MainForm.f.parent_tabcontrol.SelectedIndex)
         Dim tc As TabControl = tp.Controls(0)
-        Dim gpitabpage As TabPage = tc.Controls.Item("Console")
+        Dim consoletabpage As TabPage = tc.Controls.Item("Console")
 
-        Dim a_console As console_page = gpitabpage.Controls(0)
+        Dim a_console As console_page = consoletabpage.Controls(0)
 
 
 

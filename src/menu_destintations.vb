@@ -19,7 +19,7 @@ Public Class menu_destintations
         Dim tc As TabControl = tp.Controls(0)
         Dim destinationtabpage As TabPage = tc.Controls.Item("Destinations")
         Dim destpanel2 As destpanel = destinationtabpage.Controls(0)
-        Dim audiosrcs As DataGridView = destpanel2.Controls(0)
+        Dim destgrid As DataGridView = destpanel2.Controls(0)
         Dim targetcol As Integer
         ' An unmatched ctl leaves targetcol at 0, so no cell is written.
         Select Case (ctl)
@@ -28,7 +28,7 @@ Public Class menu_destintations
             Case "audiomode"
                 targetcol = 5
         End Select
-        For Each row As DataGridViewRow In audiosrcs.Rows
+        For Each row As DataGridViewRow In destgrid.Rows
             Select Case (targetcol)
                 Case 3
                     row.Cells(targetcol).Value = value
@@ -45,8 +45,8 @@ Public Class menu_destintations
         Dim tc As TabControl = tp.Controls(0)
         Dim destinationtabpage As TabPage = tc.Controls.Item("Destinations")
         Dim destpanel2 As destpanel = destinationtabpage.Controls(0)
-        Dim audiosrcs As DataGridView = destpanel2.Controls(0)
-        For Each row As DataGridViewRow In audiosrcs.Rows
+        Dim destgrid As DataGridView = destpanel2.Controls(0)
+        For Each row As DataGridViewRow In destgrid.Rows
             row.Cells(2).Value = "0"
         Next
     End Sub

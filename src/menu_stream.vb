@@ -16,14 +16,14 @@ Public Class menu_stream
     Public Shared Sub control_stream(value As String)
         Dim tp As TabPage = MainForm.f.parent_tabcontrol.TabPages(MainForm.f.parent_tabcontrol.SelectedIndex)
         Dim tc As TabControl = tp.Controls(0)
-        Dim metertab As TabPage = Nothing
+        Dim streamtab As TabPage = Nothing
         For Each tabs As TabPage In tc.TabPages
             If tabs.Text = "Stream Check" Then
-                metertab = tabs
+                streamtab = tabs
             End If
         Next
-        Dim metercontrol As streamcheck = metertab.Controls(0)
-        Dim grid As DataGridView = metercontrol.Controls(0)
+        Dim streamcontrol As streamcheck = streamtab.Controls(0)
+        Dim grid As DataGridView = streamcontrol.Controls(0)
         For Each row As DataGridViewRow In grid.Rows
             row.Cells(1).Value = value.ToUpper
         Next

@@ -256,9 +256,9 @@ Public Class source_dialog
 
                 ' The first advertisement client whose device guid matches wins. If none matches,
                 ' the previous list is shown again.
-                For Each CE As LivewireAdvertismentClient In MainForm.f.mcast_advd_list
-                    If CE.ver_device.guid = Me.dev.guid Then
-                        Me.sources = CE.Sources
+                For Each client As LivewireAdvertismentClient In MainForm.f.mcast_advd_list
+                    If client.ver_device.guid = Me.dev.guid Then
+                        Me.sources = client.Sources
                         Exit For
                     End If
                 Next

@@ -46,7 +46,7 @@ Public Class terminal_dialog
         For Each i In terminals(serial).Sources
             list_sources.Add(i.Value)
         Next
-        Dim termi As New source_dialog(list_sources, terminals(serial).TerminalName & " Sources", Nothing, terminals(serial))
-        termi.Show()
+        Dim sources_dialog As New source_dialog(list_sources, terminals(serial).TerminalName & " Sources", Nothing, terminals(serial))
+        sources_dialog.Show()
     End Sub
 End Class

@@ -38,7 +38,7 @@ Public Class tzd_offset
         Me.Close()
     End Sub
 
-    Private Sub address_changer_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub tzd_offset_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Return
                 Button1.PerformClick()
