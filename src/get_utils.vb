@@ -381,14 +381,14 @@ Public Class get_utils
     ''' gives "From Source". This reverses the prefix choice in livewire_to_multicast.
     ''' </summary>
     Shared Function get_backfeed(ip As String) As String
-        Dim per_part As String
-        Dim source() As String
-        source = Split(ip, ".")
-        If source.Count > 1 Then
-            per_part = source(1)
-            If per_part = "192" Then
+        Dim second_octet As String
+        Dim octets() As String
+        octets = Split(ip, ".")
+        If octets.Count > 1 Then
+            second_octet = octets(1)
+            If second_octet = "192" Then
                 Return "From Source"
-            ElseIf per_part = "193" Then
+            ElseIf second_octet = "193" Then
                 Return "To Source"
             Else
                 Return "From Source"
@@ -398,8 +398,8 @@ Public Class get_utils
         End If
     End Function
 
-    Shared Function get_meteraudio(enabled As String) As String
-        Select Case enabled
+    Shared Function get_meteraudio(audio_code As String) As String
+        Select Case audio_code
             Case "1"
                 Return "Random Stereo"
             Case "2"
@@ -611,8 +611,8 @@ Public Class get_utils
     ''' <returns></returns>
     ''' <remarks></remarks>
 
-    Shared Function get_form(ByVal ip As String) As TabControl
-        ' Finds the device's TabControl, first among MainForm tab pages whose Tag equals ip, then
+    Shared Function get_form(ByVal device_guid As String) As TabControl
+        ' Finds the device's TabControl, first among MainForm tab pages whose Tag equals device_guid, then
         ' among TabForm windows with that Tag. It returns the first child in either case, which
         ' must be a TabControl, or Nothing when none is found.
         Dim result As TabControl = Nothing
@@ -627,7 +627,7 @@ Public Class get_utils
                         With CType(ctl, TabControl)
                             For Each dev As TabPage In .TabPages
                                 If gotit Then Exit For
-                                If dev.Tag = ip.ToString() Then
+                                If dev.Tag = device_guid.ToString() Then
                                     For Each t As Control In dev.Controls
                                         result = t
                                         gotit = True
@@ -639,7 +639,7 @@ Public Class get_utils
                     End If
                 Next
             ElseIf frm.name = "TabForm" Then
-                If frm.Tag = ip.ToString Then
+                If frm.Tag = device_guid.ToString Then
                     For Each t As Control In frm.Controls
                         result = t
                         gotit = True
@@ -963,12 +963,12 @@ Public Class get_utils
     ''' <summary>
     ''' get channel count
     ''' </summary>
-    ''' <param name="enabled"></param>
+    ''' <param name="channels"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Shared Function get_channelcount_value(enabled As String) As String
+    Shared Function get_channelcount_value(channels As String) As String
         ' Any text other than Stereo gives "1".
-        If enabled = "Stereo" Then
+        If channels = "Stereo" Then
             Return "2"
         Else
             Return "1"
@@ -977,18 +977,18 @@ Public Class get_utils
     ''' <summary>
     ''' get stream type
     ''' </summary>
-    ''' <param name="enabled"></param>
+    ''' <param name="streamtype"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Shared Function get_streamtype_value(enabled As String) As String
+    Shared Function get_streamtype_value(streamtype As String) As String
         ' Reverses get_streamtype. Unrecognised text defaults to "240", which is Standard.
-        If enabled = "Live" Then
+        If streamtype = "Live" Then
             Return "12"
-        ElseIf enabled = "Standard" Then
+        ElseIf streamtype = "Standard" Then
             Return "240"
-        ElseIf enabled = "Medium" Then
+        ElseIf streamtype = "Medium" Then
             Return "24"
-        ElseIf enabled = "AES67" Then
+        ElseIf streamtype = "AES67" Then
             Return "48"
         Else
             Return "240"
@@ -1385,10 +1385,10 @@ Public Class get_utils
                 Return 0
         End Select
     End Function
-    Shared Function get_vmix_from_dst(src As String) As String
+    Shared Function get_vmix_from_dst(dst As String) As String
         ' Reverses get_dst_from_vmix: each mix owns the 5 numbers from its base, so 66 gives 1 and
         ' 314 gives 9. CInt throws on empty or non-numeric text.
-        Select Case CInt(src)
+        Select Case CInt(dst)
             Case 64 To 68
                 Return "1"
             Case 69 To 73
@@ -1429,8 +1429,8 @@ Public Class get_utils
     ''' <summary>
     ''' 104 to 111 give 1 to 8, and 352 to 359 give 9 to 16.
     ''' </summary>
-    Shared Function get_vmode_from_dst(src As String) As String
-        Select Case CInt(src)
+    Shared Function get_vmode_from_dst(dst As String) As String
+        Select Case CInt(dst)
             Case 104
                 Return "1"
             Case 105
@@ -1467,9 +1467,9 @@ Public Class get_utils
                 Return ""
         End Select
     End Function
-    Shared Function get_vmix_from_dstiport(src As String) As String
+    Shared Function get_vmix_from_dstiport(dst As String) As String
         ' Only the first bank of get_dst_from_vmixiport, 136 to 175, is recognised.
-        Select Case CInt(src)
+        Select Case CInt(dst)
             Case 136 To 140
                 Return "1"
             Case 141 To 145
@@ -1491,9 +1491,9 @@ Public Class get_utils
         End Select
     End Function
 
-    Shared Function get_vmode_from_dstiport(src As String) As String
+    Shared Function get_vmode_from_dstiport(dst As String) As String
         ' 176 to 183 give 1 to 8. Anything else gives "0" rather than "".
-        Select Case CInt(src)
+        Select Case CInt(dst)
             Case 176
                 Return "1"
             Case 177
@@ -1653,7 +1653,7 @@ Public Class get_utils
         End If
     End Sub
     Private Delegate Sub UpdateDataGridDelegate(datagrid As DataGridView, row As Integer, cell As Integer, value As String)
-    Private Delegate Function getComoboItem(combo As ComboBox) As String
+    Private Delegate Function getComboItem(combo As ComboBox) As String
     ''' <summary>
     ''' Row and cell are indexes, so the grid must already contain them.
     ''' </summary>
@@ -1674,8 +1674,8 @@ Public Class get_utils
     ''' </summary>
     Public Shared Function getSelectedComboItem(combo As ComboBox) As String
         If combo.InvokeRequired Then
-            Dim far As getComoboItem = New getComoboItem(AddressOf getSelectedComboItem)
-            Return combo.Invoke(far, New Object() {combo})
+            Dim get_item As getComboItem = New getComboItem(AddressOf getSelectedComboItem)
+            Return combo.Invoke(get_item, New Object() {combo})
         Else
             If Not combo.SelectedItem Is Nothing Then
                 Return combo.SelectedItem.ToString()
@@ -1811,8 +1811,8 @@ Public Class get_utils
     ''' audioDestinations, with DNS and VER under VDM.
     ''' </summary>
     Shared Function GetEngineBase64(filename As String, ver_device As Device, Optional xmlnode As XmlDocument = Nothing) As XmlDocument
-        Dim x_struct_data As New XmlDocument
-        x_struct_data.Load(filename)
+        Dim backup_xml As New XmlDocument
+        backup_xml.Load(filename)
 
         Dim l_xml_data As New XmlDocument
         Dim root As XmlNode = l_xml_data.CreateElement("configuration")
@@ -1837,10 +1837,10 @@ Public Class get_utils
         Dim VDM_attr As XmlAttribute = l_xml_data.CreateAttribute("description")
         VDM_attr.Value = "Virtual Device Manager"
         VDM_root.Attributes.Append(VDM_attr)
-        If x_struct_data.SelectSingleNode("configuration/shows") IsNot Nothing Then
+        If backup_xml.SelectSingleNode("configuration/shows") IsNot Nothing Then
         End If
 
-        If x_struct_data.SelectSingleNode("configuration/sources") IsNot Nothing Then
+        If backup_xml.SelectSingleNode("configuration/sources") IsNot Nothing Then
 
         End If
 
@@ -1853,9 +1853,9 @@ Public Class get_utils
         ' it.
         l_xml_data.AppendChild(root)
 
-        ' descompress holds the whole tar in memory. Each ExtractTarByEntry and CheckXmlExists
+        ' tar_data holds the whole tar in memory. Each ExtractTarByEntry and CheckXmlExists
         ' call below rewrites it to export.tar and reads it again.
-        Dim descompress As MemoryStream = DecompressFile(loadbase64(x_struct_data))
+        Dim tar_data As MemoryStream = DecompressFile(loadbase64(backup_xml))
 
         Dim extractstr As MemoryStream = Nothing
         Dim vmix_chan_list As List(Of VMIX_Chan) = Nothing
@@ -1864,28 +1864,28 @@ Public Class get_utils
         ' blank-line-separated text sections; the other layouts are XML and go through the XML
         ' readers.
         If ver_device.devicetype.ToLower = "quasar" Then
-            extractstr = ExtractTarByEntry(descompress, "tesereQuasar.cfg")
+            extractstr = ExtractTarByEntry(tar_data, "tesereQuasar.cfg")
             vmix_chan_list = ExtractSourcesQuasar(extractstr, ver_device)
             c_lwrp_dns = ExtractDNSQuasar(extractstr)
         ElseIf ver_device.devicetype.ToLower = "iporthd" Or ver_device.devicetype.ToLower = "zephyr_connect" Then
-            extractstr = ExtractTarByEntry(descompress, "tesereZEPHIER16.cfg")
+            extractstr = ExtractTarByEntry(tar_data, "tesereZEPHIER16.cfg")
             vmix_chan_list = ExtractSourcesQuasar(extractstr, ver_device)
             c_lwrp_dns = ExtractDNSQuasar(extractstr)
         ElseIf ver_device.devicetype.ToLower = "iport" Then
-            extractstr = ExtractTarByEntry(descompress, "tesereELEMENT.cfg")
+            extractstr = ExtractTarByEntry(tar_data, "tesereELEMENT.cfg")
             vmix_chan_list = ExtractSources(extractstr, ver_device)
             c_lwrp_dns = ExtractDNS(extractstr)
         Else
-            extractstr = ExtractTarByEntry(descompress, "tesereELEMENT_2.cfg")
+            extractstr = ExtractTarByEntry(tar_data, "tesereELEMENT_2.cfg")
             vmix_chan_list = ExtractSources(extractstr, ver_device)
             c_lwrp_dns = ExtractDNS(extractstr)
         End If
         Dim ver As String = ""
-        If x_struct_data.SelectSingleNode("configuration/VDM/VER") IsNot Nothing Then
-            ver = x_struct_data.SelectSingleNode("configuration/VDM/VER").InnerText
+        If backup_xml.SelectSingleNode("configuration/VDM/VER") IsNot Nothing Then
+            ver = backup_xml.SelectSingleNode("configuration/VDM/VER").InnerText
         End If
 
-        Dim extractstr_emode As MemoryStream = ExtractTarByEntry(descompress, "Console_Mode")
+        Dim extractstr_emode As MemoryStream = ExtractTarByEntry(tar_data, "Console_Mode")
 
         Dim l_mode As String = ExtractMode(extractstr_emode).Replace(vbLf, "").Replace(" ", "")
 
@@ -1902,42 +1902,42 @@ Public Class get_utils
         Dim extractstr_data As MemoryStream = Nothing
         Dim vmix_data_chan_list As List(Of VMIX_Dst) = Nothing
         If ver_device.devicetype.ToLower = "quasar" Or ver_device.devicetype.ToLower = "iporthd" Or ver_device.devicetype.ToLower = "zephyr_connect" Then
-            extractstr_data = ExtractTarByEntry(descompress, "VMIX_data.cfg")
+            extractstr_data = ExtractTarByEntry(tar_data, "VMIX_data.cfg")
             vmix_data_chan_list = ExtractDestinationsQuasar(extractstr_data, ver_device)
             ' For these types the addresses come from the lwrpCommand destinations in xmlnode
             ' rather than from the backup files. xmlnode must therefore be supplied for them.
             ExtractVmixAddressQuasar(xmlnode, vmix_data_chan_list)
         ElseIf ver_device.devicetype.ToLower = "iport" Then
-            extractstr_data = ExtractTarByEntry(descompress, "VMIX_inputs.cfg")
+            extractstr_data = ExtractTarByEntry(tar_data, "VMIX_inputs.cfg")
             vmix_data_chan_list = ExtractDestinations(extractstr_data, ver_device)
         Else
-            extractstr_data = ExtractTarByEntry(descompress, "VMIX_inputs_2.cfg")
+            extractstr_data = ExtractTarByEntry(tar_data, "VMIX_inputs_2.cfg")
             vmix_data_chan_list = ExtractDestinations(extractstr_data, ver_device)
         End If
 
         ' The selector file is optional. Without it, each Selector keeps whatever the VMIX_Dst
         ' constructor set.
-        If CheckXmlExists(descompress, "VMIX_inputs_2_selector.cfg") = True Then
-            Dim extractstr_data_select As MemoryStream = ExtractTarByEntry(descompress, "VMIX_inputs_2_selector.cfg")
+        If CheckXmlExists(tar_data, "VMIX_inputs_2_selector.cfg") = True Then
+            Dim extractstr_data_select As MemoryStream = ExtractTarByEntry(tar_data, "VMIX_inputs_2_selector.cfg")
             ExtractDestinationSelector(extractstr_data_select, vmix_data_chan_list)
         End If
         Dim vmodeD As List(Of VMODE_Chan)
         ' The AES67 VMODE file takes precedence. Otherwise VMODE_data.cfg, then VMODE_inputs.cfg,
         ' then VMODE_inputs_2.cfg is used; the last is read without an existence check. A missing
         ' entry comes back as an empty stream, which LoadXml rejects.
-        If CheckXmlExists(descompress, "VMODE_inputs_aes67_2.cfg") = True Then
-            Dim extractstr_data_emode_aes67 As MemoryStream = ExtractTarByEntry(descompress, "VMODE_inputs_aes67_2.cfg")
+        If CheckXmlExists(tar_data, "VMODE_inputs_aes67_2.cfg") = True Then
+            Dim extractstr_data_emode_aes67 As MemoryStream = ExtractTarByEntry(tar_data, "VMODE_inputs_aes67_2.cfg")
             vmodeD = ExtractVmodeDestinationsAES67(extractstr_data_emode_aes67, ver_device)
         Else
-            If CheckXmlExists(descompress, "VMODE_data.cfg") = True Then
-                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(descompress, "VMODE_data.cfg")
+            If CheckXmlExists(tar_data, "VMODE_data.cfg") = True Then
+                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(tar_data, "VMODE_data.cfg")
                 vmodeD = ExtractVmodeDestinationsQuasar(extractstr_data_emode, ver_device)
                 ExtractVmodeAddressQuasar(xmlnode, vmodeD)
-            ElseIf CheckXmlExists(descompress, "VMODE_inputs.cfg") = True Then
-                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(descompress, "VMODE_inputs.cfg")
+            ElseIf CheckXmlExists(tar_data, "VMODE_inputs.cfg") = True Then
+                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(tar_data, "VMODE_inputs.cfg")
                 vmodeD = ExtractVmodeDestinations(extractstr_data_emode, ver_device)
             Else
-                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(descompress, "VMODE_inputs_2.cfg")
+                Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(tar_data, "VMODE_inputs_2.cfg")
                 vmodeD = ExtractVmodeDestinations(extractstr_data_emode, ver_device)
             End If
 
@@ -1945,24 +1945,24 @@ Public Class get_utils
         Using sw As New StreamWriter("test.txt")
 
             For Each c_src As VMIX_Chan In vmix_chan_list
-                Dim c_some As String = ""
+                Dim command As String = ""
 
                 ' enable 2 writes RTPE:0, and any other value writes 1. streamspeed 5 writes
                 ' RTPP:240 and anything else writes 12; these are the codes get_streamtype names
                 ' Standard and Live.
-                c_some = "SRC " & c_src.src &
+                command = "SRC " & c_src.src &
                 " PSNM:" & Chr(34) & c_src.name & Chr(34) &
                 " RTPE:" & If(c_src.enable = 2, "0", "1") & " RTPA:" & Chr(34) & livewire_to_multicast(c_src.sourceaddress, "From Source") & Chr(34) &
                 " SHAB:0 NCHN:2 RTPP:" & If(c_src.streamspeed = 5, "240", "12") & " INGN:0 FASM:1 RTPB:0"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioSources").AppendChild(node)
             Next
 
             ' Under Option Compare Text this also matches "quasar".
             If ver_device.devicetype = "Quasar" Then
-                Dim viqdest As String() = New String() {
+                Dim console_dsts As String() = New String() {
                     "DST 29 NAME:""Return 1"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:""lwcp://CONS.RET1_IN""",
                     "DST 30 NAME:""Return 2"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:""lwcp://CONS.RET2_IN""",
                     "DST 31 NAME:""CR SPKR"" INGN:0 ADDR:""239.192.4.6 <ST1 Ext1 Mon>"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:""lwcp://CONS.CRMON_IN""",
@@ -1972,13 +1972,13 @@ Public Class get_utils
                     "DST 35 NAME:""External PFL"" INGN:0 ADDR:""239.192.4.24 <ST1 Ext PFL>"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:""lwcp://CONS.PREV_EXT_IN""",
                     "DST 424 NAME:""External TTCR"" INGN:0 ADDR:""239.192.3.250 <Talk to CR>"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:""""",
                     "DST 425 NAME:""Ext Talkback"" INGN:0 ADDR:""239.192.4.99 <ST1 Pres AEC>"" NCHN:2 RTPB:24 LOCKED=SYSTEM IO:"""""}
-                For Each c_some As String In viqdest
+                For Each command As String In console_dsts
                     Dim node = l_xml_data.CreateElement("lwrpCommand")
-                    node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                    node.AppendChild(l_xml_data.CreateTextNode(command))
                     l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
                 Next
             ElseIf ver_device.devicetype.ToLower = "fusion" Or ver_device.devicetype.ToLower = "engine" Then
-                Dim viqdest As String() = New String() {
+                Dim console_dsts As String() = New String() {
                     "DST 29 NAME:""Return 1"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.RET1_IN""",
                     "DST 30 NAME:""Return 2"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.RET2_IN""",
                 "DST 31 NAME:""CR Monitor"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.CRMON_IN""",
@@ -1986,9 +1986,9 @@ Public Class get_utils
                 "DST 33 NAME:""Studio Monitor"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.STMON_IN""",
                     "DST 34 NAME:""Source Preview"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.PREV_SRC_IN""",
                     "DST 35 NAME:""External Preview"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM IO:""lwcp://CONS.PREV_EXT_IN"""}
-                For Each c_some As String In viqdest
+                For Each command As String In console_dsts
                     Dim node = l_xml_data.CreateElement("lwrpCommand")
-                    node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                    node.AppendChild(l_xml_data.CreateTextNode(command))
                     l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
                 Next
             ElseIf ver_device.devicetype.ToLower = "zephyr_connect" Or ver_device.devicetype.ToLower = "iport" Or ver_device.devicetype.ToLower = "iporthd" Then
@@ -2001,9 +2001,9 @@ Public Class get_utils
                     encoders(i) = String.Format("DST {0} NAME:""Encoder {1}"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM",
                                                 l_enc, l_enc)
                 Next
-                For Each c_some As String In encoders
+                For Each command As String In encoders
                     Dim node = l_xml_data.CreateElement("lwrpCommand")
-                    node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                    node.AppendChild(l_xml_data.CreateTextNode(command))
                     l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
                 Next
 
@@ -2011,7 +2011,7 @@ Public Class get_utils
 
 
             For Each c_dst As VMIX_Dst In vmix_data_chan_list ' first write destinations because modes reference them
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 ' The brackets are written pre-escaped. CreateTextNode escapes the ampersand
                 ' again, so InnerText later reads back "&lt;name&gt;", a form split_multicast_dst
@@ -2021,57 +2021,57 @@ Public Class get_utils
                 End If
                 ' The NAME text "VMIX g in n" is the string ExtractVmixAddressQuasar searches for
                 ' when it reads addresses back.
-                c_some = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMIX " & c_dst.Group & " in " & c_dst.VMIX_Chan_Num & Chr(34) &
+                command = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMIX " & c_dst.Group & " in " & c_dst.VMIX_Chan_Num & Chr(34) &
                 " INGN: 0 ADDR:" & Chr(34) & livewire_to_multicast(c_dst.Channel, c_dst.Stream_Type) & l_addr & Chr(34) & " LOCKED=SYSTEM"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
             For Each c_dst As VMODE_Chan In vmodeD
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 If c_dst.Source_Name <> "" Then
                     l_addr = " &lt;" & c_dst.Source_Name & "&gt;"
                 End If
                 ' VMODE destinations always get the From Source prefix, whatever their stream
                 ' type.
-                c_some = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMODE " & c_dst.VMODE_Chan_Num & Chr(34) &
+                command = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMODE " & c_dst.VMODE_Chan_Num & Chr(34) &
                 " INGN: 0 ADDR:" & Chr(34) & livewire_to_multicast(c_dst.Channel, "From Source") & l_addr & Chr(34) & " LOCKED=SYSTEM"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
             ' The settings commands follow all DST lines, so each refers to a destination already
             ' listed.
             For Each c_dst As VMIX_Dst In vmix_data_chan_list
 
-                Dim c_some As String = ""
+                Dim command As String = ""
 
                 ' When Selector is empty, INPUT is written as EXTERNAL.
-                c_some = "VMIX " & c_dst.Group &
+                command = "VMIX " & c_dst.Group &
                 " FADER:" & c_dst.VMIX_Chan_Num & " TIMEUP:." & c_dst.Time_UP & " TIMEDOWN:." & c_dst.Time_DOWN &
                 " GAIN:" & c_dst.Gain & " STATE:" & c_dst.RAMP &
                 " INPUT:" & If(c_dst.Selector = "", "EXTERNAL", c_dst.Selector)
 
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
 
             Next
 
             For Each c_dst As VMODE_Chan In vmodeD
 
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 If c_dst.Source_Name <> "" Then
                     l_addr = " &lt;" & c_dst.Source_Name & "&gt;"
                 End If
-                c_some = "VMODE " & c_dst.VMODE_Chan_Num & " SELECTOR:" & c_dst.Input_Selector & " AUDIOMODE:" & c_dst.Audio_Mode
+                command = "VMODE " & c_dst.VMODE_Chan_Num & " SELECTOR:" & c_dst.Input_Selector & " AUDIOMODE:" & c_dst.Audio_Mode
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
         End Using
@@ -2167,19 +2167,19 @@ Public Class get_utils
 
         l_xml_data.AppendChild(root)
 
-        Dim x_struct_data As New XmlDocument
-        x_struct_data.Load(filename)
-        Dim descompress As MemoryStream = DecompressFile(loadbase64(x_struct_data))
+        Dim backup_xml As New XmlDocument
+        backup_xml.Load(filename)
+        Dim tar_data As MemoryStream = DecompressFile(loadbase64(backup_xml))
 
-        Dim extractstr As MemoryStream = ExtractTarByEntry(descompress, "tesereZEPHIER16.cfg")
+        Dim extractstr As MemoryStream = ExtractTarByEntry(tar_data, "tesereZEPHIER16.cfg")
         Dim vmix_chan_list As List(Of VMIX_Chan) = ExtractSources(extractstr, ver_device)
         Dim c_lwrp_dns As String = ExtractDNS(extractstr)
         Dim ver As String = ""
-        If x_struct_data.SelectSingleNode("configuration/VDM/VER") IsNot Nothing Then
-            ver = x_struct_data.SelectSingleNode("configuration/VDM/VER").InnerText
+        If backup_xml.SelectSingleNode("configuration/VDM/VER") IsNot Nothing Then
+            ver = backup_xml.SelectSingleNode("configuration/VDM/VER").InnerText
         End If
 
-        Dim extractstr_emode As MemoryStream = ExtractTarByEntry(descompress, "Console_Mode")
+        Dim extractstr_emode As MemoryStream = ExtractTarByEntry(tar_data, "Console_Mode")
 
         Dim l_mode As String = ExtractMode(extractstr_emode).Replace(vbLf, "").Replace(" ", "")
 
@@ -2193,32 +2193,32 @@ Public Class get_utils
         VERtext.AppendChild(l_xml_data.CreateTextNode(ver))
         l_xml_data.SelectSingleNode("configuration").SelectSingleNode("VDM").AppendChild(VERtext)
 
-        Dim extractstr_data As MemoryStream = ExtractTarByEntry(descompress, "VMIXzephier_inputs.cfg")
+        Dim extractstr_data As MemoryStream = ExtractTarByEntry(tar_data, "VMIXzephier_inputs.cfg")
         Dim vmix_data_chan_list As List(Of VMIX_Dst) = ExtractDestinations(extractstr_data, ver_device)
         ' The selector entry is read without an existence check. A missing entry yields an empty
         ' stream, whose parse error ExtractDestinationSelector swallows.
-        Dim extractstr_data_select As MemoryStream = ExtractTarByEntry(descompress, "VMIXzephier_inputs_selector.cfg")
+        Dim extractstr_data_select As MemoryStream = ExtractTarByEntry(tar_data, "VMIXzephier_inputs_selector.cfg")
         ExtractDestinationSelector(extractstr_data_select, vmix_data_chan_list)
         Dim vmodeD As List(Of VMODE_Chan)
-        If CheckXmlExists(descompress, "VMODE_inputs_aes67_2.cfg") = True Then
-            Dim extractstr_data_emode_aes67 As MemoryStream = ExtractTarByEntry(descompress, "VMODE_inputs_aes67_2.cfg")
+        If CheckXmlExists(tar_data, "VMODE_inputs_aes67_2.cfg") = True Then
+            Dim extractstr_data_emode_aes67 As MemoryStream = ExtractTarByEntry(tar_data, "VMODE_inputs_aes67_2.cfg")
             vmodeD = ExtractVmodeDestinationsAES67(extractstr_data_emode_aes67, ver_device)
         Else
-            Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(descompress, "VMODEzephier_inputs.cfg")
+            Dim extractstr_data_emode As MemoryStream = ExtractTarByEntry(tar_data, "VMODEzephier_inputs.cfg")
             vmodeD = ExtractVmodeDestinations(extractstr_data_emode, ver_device)
         End If
         Using sw As New StreamWriter("test.txt")
 
             For Each c_src As VMIX_Chan In vmix_chan_list
-                Dim c_some As String = ""
+                Dim command As String = ""
 
-                c_some = "SRC " & c_src.src &
+                command = "SRC " & c_src.src &
                 " PSNM:" & Chr(34) & c_src.name & Chr(34) &
                 " RTPE:" & If(c_src.enable = 2, "0", "1") & " RTPA:" & Chr(34) & livewire_to_multicast(c_src.sourceaddress, "From Source") & Chr(34) &
                 " SHAB:0 NCHN:2 RTPP:" & If(c_src.streamspeed = 5, "240", "12") & " INGN:0 FASM:1 RTPB:0"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioSources").AppendChild(node)
             Next
 
@@ -2230,66 +2230,66 @@ Public Class get_utils
                 encoders(i) = String.Format("DST {0} NAME:""Encoder {1}"" INGN:0 ADDR:""255.255.255.255"" NCHN:2 LOCKED=SYSTEM",
                                             l_enc, l_enc)
             Next
-            For Each c_some As String In encoders
+            For Each command As String In encoders
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
 
             For Each c_dst As VMIX_Dst In vmix_data_chan_list ' first write destinations because modes reference them
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 If c_dst.Source_Name <> "" Then
                     l_addr = " &lt;" & c_dst.Source_Name & "&gt;"
                 End If
-                c_some = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMIX " & c_dst.Group & " in " & c_dst.VMIX_Chan_Num & Chr(34) &
+                command = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMIX " & c_dst.Group & " in " & c_dst.VMIX_Chan_Num & Chr(34) &
                 " INGN: 0 ADDR:" & Chr(34) & livewire_to_multicast(c_dst.Channel, c_dst.Stream_Type) & l_addr & Chr(34) & " LOCKED=SYSTEM"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
             For Each c_dst As VMODE_Chan In vmodeD
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 If c_dst.Source_Name <> "" Then
                     l_addr = " &lt;" & c_dst.Source_Name & "&gt;"
                 End If
-                c_some = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMODE " & c_dst.VMODE_Chan_Num & Chr(34) &
+                command = "DST " & c_dst.RealDST & " NAME:" & Chr(34) & "VMODE " & c_dst.VMODE_Chan_Num & Chr(34) &
                 " INGN: 0 ADDR:" & Chr(34) & livewire_to_multicast(c_dst.Channel, "From Source") & l_addr & Chr(34) & " LOCKED=SYSTEM"
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
             For Each c_dst As VMIX_Dst In vmix_data_chan_list
 
-                Dim c_some As String = ""
+                Dim command As String = ""
 
                 ' Unlike GetEngineBase64, an empty selector is written as is, with no EXTERNAL
                 ' default.
-                c_some = "VMIX " & c_dst.Group &
+                command = "VMIX " & c_dst.Group &
                 " FADER:" & c_dst.VMIX_Chan_Num & " TIMEUP:." & c_dst.Time_UP & " TIMEDOWN:." & c_dst.Time_DOWN &
                 " GAIN:" & c_dst.Gain & " STATE:" & c_dst.RAMP &
                 " INPUT:" & c_dst.Selector
 
 
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
 
             Next
 
             For Each c_dst As VMODE_Chan In vmodeD
 
-                Dim c_some As String = ""
+                Dim command As String = ""
                 Dim l_addr As String = ""
                 If c_dst.Source_Name <> "" Then
                     l_addr = " &lt;" & c_dst.Source_Name & "&gt;"
                 End If
-                c_some = "VMODE " & c_dst.VMODE_Chan_Num & " SELECTOR:" & c_dst.Input_Selector & " AUDIOMODE:" & c_dst.Audio_Mode
+                command = "VMODE " & c_dst.VMODE_Chan_Num & " SELECTOR:" & c_dst.Input_Selector & " AUDIOMODE:" & c_dst.Audio_Mode
                 Dim node = l_xml_data.CreateElement("lwrpCommand")
-                node.AppendChild(l_xml_data.CreateTextNode(c_some))
+                node.AppendChild(l_xml_data.CreateTextNode(command))
                 l_xml_data.SelectSingleNode("configuration").SelectSingleNode("audioDestinations").AppendChild(node)
             Next
         End Using
@@ -2539,12 +2539,12 @@ Public Class get_utils
     ''' <param name="xml"></param>
     ''' <returns></returns>
     Private Shared Function loadbase64(xml As XmlDocument) As MemoryStream
-        Dim encupdate As String
+        Dim base64_zip As String
         ' The payload is base64 of a zip archive. The first entry whose name does not contain
         ' ".ini" is returned whole. If every entry is .ini, the function returns Nothing.
-        encupdate = xml.SelectSingleNode("configuration/configFiles/filesZip").InnerText
+        base64_zip = xml.SelectSingleNode("configuration/configFiles/filesZip").InnerText
         Dim data() As Byte
-        data = System.Convert.FromBase64String(encupdate)
+        data = System.Convert.FromBase64String(base64_zip)
         Dim s As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(New MemoryStream(data))
         Dim theEntry As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim directoryName As String = String.Empty
@@ -2572,9 +2572,9 @@ Public Class get_utils
                     fileName = fileName.Replace("\ ", "\")
 
                     ' create directory
-                    Dim directoryName22 As String = Path.GetDirectoryName(fileName)
-                    If Directory.Exists(directoryName22) = False Then
-                        Directory.CreateDirectory(directoryName22)
+                    Dim entry_directory As String = Path.GetDirectoryName(fileName)
+                    If Directory.Exists(entry_directory) = False Then
+                        Directory.CreateDirectory(entry_directory)
                     End If
                     Dim content As New MemoryStream
                     Dim size As Integer = 2048
@@ -2649,13 +2649,13 @@ Public Class get_utils
 
         End If
     End Sub
-    Public Shared Function CheckXmlExists(tarFileName As MemoryStream, targetfile As String) As Boolean
+    Public Shared Function CheckXmlExists(tar_data As MemoryStream, targetfile As String) As Boolean
         Dim prev_dir As String = ""
         ' The tar is written to export.tar in the application folder and read back from there, so
         ' that folder must be writable. CheckXmlExists and ExtractTarByEntry share this path, so
         ' their calls must not overlap.
         Dim tarFileS As New IO.FileStream(My.Application.Info.DirectoryPath & "\export.tar", FileMode.Create)
-        tarFileS.Write(tarFileName.GetBuffer, 0, CInt(tarFileName.Length))
+        tarFileS.Write(tar_data.GetBuffer, 0, CInt(tar_data.Length))
         tarFileS.Flush()
         tarFileS.Close()
 
@@ -2693,10 +2693,10 @@ Public Class get_utils
         File.Delete(My.Application.Info.DirectoryPath & "\export.tar")
         Return False
     End Function
-    Public Shared Function ExtractTarByEntry(tarFileName As MemoryStream, targetfile As String) As MemoryStream
+    Public Shared Function ExtractTarByEntry(tar_data As MemoryStream, targetfile As String) As MemoryStream
         Dim prev_dir As String = ""
         Dim tarFileS As New IO.FileStream(My.Application.Info.DirectoryPath & "\export.tar", FileMode.Create)
-        tarFileS.Write(tarFileName.GetBuffer, 0, CInt(tarFileName.Length))
+        tarFileS.Write(tar_data.GetBuffer, 0, CInt(tar_data.Length))
         tarFileS.Flush()
         tarFileS.Close()
 
