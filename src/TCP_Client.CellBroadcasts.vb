@@ -18,11 +18,11 @@ Partial Public Class TCP_Client
             If row.Cells(0).Value = channel Then
                 ' Converting an empty cell to Boolean gives False, so an unset flag is reported as
                 ' NO-CLIP or NO-LOW.
-                Dim left_clip As Boolean = dgv.Rows.Item(row.Index).Cells(8).Value
-                Dim right_clip As Boolean = dgv.Rows.Item(row.Index).Cells(9).Value
+                Dim send_clip As Boolean = dgv.Rows.Item(row.Index).Cells(8).Value
+                Dim send_low As Boolean = dgv.Rows.Item(row.Index).Cells(9).Value
 
                 ' The column 8 flag alone decides both the .L and .R clip lines.
-                If left_clip = True Then
+                If send_clip = True Then
                     broadcastmessage("LVL " & dgv.Rows.Item(row.Index).Cells(0).Value & ".L CLIP" & vbCrLf, ver_device.guid, get_utils.subscriptiontype.meter)
                     broadcastmessage("LVL " & dgv.Rows.Item(row.Index).Cells(0).Value & ".R CLIP" & vbCrLf, ver_device.guid, get_utils.subscriptiontype.meter)
                 Else
@@ -31,7 +31,7 @@ Partial Public Class TCP_Client
                 End If
 
                 ' The column 9 flag alone decides both the .L and .R LOW lines.
-                If right_clip = True Then
+                If send_low = True Then
                     broadcastmessage("LVL " & dgv.Rows.Item(row.Index).Cells(0).Value & ".L LOW" & vbCrLf, ver_device.guid, get_utils.subscriptiontype.meter)
                     broadcastmessage("LVL " & dgv.Rows.Item(row.Index).Cells(0).Value & ".R LOW" & vbCrLf, ver_device.guid, get_utils.subscriptiontype.meter)
                 Else

@@ -95,9 +95,9 @@ Partial Public Class TCP_Client
                     If decoderrow.Cells(1).Value = "Enabled" Then
                         ' Columns 2 and 3 each hold a decoder address, and each filled one gets
                         ' its own DST line under the same DEC# name.
-                        For buscounter = 2 To 3
-                            If decoderrow.Cells(buscounter).Value <> "" And decoderrow.Cells(1).Value = "Enabled" Then
-                                Dim newip As String = decoderrow.Cells(buscounter).Value.Replace("mcast://", "").Replace("udp://", "").Replace("tcp://", "")
+                        For col = 2 To 3
+                            If decoderrow.Cells(col).Value <> "" And decoderrow.Cells(1).Value = "Enabled" Then
+                                Dim newip As String = decoderrow.Cells(col).Value.Replace("mcast://", "").Replace("udp://", "").Replace("tcp://", "")
                                 SendMessage("DST DEC#" & decoderrow.Cells(0).Value & " NAME:" & """" & "Decoder" & decoderrow.Cells(0).Value & """" & " ADDR:" & """" & newip & """" & " IO:" & """" & "lwcp://DEC#" & decoderrow.Cells(0).Value & ".A0" & """" & vbNewLine)
                             End If
                         Next
@@ -193,11 +193,11 @@ Partial Public Class TCP_Client
 
     Public Shared Sub process_pdm_control(pin As Integer, port As String, ip As String, Optional value As String = "")
         'loop each master device and handle the keyphresses.
-        For Each tempdevice In MainForm.f.pdms
+        For Each pdm_panel In MainForm.f.pdms
             ' Every panel device with this IP gets the message, and if none match, nothing
             ' happens.
-            If tempdevice.ip = ip Then
-                tempdevice.process_gpo_message(pin, port, value)
+            If pdm_panel.ip = ip Then
+                pdm_panel.process_gpo_message(pin, port, value)
             End If
         Next
 

@@ -212,19 +212,19 @@ Partial Public Class TCP_Client
 
         With Me.ver_device
             If .tabcontrol IsNot Nothing Then
-                Dim dgw_tzd As DataGridView = TryCast(.tabcontrol.Controls("gpio").Controls(0).Controls(0), DataGridView)
+                Dim dgw_gpio As DataGridView = TryCast(.tabcontrol.Controls("gpio").Controls(0).Controls(0), DataGridView)
                 If gpio_num = "" Then
                     SendMessage("BEGIN" & vbCr & vbLf)
-                    For Each dgwr_tzd As DataGridViewRow In dgw_tzd.Rows
-                        SendMessage("CFG GPIO#" & dgwr_tzd.Cells(0).Value & " ENAB:" & get_utils.get_enabled_value(dgwr_tzd.Cells(1).Value) & vbCr & vbLf)
+                    For Each dgwr_gpio As DataGridViewRow In dgw_gpio.Rows
+                        SendMessage("CFG GPIO#" & dgwr_gpio.Cells(0).Value & " ENAB:" & get_utils.get_enabled_value(dgwr_gpio.Cells(1).Value) & vbCr & vbLf)
                     Next
                     SendMessage("END" & vbCr & vbLf)
 
                 Else
                     SendMessage("BEGIN" & vbCr & vbLf)
-                    For Each dgwr_tzd As DataGridViewRow In dgw_tzd.Rows
-                        If dgwr_tzd.Cells(0).Value = gpio_num Then
-                            SendMessage("CFG GPIO#" & dgwr_tzd.Cells(0).Value & " ENAB:" & get_utils.get_enabled_value(dgwr_tzd.Cells(1).Value) & vbCr & vbLf)
+                    For Each dgwr_gpio As DataGridViewRow In dgw_gpio.Rows
+                        If dgwr_gpio.Cells(0).Value = gpio_num Then
+                            SendMessage("CFG GPIO#" & dgwr_gpio.Cells(0).Value & " ENAB:" & get_utils.get_enabled_value(dgwr_gpio.Cells(1).Value) & vbCr & vbLf)
                             Exit For
                         End If
                     Next

@@ -10,7 +10,7 @@ Public Delegate Sub dataoutEventHandler(msg As log_message, key As String)
 Partial Public Class TCP_Client
     Public Shared AllClients93 As New System.Collections.Hashtable
     Public Shared AllClient93 As New List(Of TCP_Client)
-    Public Shared wait_aSec As String = ""
+    Public Shared message_lock As String = ""
     Private _client As TcpClient
     Private data() As Byte
     Public Shared Event whocon As whoconEventHandler
@@ -71,9 +71,9 @@ Partial Public Class TCP_Client
                     whoDisconnected = _clientIP
                     Dim kount As Integer = AllClient93.Count - 1
                     For index As Integer = 0 To kount
-                        Dim thissource As TCP_Client = AllClient93.Item(index)
+                        Dim thisclient As TCP_Client = AllClient93.Item(index)
 
-                        If thissource Is Me Then
+                        If thisclient Is Me Then
                             AllClient93.RemoveAt(index)
                             Exit For
                         End If
@@ -87,8 +87,8 @@ Partial Public Class TCP_Client
                 Else
                     messageReceived = System.Text.Encoding.UTF8.GetString(data, 0, bytesIn)
                     ' Use available data
-                    Dim sources() As String = Split(messageReceived, vbCrLf, , vbTextCompare)
-                    For Each thismessage As String In sources
+                    Dim lines() As String = Split(messageReceived, vbCrLf, , vbTextCompare)
+                    For Each thismessage As String In lines
 
                         thismessage = thismessage.Replace(vbCr, "")
                         thismessage = thismessage.Replace(vbLf, "")
@@ -133,10 +133,10 @@ Partial Public Class TCP_Client
         Dim kount As Integer = TCP_Client.AllClient93.Count - 1
             For index As Integer = kount To 0 Step -1
                 Try
-                Dim thissource As TCP_Client = TCP_Client.AllClient93.Item(index)
-                If thissource IsNot Me Then Continue For
-                thissource._client.Close()
-                TCP_Client.AllClients93.Remove(thissource._clientIP)
+                Dim thisclient As TCP_Client = TCP_Client.AllClient93.Item(index)
+                If thisclient IsNot Me Then Continue For
+                thisclient._client.Close()
+                TCP_Client.AllClients93.Remove(thisclient._clientIP)
                 TCP_Client.AllClient93.RemoveAt(index)
 
 
@@ -155,15 +155,15 @@ Partial Public Class TCP_Client
         SyncLock AllClient93
         Dim kount As Integer = TCP_Client.AllClient93.Count - 1
         For index As Integer = 0 To kount
-            Dim thissource As TCP_Client = TCP_Client.AllClient93.Item(index)
-            If thissource.whoConnected = ip & ":" & port Then
-                thissource._client.Close()
+            Dim thisclient As TCP_Client = TCP_Client.AllClient93.Item(index)
+            If thisclient.whoConnected = ip & ":" & port Then
+                thisclient._client.Close()
                 TCP_Client.AllClients93.Remove(ip & ":" & port)
 
                 TCP_Client.AllClient93.RemoveAt(index)
 
                 whoDisconnected = ip & ":" & port
-                RaiseEvent whodiscon(whoDisconnected, thissource.ver_device)
+                RaiseEvent whodiscon(whoDisconnected, thisclient.ver_device)
                 Exit For
             End If
         Next
@@ -177,11 +177,11 @@ Partial Public Class TCP_Client
 
             If _client.Connected Then
                 SyncLock _client.GetStream
-                    Dim sourcenetwork As NetworkStream = _client.GetStream()
+                    Dim stream As NetworkStream = _client.GetStream()
                     Dim outbuffer As Byte() = System.Text.Encoding.ASCII.GetBytes(message)
                     If _client.Connected Then
-                        sourcenetwork.Write(outbuffer, 0, outbuffer.Length)
-                        sourcenetwork.Flush()
+                        stream.Write(outbuffer, 0, outbuffer.Length)
+                        stream.Flush()
                     Else
                         _client.Close()
                         Exit Sub
@@ -208,23 +208,23 @@ Partial Public Class TCP_Client
     End Sub
 
 
-    Public Shared Sub broadcastmessage(ByVal msg As String, ByVal clientip As String, ByVal type As get_utils.subscriptiontype)
-        For Each thissource As TCP_Client In Clients93()
+    Public Shared Sub broadcastmessage(ByVal msg As String, ByVal guid As String, ByVal type As get_utils.subscriptiontype)
+        For Each thisclient As TCP_Client In Clients93()
 
 
-            If clientip = thissource.ver_device.guid Then
-                If getsubscription(thissource, type) Or thissource._clientIP.ToString.Contains("127.0.0.1") Then
-                    Dim amsg As New log_message(Date.Now, "LWRD", "TX", thissource._clientIP.ToString, thissource.ver_device.ip, msg)
-                    RaiseEvent dataout(amsg, thissource.ver_device.guid)
+            If guid = thisclient.ver_device.guid Then
+                If getsubscription(thisclient, type) Or thisclient._clientIP.ToString.Contains("127.0.0.1") Then
+                    Dim amsg As New log_message(Date.Now, "LWRD", "TX", thisclient._clientIP.ToString, thisclient.ver_device.ip, msg)
+                    RaiseEvent dataout(amsg, thisclient.ver_device.guid)
 
 
                     Try
-                        With thissource._client
+                        With thisclient._client
                             If .Connected Then
-                                Dim sourcenetwork As NetworkStream = .GetStream()
+                                Dim stream As NetworkStream = .GetStream()
                                 Dim outbuffer As Byte() = System.Text.Encoding.ASCII.GetBytes(msg)
-                                sourcenetwork.Write(outbuffer, 0, outbuffer.Length)
-                                sourcenetwork.Flush()
+                                stream.Write(outbuffer, 0, outbuffer.Length)
+                                stream.Flush()
                             Else
                                 .Close()
                             End If
@@ -238,14 +238,14 @@ Partial Public Class TCP_Client
         Next
     End Sub
 
-    Public Sub ProcessMessage(ByVal str As String, ByVal theIP As String, ByVal ip As String)
+    Public Sub ProcessMessage(ByVal str As String, ByVal client_ip As String, ByVal local_ip As String)
 
 
-        Dim msg As New log_message(Date.Now, "LWRD", "RX", theIP, ip.ToString, str)
+        Dim msg As New log_message(Date.Now, "LWRD", "RX", client_ip, local_ip.ToString, str)
 
-        RaiseEvent dataout(msg, ip.ToString)
+        RaiseEvent dataout(msg, local_ip.ToString)
         Dim strarray As String() = Split(str, " ", , vbTextCompare)
-        SyncLock wait_aSec
+        SyncLock message_lock
             If strarray(0) <> "" Then 'we need to ignore null ccommands and just wait for enter.
                 If strarray(0) = "LOGIN" Then
                     whologgedin = True
