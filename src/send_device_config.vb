@@ -506,13 +506,13 @@ Public Class send_device_config
                             Continue For
                         End If
 
-                        Dim mixtype As v_mix = tp.Controls(0)
+                        Dim mixer As v_mix = tp.Controls(0)
                         ' VB adds an Integer and a String numerically, so this is the page's base
                         ' number plus tcounter minus one. For example, a base of 20 with tcounter
                         ' 1 gives 20, and the loop then sends faders 1 to 5 as SRC 20 to 24.
                         Dim s As Integer = get_src_from_vmix(tp.Name.Replace("vmix", "")) + (tcounter - 1).ToString
                         Dim sn As String
-                        Dim ip As String
+                        Dim srcnum As String
                         Dim gain As String
                         Dim stream As String
 
@@ -520,18 +520,18 @@ Public Class send_device_config
                         ' or .Text throws.
                         While tcounter < 6
 
-                            Dim txtsrcname As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_outsrcnam")
-                            Dim txtsrcip As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_outsrcnum")
-                            Dim cmb As ComboBox = mixtype.Controls("vmix" + tcounter.ToString + "_outsrctype")
-                            Dim txtgain As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_gain")
+                            Dim txtsrcname As TextBox = mixer.Controls("vmix" + tcounter.ToString + "_outsrcnam")
+                            Dim txtsrcnum As TextBox = mixer.Controls("vmix" + tcounter.ToString + "_outsrcnum")
+                            Dim cmb As ComboBox = mixer.Controls("vmix" + tcounter.ToString + "_outsrctype")
+                            Dim txtgain As TextBox = mixer.Controls("vmix" + tcounter.ToString + "_gain")
                             sn = txtsrcname.Text
-                            ip = txtsrcip.Text
+                            srcnum = txtsrcnum.Text
                             gain = txtgain.Text
                             stream = cmb.Text
 
                             ' Every fader source is sent enabled, stereo (NCHN:2), with SHAB, FASM
                             ' and RTPB fixed. IO links the source to that mixer's FADER_OUT#n.
-                            SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:" & gain & " FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_OUT#" & tcounter.ToString & Chr(34) & vbCrLf)
+                            SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(srcnum, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:" & gain & " FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_OUT#" & tcounter.ToString & Chr(34) & vbCrLf)
                             s = s + 1
                             tcounter = tcounter + 1
 
@@ -540,13 +540,13 @@ Public Class send_device_config
                         ' The sub output has its own number lookup and always goes out with input
                         ' gain 0.
                         s = get_src_from_vmixsub(tp.Name.Replace("vmix", "")).ToString
-                        Dim txtsrcname2 As TextBox = mixtype.Controls("vmix_sub_name")
-                        Dim txtsrcip2 As TextBox = mixtype.Controls("vmix_sub_srcnum")
-                        Dim cmb2 As ComboBox = mixtype.Controls("vmix_sub_outsrctype")
+                        Dim txtsrcname2 As TextBox = mixer.Controls("vmix_sub_name")
+                        Dim txtsrcnum2 As TextBox = mixer.Controls("vmix_sub_srcnum")
+                        Dim cmb2 As ComboBox = mixer.Controls("vmix_sub_outsrctype")
                         sn = txtsrcname2.Text
-                        ip = txtsrcip2.Text
+                        srcnum = txtsrcnum2.Text
                         stream = cmb2.Text
-                        SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(ip, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:0 FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".SUB_OUT" & Chr(34) & vbCrLf)
+                        SendMsgTx("SRC " & s & " PSNM:" & Chr(34) & sn & Chr(34) & " RTPE:1 RTPA:" & Chr(34) & livewire_to_multicast(srcnum, "From Source") & Chr(34) & " SHAB:0 NCHN:2 RTPP:" & get_streamtype_value(stream) & " INGN:0 FASM:1 RTPB:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".SUB_OUT" & Chr(34) & vbCrLf)
 
                     ElseIf tp.Name.ToLower.Contains("vmode") Then
                         Dim vmode As v_mode = tp.Controls("v_mode")
@@ -648,11 +648,11 @@ Public Class send_device_config
                     Dim tcounter As Integer = 1
                     If tp.Name.ToLower.Contains("vmix") Then
 
-                        Dim mixtype As v_mix = tp.Controls(0)
-                        If mixtype Is Nothing = False Then
+                        Dim mixer As v_mix = tp.Controls(0)
+                        If mixer Is Nothing = False Then
                             Dim name As String
                             Dim name_src As String
-                            Dim ip As String
+                            Dim srcnum As String
 
                             While tcounter < 6
                                 If dev.config.vmix = VirtualDeviceManager.Device.vmix_type.engine Then
@@ -663,15 +663,15 @@ Public Class send_device_config
                                 Else
                                     d = get_dst_from_vmixiport(tp.Name.Replace("vmix", "")) + (tcounter - 1).ToString
                                 End If
-                                Dim txtsrcname As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_srcname")
-                                Dim txtsrcip As TextBox = mixtype.Controls("vmix" + tcounter.ToString + "_srcnum")
+                                Dim txtsrcname As TextBox = mixer.Controls("vmix" + tcounter.ToString + "_srcname")
+                                Dim txtsrcnum As TextBox = mixer.Controls("vmix" + tcounter.ToString + "_srcnum")
                                 ' The destination name is always "VMIX n in k". The textbox name
                                 ' is appended to ADDR in angle brackets only when it is not empty.
                                 name = Chr(34) & "VMIX " & tp.Name.Replace("vmix", "") & " in " & tcounter & Chr(34)
-                                ip = txtsrcip.Text
+                                srcnum = txtsrcnum.Text
                                 name_src = txtsrcname.Text
                                 If name_src <> "" Then name_src = " <" & name_src & ">"
-                                SendMsgTx("DST " & d & " NAME:" & name & " INGN:0 ADDR:" & Chr(34) & livewire_to_multicast(ip, "From Source") & name_src & Chr(34) & " NCHN:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_IN#" & tcounter.ToString & Chr(34) & vbCrLf)
+                                SendMsgTx("DST " & d & " NAME:" & name & " INGN:0 ADDR:" & Chr(34) & livewire_to_multicast(srcnum, "From Source") & name_src & Chr(34) & " NCHN:0 IO:" & Chr(34) & "lwcp://VMIX.SUB#" & tp.Name.Replace("vmix", "") & ".FADER_IN#" & tcounter.ToString & Chr(34) & vbCrLf)
                                 d = d + 1
                                 tcounter = tcounter + 1
                             End While
@@ -685,8 +685,8 @@ Public Class send_device_config
                     ElseIf tp.Name.ToLower = "destinations" Then
                         ' The grid is the first control of the page's destpanel.
                         Dim dv As DataGridView = tp.Controls(0).Controls(0)
-                        For Each vmoderow As DataGridViewRow In dv.Rows
-                            SendMsgTx("DST " & dv.Rows(vmoderow.Index).Cells(0).Value & " NAME:" & Chr(34) & dv.Rows(vmoderow.Index).Cells(1).Value & Chr(34) & " INGN:0" & " ADDR:" & Chr(34) & livewire_to_multicast(dv.Rows(vmoderow.Index).Cells(2).Value, dv.Rows(vmoderow.Index).Cells(3).Value) & Chr(34) & " NCHN:2 IO:" & Chr(34) & "lwcp://ENC#" & dv.Rows(vmoderow.Index).Cells(0).Value & ".LW_IN" & Chr(34) & vbCrLf)
+                        For Each dstrow As DataGridViewRow In dv.Rows
+                            SendMsgTx("DST " & dv.Rows(dstrow.Index).Cells(0).Value & " NAME:" & Chr(34) & dv.Rows(dstrow.Index).Cells(1).Value & Chr(34) & " INGN:0" & " ADDR:" & Chr(34) & livewire_to_multicast(dv.Rows(dstrow.Index).Cells(2).Value, dv.Rows(dstrow.Index).Cells(3).Value) & Chr(34) & " NCHN:2 IO:" & Chr(34) & "lwcp://ENC#" & dv.Rows(dstrow.Index).Cells(0).Value & ".LW_IN" & Chr(34) & vbCrLf)
                         Next
                     End If
                 Next
