@@ -13,7 +13,7 @@ Public Class LivewireSource
     Public PrimarySourceId
     Public Terminal As LivewireTerminal
     Public AllocationText As String
-    Sub New(term As LivewireTerminal, version As Int32, name As String, fast As Byte, sourceaddress As IPAddress, backfeedaddress As IPAddress, count As Integer, encode As encodeFormat, int As Integer)
+    Sub New(term As LivewireTerminal, version As Int32, name As String, fast As Byte, sourceaddress As IPAddress, backfeedaddress As IPAddress, count As Integer, encode As encodeFormat, iPortGroup As Integer)
         Me.version = version
         Me.name = name
         Me.fast = fast

@@ -348,40 +348,40 @@ Public Class PDM
         End If
     End Sub
 
-    Public Sub build_gpi_message(ByVal state_ As String, ByVal pin As String, Optional ByVal sendupdate As Boolean = False)
+    Public Sub build_gpi_message(ByVal lamp As String, ByVal level As String, Optional ByVal sendupdate As Boolean = False)
         Dim p As Integer
-        Dim pin_ As Integer
+        Dim pin As Integer
         Dim cell As Integer = 1
         Try
 
             p = 1
             While p <= 4
-                pin_ = 1
-                While pin_ <= 5
+                pin = 1
+                While pin <= 5
                     ' Every GPO pin whose selection matches the function is written, so one
                     ' function can drive several pins across ports. An exception from a lookup or
                     ' from the grid ends the scan, leaving any remaining pins unwritten.
-                    Dim selected_item As Object = CType(Panel1.Controls("port" + p.ToString + "_gpo_pin" + pin_.ToString), ComboBox).SelectedItem
-                    If selected_item = state_ Then
-                        InvokeDatagrid(gpi, p - 1, cell, pin)
+                    Dim selected_item As Object = CType(Panel1.Controls("port" + p.ToString + "_gpo_pin" + pin.ToString), ComboBox).SelectedItem
+                    If selected_item = lamp Then
+                        InvokeDatagrid(gpi, p - 1, cell, level)
                         Select Case p - 1
                             Case 0
                                 ' port arrays are indexed by pin number 1 to 5, which is why they
                                 ' are declared with six slots.
-                                port1(pin_) = pin
+                                port1(pin) = level
                             Case 1
-                                port2(pin_) = pin
+                                port2(pin) = level
                             Case 2
-                                port3(pin_) = pin
+                                port3(pin) = level
                             Case 3
-                                port4(pin_) = pin
+                                port4(pin) = level
                         End Select
                     End If
                     ' Pin N of a port maps to grid column 2N-1, so pins 1 to 5 land in cells 1, 3,
                     ' 5, 7 and 9. These are the same columns check_gpi_port reads. The row is the
                     ' port number minus one.
                     cell += 2
-                    pin_ += 1
+                    pin += 1
                 End While
                 cell = 1
                 p += 1

@@ -27,7 +27,7 @@ Public Class CMsgPacket
 		Me.Id = ReadHeader(bin)
 
 		' decode the number of Tags
-		Dim nValues As UShort = ReadInt16(bin)
+		Dim nValues As UShort = ReadUInt16(bin)
 
 		' decode the tags
 		For i As Integer = 0 To nValues - 1
@@ -131,26 +131,26 @@ Public Class CMsgPacket
 				Return ReadInt32(bin)
 
 			Case DataTypes.String
-				length = ReadInt16(bin)
+				length = ReadUInt16(bin)
 				Dim s As String = System.Text.Encoding.Default.GetString(bin.ReadBytes(length))
 				Return s
 
 			Case DataTypes.ByteArray
-				length = ReadInt16(bin)
+				length = ReadUInt16(bin)
 				Return bin.ReadBytes(length)
 
 			Case CType(49, DataTypes), CType(78, DataTypes)
-				length = ReadInt16(bin)
+				length = ReadUInt16(bin)
 				Return bin.ReadBytes(length)
 
 			Case DataTypes.WordInt16
-				Return ReadInt16(bin)
+				Return ReadUInt16(bin)
 
 			Case DataTypes.WordArray
-				Return ReadInt16Array(bin)
+				Return ReadInt16(bin)
 
 			Case DataTypes.NestMessage
-				Return ReadInt16(bin)
+				Return ReadUInt16(bin)
 
 			Case DataTypes.QWordInt64
 				Return ReadInt64(bin)
@@ -181,13 +181,13 @@ Public Class CMsgPacket
 	''' Values on the wire are big-endian and BitConverter reads the machine order, so the bytes are
 	''' reversed; 01 02 reads as 258. Fewer than 2 bytes left makes BitConverter throw.
 	''' </summary>
-	Protected Shared Function ReadInt16(ByVal bin As BinaryReader) As UInt16
+	Protected Shared Function ReadUInt16(ByVal bin As BinaryReader) As UInt16
 		Dim bytes As Byte() = bin.ReadBytes(2)
 		Array.Reverse(bytes)
 		Return BitConverter.ToUInt16(bytes, 0)
 	End Function
 
-	Protected Shared Function ReadInt16Array(ByVal bin As BinaryReader) As Int16
+	Protected Shared Function ReadInt16(ByVal bin As BinaryReader) As Int16
 		Dim bytes As Byte() = bin.ReadBytes(2)
 		Array.Reverse(bytes)
 		Return BitConverter.ToInt16(bytes, 0)

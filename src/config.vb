@@ -838,7 +838,7 @@ Public Class config
         Dim show As Boolean
         Dim device_type As String
         Try
-            Dim s1 As Integer = 0
+            Dim address_ok As Integer = 0
             Dim devicecount As Integer = 0
             Dim loadproperty As deviceloadproperty = Nothing
             Dim add_ip_list As New List(Of String)
@@ -954,7 +954,7 @@ Public Class config
                                 virt_dev.devicestate = True
                             End If
                             If MainForm.f.check_ip_avail(ip) = True Or mode = True Then
-                                s1 = 1
+                                address_ok = 1
                             Else
                             End If
 
@@ -991,7 +991,7 @@ Public Class config
 
                             End Try
 
-                            If s1 = 1 Then
+                            If address_ok = 1 Then
                                 ' Only an online load of a device with a real address runs outside
                                 ' config mode.
                                 If mode = False And enableconfig = False Then
@@ -1371,22 +1371,22 @@ Public Class config
     ''' is missing, or a Number, Point or Gain is not an integer, the exception is swallowed. The
     ''' mixers are then left empty or partly filled.
     ''' </summary>
-    Public Shared Sub load_mixers(node As XmlNodeList, ver As Device)
+    Public Shared Sub load_mixers(node As XmlNodeList, device As Device)
         Try
-            ver.mixers.Clear()
-            'loop by tabs
-            For Each tab As XmlNode In node(0).ChildNodes
-                If tab.Name = "Mixer" AndAlso tab.Attributes IsNot Nothing Then
+            device.mixers.Clear()
+            'loop by mixers
+            For Each mixer_node As XmlNode In node(0).ChildNodes
+                If mixer_node.Name = "Mixer" AndAlso mixer_node.Attributes IsNot Nothing Then
                     'Mixer_number
-                    Dim number As Integer = Integer.Parse(tab.Attributes("Number").Value)
+                    Dim number As Integer = Integer.Parse(mixer_node.Attributes("Number").Value)
                     ' A repeated Number replaces the earlier Mixer's points instead of adding to
                     ' them.
-                    ver.mixers(number) = New List(Of Tuple(Of Integer, Integer))
-                    For Each mixer_point As XmlNode In tab.ChildNodes
+                    device.mixers(number) = New List(Of Tuple(Of Integer, Integer))
+                    For Each mixer_point As XmlNode In mixer_node.ChildNodes
                         If mixer_point.Name = "MixPoint" AndAlso mixer_point.Attributes IsNot Nothing Then
                             Dim point As Integer = Integer.Parse(mixer_point.Attributes("Point").Value)
                             Dim gain As Integer = Integer.Parse(mixer_point.Attributes("Gain").Value)
-                            ver.mixers(number).Add(New Tuple(Of Integer, Integer)(point, gain))
+                            device.mixers(number).Add(New Tuple(Of Integer, Integer)(point, gain))
                         End If
                     Next
                 End If
@@ -1572,9 +1572,9 @@ Public Class config
                     tab = TryCast(tab_control.Controls("Vmix" & vmix.ChildNodes(0).ChildNodes.Item(0).Value), TabPage)
                     v = TryCast(tab.Controls("Vmix" & vmix.ChildNodes(0).ChildNodes.Item(0).Value), v_mix)
                     For Each item As XmlNode In vmix
-                        Dim test = v.Controls.Find(item.Name.ToString, True)
-                        If test.Length = 1 Then
-                            Dim t As String = test(0).GetType.ToString
+                        Dim found = v.Controls.Find(item.Name.ToString, True)
+                        If found.Length = 1 Then
+                            Dim t As String = found(0).GetType.ToString
                             Select Case t
                                 Case "System.Windows.Forms.RadioButton"
                                     ' A radio button sits inside a panel named after the digits of
@@ -1628,7 +1628,7 @@ Public Class config
                     'for each child node
 
                     For Each fader As XmlNode In console_node
-                        Dim test As Control()
+                        Dim found As Control()
                         Dim child = TryCast(page.Controls.Item(fader.Name.ToString), fader_strip)
                         For Each item As XmlNode In fader
                             If item.Name.ToString = "button_state" Then
@@ -1638,11 +1638,11 @@ Public Class config
                                     child.set_off()
                                 End If
                             Else
-                                test = child.Controls.Find(item.Name.ToString, True)
+                                found = child.Controls.Find(item.Name.ToString, True)
 
-                                If test.Length = 1 Then
+                                If found.Length = 1 Then
 
-                                    Dim t As String = test(0).GetType.ToString
+                                    Dim t As String = found(0).GetType.ToString
                                     Select Case t
                                         Case "System.Windows.Forms.TextBox"
                                             Dim t1 As TextBox = TryCast(child.Controls.Item(item.Name.ToString), TextBox)
@@ -1742,19 +1742,19 @@ Public Class config
                     If LCD.ChildNodes(0).Name.ToLower.Contains("lcd_panel_studio") Then
 
                         For Each child As XmlNode In LCD
-                            Dim test = tab.Controls.Find(child.Name, True)
-                            If test.Count > 0 Then
-                                Dim t111 = TryCast(test(0), lcd_panel_studio)
-                                t111.NumericUpDown1.Value = CInt(child.ChildNodes(0).Value)
+                            Dim found = tab.Controls.Find(child.Name, True)
+                            If found.Count > 0 Then
+                                Dim lcd_control = TryCast(found(0), lcd_panel_studio)
+                                lcd_control.NumericUpDown1.Value = CInt(child.ChildNodes(0).Value)
                             End If
 
                         Next
                     ElseIf LCD.ChildNodes(0).Name = "lcd_panel" Then
-                        Dim test = tab.Controls.Find(LCD.ChildNodes(0).Name, True)
-                        If test.Count > 0 Then
-                            Dim t111 = TryCast(test(0), lcd_panel)
+                        Dim found = tab.Controls.Find(LCD.ChildNodes(0).Name, True)
+                        If found.Count > 0 Then
+                            Dim lcd_control = TryCast(found(0), lcd_panel)
 
-                            t111.NumericUpDown1.Value = CInt(LCD.ChildNodes(0).ChildNodes(0).Value)
+                            lcd_control.NumericUpDown1.Value = CInt(LCD.ChildNodes(0).ChildNodes(0).Value)
 
                         End If
                     End If
@@ -1783,12 +1783,12 @@ Public Class config
                     multi = TryCast(panel, multicast_panel)
                     For Each sender As Control In multi.Controls
                         If TypeOf sender Is mcast_sender Then
-                            Dim s1 = TryCast(sender, mcast_sender)
+                            Dim mcast = TryCast(sender, mcast_sender)
                             For Each sendernode As XmlNode In node
                                 For Each child As XmlNode In sendernode
                                     If sender.Name = child.Name Then
-                                        Dim label = TryCast(s1.Controls("text_label"), TextBox)
-                                        Dim num = TryCast(s1.Controls("NumericUpDown1"), NumericUpDown)
+                                        Dim label = TryCast(mcast.Controls("text_label"), TextBox)
+                                        Dim num = TryCast(mcast.Controls("NumericUpDown1"), NumericUpDown)
                                         For Each item As XmlNode In child
                                             If item.Name = "text_label" Then
                                                 label.Text = item.InnerText
