@@ -414,7 +414,6 @@ Public Class Common
 	Public Shared Function ToLivewireAddress(ByVal axianum As Integer) As IPAddress
 		Dim axianum1 As Integer = axianum Mod 256
 		Dim axianum2 As Integer = axianum \ 256
-		axianum2 = Val(axianum2)
 		' Channel number splits into the last two octets: 1000 gives 239.192.3.232. Channels above
 		' 65535 give a third octet over 255 and Parse throws FormatException.
 		Return IPAddress.Parse("239.192." & axianum2 & "." & axianum1)

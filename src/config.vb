@@ -352,7 +352,7 @@ Public Class config
                                 If TypeOf k Is TextBox Then
                                     Dim t = TryCast(k, TextBox)
                                     output_file.WriteStartElement(k.Name)
-                                    output_file.WriteString(t.Text.ToString.Replace("<", "&lt;").Replace(">", "&gt;"))
+                                    output_file.WriteString(t.Text.Replace("<", "&lt;").Replace(">", "&gt;"))
                                     output_file.WriteEndElement()
                                 End If
                                 If TypeOf k Is ComboBox Then
@@ -1572,27 +1572,27 @@ Public Class config
                     tab = TryCast(tab_control.Controls("Vmix" & vmix.ChildNodes(0).ChildNodes.Item(0).Value), TabPage)
                     v = TryCast(tab.Controls("Vmix" & vmix.ChildNodes(0).ChildNodes.Item(0).Value), v_mix)
                     For Each item As XmlNode In vmix
-                        Dim found = v.Controls.Find(item.Name.ToString, True)
+                        Dim found = v.Controls.Find(item.Name, True)
                         If found.Length = 1 Then
                             Dim t As String = found(0).GetType.ToString
                             Select Case t
                                 Case "System.Windows.Forms.RadioButton"
                                     ' A radio button sits inside a panel named after the digits of
                                     ' its own name, so "vmix3_on" is looked for in "vmix3_panel".
-                                    Dim p As Panel = TryCast(v.Controls.Item("vmix" & Text.RegularExpressions.Regex.Replace(item.Name.ToString, "[^\d.]", "") & "_panel"), Panel)
-                                    Dim r As RadioButton = TryCast(p.Controls.Item(item.Name.ToString), RadioButton)
+                                    Dim p As Panel = TryCast(v.Controls.Item("vmix" & Text.RegularExpressions.Regex.Replace(item.Name, "[^\d.]", "") & "_panel"), Panel)
+                                    Dim r As RadioButton = TryCast(p.Controls.Item(item.Name), RadioButton)
                                     If CBool(item.ChildNodes(0).Value) = True Then
                                         r.Checked = True
                                     Else
                                         r.Checked = False
                                     End If
                                 Case "System.Windows.Forms.TextBox"
-                                    Dim t1 As TextBox = TryCast(v.Controls.Item(item.Name.ToString), TextBox)
+                                    Dim t1 As TextBox = TryCast(v.Controls.Item(item.Name), TextBox)
                                     If item.HasChildNodes = True Then
                                         t1.Text = item.ChildNodes(0).Value
                                     End If
                                 Case "System.Windows.Forms.ComboBox"
-                                    Dim c As ComboBox = TryCast(v.Controls.Item(item.Name.ToString), ComboBox)
+                                    Dim c As ComboBox = TryCast(v.Controls.Item(item.Name), ComboBox)
                                     ' An empty combo element selects "Disabled". The value is the
                                     ' item's text, which for an input selector is a VmixInput.
                                     If item.ChildNodes(0) Is Nothing Then
@@ -1629,29 +1629,29 @@ Public Class config
 
                     For Each fader As XmlNode In console_node
                         Dim found As Control()
-                        Dim child = TryCast(page.Controls.Item(fader.Name.ToString), fader_strip)
+                        Dim child = TryCast(page.Controls.Item(fader.Name), fader_strip)
                         For Each item As XmlNode In fader
-                            If item.Name.ToString = "button_state" Then
+                            If item.Name = "button_state" Then
                                 If item.ChildNodes(0).Value.ToLower = "true" Then
                                     child.set_on()
                                 Else
                                     child.set_off()
                                 End If
                             Else
-                                found = child.Controls.Find(item.Name.ToString, True)
+                                found = child.Controls.Find(item.Name, True)
 
                                 If found.Length = 1 Then
 
                                     Dim t As String = found(0).GetType.ToString
                                     Select Case t
                                         Case "System.Windows.Forms.TextBox"
-                                            Dim t1 As TextBox = TryCast(child.Controls.Item(item.Name.ToString), TextBox)
+                                            Dim t1 As TextBox = TryCast(child.Controls.Item(item.Name), TextBox)
                                             If item.HasChildNodes = True Then
                                                 t1.Text = item.ChildNodes(0).Value
                                             End If
 
                                         Case "System.Windows.Forms.CheckBox"
-                                            Dim c As CheckBox = TryCast(child.Controls.Item(item.Name.ToString), CheckBox)
+                                            Dim c As CheckBox = TryCast(child.Controls.Item(item.Name), CheckBox)
                                             If item.HasChildNodes = True Then
                                                 c.Checked = item.ChildNodes(0).Value
                                             End If
@@ -1661,12 +1661,12 @@ Public Class config
                                         ' spelled "Trackbar" here. Keep that option, or keep this
                                         ' spelling in step with the real type name.
                                         Case "System.Windows.Forms.Trackbar"
-                                            Dim c As TrackBar = TryCast(child.Controls.Item(item.Name.ToString), TrackBar)
+                                            Dim c As TrackBar = TryCast(child.Controls.Item(item.Name), TrackBar)
                                             If item.HasChildNodes = True Then
                                                 c.Value = item.ChildNodes(0).Value
                                             End If
                                         Case "System.Windows.Forms.NumericUpDown"
-                                            Dim c As NumericUpDown = TryCast(child.Controls.Item(item.Name.ToString), NumericUpDown)
+                                            Dim c As NumericUpDown = TryCast(child.Controls.Item(item.Name), NumericUpDown)
                                             If item.HasChildNodes = True Then
                                                 ' CInt rounds to the nearest even whole number, so a
                                                 ' saved "2.5" becomes 2 and "3.5" becomes 4.
@@ -1674,7 +1674,7 @@ Public Class config
                                             End If
 
                                         Case "System.Windows.Forms.ComboBox"
-                                            Dim c As ComboBox = TryCast(child.Controls.Item(item.Name.ToString), ComboBox)
+                                            Dim c As ComboBox = TryCast(child.Controls.Item(item.Name), ComboBox)
                                             If item.ChildNodes(0) Is Nothing Then
                                                 c.SelectedItem = ""
                                             Else

@@ -2384,10 +2384,8 @@ Public Class get_utils
             If result(i).Contains("ATRN") Then
                 Dim splt() As String = result(i).Split(New Char() {vbLf})
                 For i2 As Integer = 0 To splt.Count - 1
-                    Dim active As Boolean = True
-                    ' active is always True, so this just tests whether the line contains "ATRN =
-                    ' ". Nothing is returned when no line does.
-                    If active = splt(i2).Contains("ATRN = ") Then
+                    ' Nothing is returned when no line contains "ATRN = ".
+                    If splt(i2).Contains("ATRN = ") Then
                         Return splt(i2).Replace("ATRN = ", "")
                     End If
                 Next
@@ -2416,8 +2414,7 @@ Public Class get_utils
     Public Shared Function GetPortNumber(ByVal node As String) As Integer
         Dim splt() As String = node.Split(New Char() {vbLf})
         For Each c_val As String In splt
-            Dim active As Boolean = True
-            If active = c_val.Contains("LWRPport") Then
+            If c_val.Contains("LWRPport") Then
                 Return CInt((c_val.Replace("LWRPport = ", "")))
             End If
         Next
@@ -2566,7 +2563,7 @@ Public Class get_utils
                     'does not matter here, but careful if you want to later compress and write .ini configuration files.
                     'Note: Console supports at most one compressed configuration file, normal or .ini, not both
 
-                    Dim fileName As String = appPath & Convert.ToString("\") & theEntry.Name
+                    Dim fileName As String = appPath & "\" & theEntry.Name
                     ' An entry name starting with a space would produce "\ " after the separator;
                     ' that is collapsed to "\".
                     fileName = fileName.Replace("\ ", "\")

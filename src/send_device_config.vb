@@ -111,14 +111,11 @@ Public Class send_device_config
         Try
             While stop_thread = False
                 Dim stream As NetworkStream = client.GetStream()
-                Dim buffSize As Integer
                 ' An upper bound of 10024 gives 10025 bytes. The whole buffer is decoded into
                 ' readData, not just the bytes that Read returned.
                 Dim inStream(10024) As Byte
-                buffSize = clientSocket.ReceiveBufferSize
                 If stream.Read(inStream, 0, inStream.Length) = 0 Then Exit While
-                Dim rx As String = System.Text.Encoding.ASCII.GetString(inStream)
-                readData = "" & rx
+                readData = System.Text.Encoding.ASCII.GetString(inStream)
                 msg()
 
             End While
@@ -212,7 +209,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -224,7 +221,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -237,7 +234,7 @@ Public Class send_device_config
 
         If tabcontrol IsNot Nothing Then
             For Each tp As TabPage In tabcontrol.TabPages
-                If tp.Tag = cguid.ToString Then
+                If tp.Tag = cguid Then
                     If tp.Text = "GPO" And tp.Text.Contains("Multicast GPIO") = False Then
                         Dim gp As gpopanel = tp.Controls(0)
                         Dim dg As DataGridView = gp.Controls(0)
@@ -269,7 +266,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -281,7 +278,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -294,7 +291,7 @@ Public Class send_device_config
 
         If tabcontrol IsNot Nothing Then
             For Each tp As TabPage In tabcontrol.TabPages
-                If tp.Tag = cguid.ToString Then
+                If tp.Tag = cguid Then
                     If tp.Text = "GPO" And tp.Text.Contains("Multicast GPIO") = False Then
                         Dim gp As gpopanel = tp.Controls(0)
                         Dim dg As DataGridView = gp.Controls(0)
@@ -338,7 +335,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -350,7 +347,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -380,7 +377,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -392,7 +389,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -405,7 +402,7 @@ Public Class send_device_config
 
         If tabcontrol IsNot Nothing Then
             For Each tp As TabPage In tabcontrol.TabPages
-                If tp.Tag = cguid.ToString Then
+                If tp.Tag = cguid Then
                     If tp.Text = "GPI" Then
                         Dim gp As gpipanel = tp.Controls(0)
                         Dim dg As DataGridView = gp.Controls(0)
@@ -441,7 +438,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -453,7 +450,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -466,7 +463,7 @@ Public Class send_device_config
 
         If tabcontrol IsNot Nothing Then
             For Each tp As TabPage In tabcontrol.TabPages
-                If tp.Tag = cguid.ToString Then
+                If tp.Tag = cguid Then
                     If tp.Text = "Sources" Then
                         Dim gp As sourcepanel = tp.Controls(0)
                         Dim dg As DataGridView = gp.Controls(0)
@@ -578,7 +575,7 @@ Public Class send_device_config
                         For Each tp As TabPage In tc.TabPages
                             If found = True Then Exit For
 
-                            If tp.Tag = cguid.ToString Then
+                            If tp.Tag = cguid Then
                                 For Each ctrl2 As Control In tp.Controls
                                     tabcontrol = ctrl2
                                     found = True
@@ -590,7 +587,7 @@ Public Class send_device_config
                 Next
 
             ElseIf f.name = "TabForm" Then
-                If f.Tag = cguid.ToString Then
+                If f.Tag = cguid Then
                     For Each ctrl As Control In f.Controls
                         tabcontrol = ctrl
                         found = True
@@ -607,7 +604,7 @@ Public Class send_device_config
             ' mixer, vmode and "destinations" pages instead.
             If dev.config._hasVmix = False Then
                 For Each tp As TabPage In tabcontrol.TabPages
-                    If tp.Tag = cguid.ToString Then
+                    If tp.Tag = cguid Then
                         If tp.Text.Contains("Destinations") Then
                             Dim gp As destpanel = tp.Controls(0)
                             Dim dg As DataGridView = gp.Controls(0)

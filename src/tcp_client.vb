@@ -99,7 +99,7 @@ Partial Public Class TCP_Client
                         Try
 
 
-                            LocalEndPoint_Address = IPAddress.Parse(CType(_client.Client.LocalEndPoint, System.Net.IPEndPoint).Address.ToString)
+                            LocalEndPoint_Address = CType(_client.Client.LocalEndPoint, System.Net.IPEndPoint).Address
                             ProcessMessage(thismessage, _clientIP, LocalEndPoint_Address.ToString)
                         Catch ex As Exception
                         End Try
@@ -192,7 +192,7 @@ Partial Public Class TCP_Client
             End If
 
             If _client.Connected Then
-                LocalEndPoint_Address = IPAddress.Parse(CType(_client.Client.LocalEndPoint, System.Net.IPEndPoint).Address.ToString)
+                LocalEndPoint_Address = CType(_client.Client.LocalEndPoint, System.Net.IPEndPoint).Address
                 Dim msg As New log_message(Date.Now, "LWRD", "TX", _clientIP, LocalEndPoint_Address.ToString, message)
                 RaiseEvent dataout(msg, LocalEndPoint_Address.ToString)
             Else

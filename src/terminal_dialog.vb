@@ -18,7 +18,7 @@ Public Class terminal_dialog
             Me.ToolStripStatusLabel1.Text = i.ToString & " Devices"
             ' The hidden fourth column holds the list key, because sorting by name breaks any link
             ' between row index and list position.
-            Me.DataGridView1.Rows.Add(Terminal.Value.TerminalName, Terminal.Value.IpAddress.ToString, CInt(Terminal.Value.SourceCount.ToString), Terminal.Key)
+            Me.DataGridView1.Rows.Add(Terminal.Value.TerminalName, Terminal.Value.IpAddress.ToString, Terminal.Value.SourceCount, Terminal.Key)
         Next
         DataGridView1.Sort(DataGridView1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
     End Sub
@@ -31,7 +31,7 @@ Public Class terminal_dialog
         For Each Terminal In terminals
             i += 1
             Me.ToolStripStatusLabel1.Text = i.ToString & " Devices"
-            Me.DataGridView1.Rows.Add(Terminal.Value.TerminalName, Terminal.Value.IpAddress.ToString, CInt(Terminal.Value.SourceCount.ToString), Terminal.Key)
+            Me.DataGridView1.Rows.Add(Terminal.Value.TerminalName, Terminal.Value.IpAddress.ToString, Terminal.Value.SourceCount, Terminal.Key)
         Next
         DataGridView1.Sort(DataGridView1.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
     End Sub
