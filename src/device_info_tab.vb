@@ -51,14 +51,12 @@ Public Class device_info_tab
         Next
         If System.IO.File.Exists(icon_location) Then
             Dim ico_filestream As New System.IO.FileStream(icon_location, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim img As Image = Image.FromStream(ico_filestream)
-            PictureBox1.Image = img
+            PictureBox1.Image = Image.FromStream(ico_filestream)
             ico_filestream.Close()
 
         Else
 
-            Dim loc_icon As Bitmap = get_utils.GetBitmap(My.Resources._64)
-            Me.PictureBox1.Image = loc_icon
+            Me.PictureBox1.Image = get_utils.GetBitmap(My.Resources._64)
 
         End If
         ' The counter runs from 1 to 7. Ticks 1 to 6 of shortadtimer send short adverts, and tick

@@ -20,7 +20,6 @@ Public Class iport_decoder
         If e.RowIndex = -1 Then
             Exit Sub
         End If
-        Dim grid As DataGridView = DirectCast(sender, DataGridView)
         SendCFGDECCellBroadcast(e.RowIndex, ver_device)
         SendDestinationsCellBroadcast(e.RowIndex, ver_device, True)
     End Sub

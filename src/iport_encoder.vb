@@ -32,7 +32,6 @@ Public Class iport_encoder
         If e.RowIndex = -1 Then
             Exit Sub
         End If
-        Dim grid As DataGridView = DirectCast(sender, DataGridView)
 
         SendCFGENCCellBroadcast(e.RowIndex, ver_device)
         SendSourcesCellBroadcast(e.RowIndex, ver_device, True)

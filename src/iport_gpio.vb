@@ -24,7 +24,6 @@ Public Class iport_gpio
     Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         ' Row -1 is the header. The 0-based row index is sent, so GPIO 1 goes out as 0.
         If e.RowIndex <> -1 Then
-            Dim datagrid As DataGridView = sender
             TCP_Client.SendCFGGPIOCellBroadcast(e.RowIndex, ver_device)
         End If
     End Sub

@@ -29,15 +29,12 @@ Public Class iport_tzd
         If (e.RowIndex <> -1) Then
 
 
-            Dim dgv As DataGridView
             ' Column indexes must match the designer order: Num, Enabled, Store and Offset send a
             ' TZD update, and the encoder columns send an ENC update.
             Select Case e.ColumnIndex
                 Case 0, 1, 2, 3
-                    dgv = CType(sender, DataGridView)
                     TCP_Client.SendTZDCellBroadcast(e.RowIndex, ver_device)
                 Case 4, 5, 6, 7
-                    dgv = CType(sender, DataGridView)
                     TCP_Client.SendENCCellBroadcast(e.RowIndex, ver_device)
             End Select
         End If
@@ -68,8 +65,7 @@ Public Class iport_tzd
             ' Only OK writes the edited value back. Cancel leaves the cell unchanged and nothing
             ' is sent.
             If (form.ShowDialog() = DialogResult.OK) Then
-                Dim tmp = form.MyData()
-                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tmp
+                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = form.MyData()
             End If
             form.Dispose()
         End If
@@ -77,8 +73,7 @@ Public Class iport_tzd
         If e.ColumnIndex = 2 Then
             Dim form As New tzd_offset("Timezone Storage", 0, DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             If (form.ShowDialog() = DialogResult.OK) Then
-                Dim tmp = form.MyData()
-                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tmp
+                DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = form.MyData()
             End If
             form.Dispose()
         End If
