@@ -22,7 +22,7 @@ Public MustInherit Class HttpServer
 		Dim hp As HttpProcessor = Nothing
 		listener = New TcpListener(ipaddress, port)
 
-		Dim scan_thread As Threading.Thread = Nothing
+		Dim worker_thread As Threading.Thread = Nothing
 		' Nothing when data is not a Device, and the handlers then receive Nothing.
 		Dim ver_device As Device = TryCast(data, Device)
 
@@ -34,8 +34,8 @@ Public MustInherit Class HttpServer
 			Try
 				s = listener.AcceptTcpClient()
 				hp = New HttpProcessor(s, Me, ver_device)
-				scan_thread = New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf hp.process))
-				scan_thread.Start(ver_device)
+				worker_thread = New Threading.Thread(New Threading.ParameterizedThreadStart(AddressOf hp.process))
+				worker_thread.Start(ver_device)
 				Threading.Thread.Sleep(1)
 			Catch e As Exception
 				Exit While

@@ -15,9 +15,9 @@ Public Class menu_console
 
 
         ' Only fader_strip children are changed, and other controls on the page are skipped.
-        For Each tabs As Control In a_console.Controls
-            If TypeOf tabs Is fader_strip Then
-                Dim a_fader As fader_strip = TryCast(tabs, fader_strip)
+        For Each child As Control In a_console.Controls
+            If TypeOf child Is fader_strip Then
+                Dim a_fader As fader_strip = TryCast(child, fader_strip)
                 ' Option Compare Text makes these keys case-insensitive, so "PGM1" also matches.
                 ' An unknown key changes nothing.
                 Select Case (ctl)
