@@ -831,7 +831,7 @@ Public Class config
     ''' matched by guid. Every other Device element is skipped and not counted. Any exception is
     ''' swallowed here without a message.
     ''' </summary>
-    Public Shared Sub load_devices_config(mode As Boolean) ' true = offline mode -false online mode
+    Public Shared Sub load_devices_config(offline As Boolean) ' true = offline mode -false online mode
 
         Dim ip As String
         Dim dns As String
@@ -875,7 +875,7 @@ Public Class config
                         Exit Sub
                     End If
                     'Check if IP's Availible
-                    If mode = False Then
+                    If offline = False Then
 
                         ' Online mode only. Every picked device address not yet on the chosen
                         ' interface is added to the interface's current list. The mask list is
@@ -953,7 +953,7 @@ Public Class config
                                 enableconfig = False
                                 virt_dev.devicestate = True
                             End If
-                            If MainForm.f.check_ip_avail(ip) = True Or mode = True Then
+                            If MainForm.f.check_ip_avail(ip) = True Or offline = True Then
                                 address_ok = 1
                             Else
                             End If
@@ -994,7 +994,7 @@ Public Class config
                             If address_ok = 1 Then
                                 ' Only an online load of a device with a real address runs outside
                                 ' config mode.
-                                If mode = False And enableconfig = False Then
+                                If offline = False And enableconfig = False Then
                                     virt_dev.config_mode = False
                                 Else
                                     virt_dev.config_mode = True
@@ -1014,7 +1014,7 @@ Public Class config
                                 ' later carries different guids.
                                 virt_dev.guid = Guid.NewGuid.ToString
                                 MainForm.f.ToolStripStatusLabel1.Text = "Loading Device - " & dns
-                                If mode = False Then
+                                If offline = False Then
                                     ' Online mode starts two server threads per device, both given
                                     ' virt_dev, before AddDevice. The BeginServer fields keep only
                                     ' the threads of the last device loaded.

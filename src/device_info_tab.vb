@@ -10,7 +10,7 @@ Public Class device_info_tab
     Public dev As Device
     Public guid As String
     Public master As Boolean = False
-    Public source_advert_period As Integer
+    Public advert_tick As Integer
     Public advdlog As advdlog
     ''' <summary>
     ''' The lookups below compare Device.guid with device_guid. Any other value, and the connection
@@ -61,7 +61,7 @@ Public Class device_info_tab
         End If
         ' The counter runs from 1 to 7. Ticks 1 to 6 of shortadtimer send short adverts, and tick
         ' 7 sends a full advert and resets it to 1.
-        Me.source_advert_period = 1
+        Me.advert_tick = 1
         Me.Timer1.Enabled = True
         Me.Timer1.Start()
         Me.psu_box.SelectedItem = "Active"
@@ -357,7 +357,7 @@ Public Class device_info_tab
         If Me.dev.nsrc = "" Then
             Me.dev.nsrc = "0"
         End If
-        If Me.source_advert_period = 7 Then
+        If Me.advert_tick = 7 Then
             For Each i As LivewireAdvertismentClient In MainForm.f.mcast_advd_list
                 If i.ver_device.guid = dev.guid Then
 
@@ -365,11 +365,11 @@ Public Class device_info_tab
                     Exit For
                 End If
             Next
-            Me.source_advert_period = 1
+            Me.advert_tick = 1
         Else
 
             LivewireAdvertismentClient.SendShortAdvertisement(False, IPAddress.Parse(Me.dev.ip), IPAddress.Parse(Me.dev.ip), Me.dev.dns, Me.dev.nsrc, Me.dev.guid)
-            Me.source_advert_period = Me.source_advert_period + 1
+            Me.advert_tick = Me.advert_tick + 1
         End If
         Dim rnd As Random = New Random()
         ' Random.Next excludes its upper bound, so the next advert comes after 15000 to 24000 ms.
