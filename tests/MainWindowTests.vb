@@ -303,8 +303,9 @@ Public Class MainWindowTests
             For Each view In {(App.Main.SourcesToolStripMenuItem1, "Virtual Device Sources", 4), (App.Main.DuplicateSourcesToolStripMenuItem, "Virtual Device Duplicate Sources", 2),
                               (App.Main.DevicesToolStripMenuItem, "Virtual Devices", 2), (App.Main.DeviceInformationToolStripMenuItem, "Device Information", 17)}
                 Click(view.Item1)
-                ' The source lists fill while they show.
-                Dim f = App.Shown(Of Form)(Function(w) w.Text = view.Item2 AndAlso w.Controls.OfType(Of DataGridView).Single.Rows.Count = view.Item3)
+                ' The source lists fill while they show; the duplicate list is whole once it is sorted.
+                Dim f = App.Shown(Of Form)(Function(w) w.Text = view.Item2 AndAlso w.Controls.OfType(Of DataGridView).Single.Rows.Count = view.Item3 AndAlso
+                                               (view.Item1 IsNot App.Main.DuplicateSourcesToolStripMenuItem OrElse w.Controls.OfType(Of DataGridView).Single.SortedColumn IsNot Nothing))
                 App.Ui(Sub()
                            Dim rows = f.Controls.OfType(Of DataGridView).Single.Rows.Cast(Of DataGridViewRow)
                            If view.Item3 = 2 And TypeOf f Is source_dialog Then Assert.All(rows, Sub(r) Assert.Equal(102, r.Cells(0).Value))

@@ -82,7 +82,8 @@ Public Class TcpTests
                 App.WaitFor(Function() Cell(dev, "sources", 0, 1) = "Mic 7")
                 c.Send("DST 2 NAME:""Studio"" ADDR:""239.192.0.105""")
                 App.WaitFor(Function() Cell(dev, "destinations", 1, 1) = "Studio")
-                Assert.Contains("DST 2 NAME:""Studio""", c.Ask("DST", "END"))
+                ' c hears the broadcasts of its own edits too; asking again reads past them to the answer
+                App.WaitFor(Function() c.Ask("DST", "END").Contains("DST 2 NAME:""Studio"""))
                 c.Send("GPO 1 lhxxl")
                 Assert.Contains("GPO 1 LhhhL", other.ReadUntil("GPO 1"))
                 Assert.Equal("L", Cell(dev, "gpo", 0, 1))
