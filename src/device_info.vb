@@ -106,7 +106,7 @@ Public Class device_info
                             Dim dns_name As String = If(address_dialog.MyData, "").Trim
                             If dns_name <> "" Then
 
-                                sender.Rows(1).Cells(1).Value = dns_name.Trim
+                                sender.Rows(1).Cells(1).Value = dns_name
                                 devn.dns = dns_name
                                 MainForm.f.update_dns(devn.guid, devn.dns)
                             Else

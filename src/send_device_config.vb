@@ -63,7 +63,6 @@ Public Class send_device_config
                     End If
                 End With
             Next
-            Dim ip As String = selected_node.Nodes(0).LastNode.Text
         End If
         Try
             ' Connects to the address shown in the device box, on port 93 (LWRP), not to the
