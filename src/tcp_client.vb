@@ -13,6 +13,7 @@ Partial Public Class TCP_Client
     Public Shared message_lock As String = ""
     Private _client As TcpClient
     Private data() As Byte
+    Private partial_line As String = "" ' Unterminated tail of the previous read
     Public Shared Event whocon As whoconEventHandler
     Public Shared Event whodiscon As whodisconEventHandler
     Public Shared Event datain As datainEventHandler
@@ -85,9 +86,12 @@ Partial Public Class TCP_Client
 
                     Exit Sub
                 Else
-                    messageReceived = System.Text.Encoding.UTF8.GetString(data, 0, bytesIn)
-                    ' Use available data
-                    Dim lines() As String = Split(messageReceived, vbCrLf, , vbTextCompare)
+                    messageReceived = partial_line & System.Text.Encoding.UTF8.GetString(data, 0, bytesIn)
+                    ' A line ends at its LF. The unterminated tail is kept and put in front of the
+                    ' next read, so a command split across two reads runs once, whole.
+                    Dim lines() As String = Split(messageReceived, vbLf)
+                    partial_line = lines(lines.Length - 1)
+                    lines(lines.Length - 1) = ""
                     For Each thismessage As String In lines
 
                         thismessage = thismessage.Replace(vbCr, "")
@@ -111,8 +115,9 @@ Partial Public Class TCP_Client
                 End SyncLock
             End If
         Catch ex As Exception
-
-
+            ' A reset by the peer makes EndRead throw: the connection is closed and dropped as on a
+            ' normal disconnect.
+            purgeConnected93Client()
         End Try
 
     End Sub

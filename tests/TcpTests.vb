@@ -49,6 +49,10 @@ Public Class TcpTests
             Dim dev = LiveDevice("127.0.0.10", "Xnode_Analog")
             Using c As New App.LineClient("127.0.0.10", 93)
                 Assert.Contains("LWRP:1.1", c.Ask("VER", vbLf))
+                ' a command that arrives in two reads runs once, whole
+                c.Client.GetStream().Write(Text.Encoding.ASCII.GetBytes("VE"), 0, 2)
+                Threading.Thread.Sleep(300)
+                Assert.Contains("LWRP:1.1", c.Ask("R", vbLf))
                 Assert.Contains("SRC 2 PSNM:""Source 2""", c.Ask("SRC", "END"))
                 Assert.Contains("DST 1 NAME:""Dest 1""", c.Ask("DST", "END"))
                 Assert.Contains("GPI 1 hhhhh", c.Ask("GPI", "END"))
