@@ -167,6 +167,12 @@ Public Class gpopanel
 
     Private Sub DeleteGPOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteGPOToolStripMenuItem.Click
         If Not DataGridView1.Rows(rowIndex).IsNewRow Then
+            ' The row's link goes with it, and the links of the rows below move up with their rows.
+            ' Both panels hold the same route objects.
+            remove_snakemode(rowIndex)
+            For Each route In snakemodroutes
+                If route.rowindex > rowIndex Then route.rowindex -= 1
+            Next
             DataGridView1.Rows.RemoveAt(rowIndex)
         End If
     End Sub

@@ -142,6 +142,37 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Sub AGpoRowLinkedToAnotherDevicesGpiStillFollowsItAfterRowsAreDeleted()
+        Try
+            Dim a = App.AddDevice("127.0.0.58", "dlg58", "PDM")
+            Dim b = App.AddDevice("127.0.0.59", "dlg59", "Xnode_Analog")
+            Dim gpo = CType(App.Grid(a, "gpo").Parent, gpopanel)
+            Dim gpi = App.Grid(b, "gpi")
+            Dim delete = Sub(row As Integer)
+                             Raise(gpo.DataGridView1, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(1, row, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
+                             gpo.DeleteGPOToolStripMenuItem.PerformClick()
+                             gpo.ContextMenuStrip1.Close()
+                         End Sub
+            Dim pins = Function() App.Ui(Function() {CStr(gpo.DataGridView1.Rows(0).Cells(1).Value), CStr(gpo.DataGridView1.Rows(1).Cells(1).Value)})
+            ' GPO 2 follows GPI 1 of the other device; deleting GPO 1 moves it to the first row.
+            App.Ui(Sub()
+                       gpo.DataGridView1.Rows(1).Cells(12).Value = "127.0.0.59/1"
+                       delete(0)
+                       gpi.Rows(0).Cells(1).Value = "l"
+                   End Sub)
+            Assert.Equal({"l", "h"}, pins())
+            ' Deleting the linked row itself ends the link.
+            App.Ui(Sub()
+                       delete(0)
+                       gpi.Rows(0).Cells(1).Value = "h"
+                   End Sub)
+            Assert.Equal({"h", "h"}, pins())
+        Finally
+            App.ClearDevices()
+        End Try
+    End Sub
+
+    <Fact>
     Sub DraggingASecondTabOutOpensItsWindowThatActsOnItAndDocksBackOnClose()
         Try
             Dim dev1 = App.AddDevice("127.0.0.54", "dlg54", "Xnode_Analog")
