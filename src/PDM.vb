@@ -112,6 +112,8 @@ Public Class PDM
         Dim button As Button = CType(sender, Button)
         button.Tag = "False"
         set_button_colour(button, False)
+        ' The cough lamp flashes only while held, so releasing the button puts it out.
+        If button Is coughbutton Then build_gpi_message("CoughLamp", "H", True)
     End Sub
 
 
@@ -213,12 +215,12 @@ Public Class PDM
             If coughbutton.BackColor = cough_on_colour Then
                 set_button_colour(coughbutton, False)
                 send = True
-                build_gpi_message("CoughLamp", "L")
+                build_gpi_message("CoughLamp", "H")
 
             Else
                 set_button_colour(coughbutton, True)
                 send = True
-                build_gpi_message("CoughLamp", "H")
+                build_gpi_message("CoughLamp", "L")
             End If
         End If
         ' A broadcast is made only for ports that have at least one pin holding a level, so

@@ -1,8 +1,9 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The Vmix pages (v_mix), the console strips (fader_strip) and the intercom LCD panel (lcd_panel)
-''' as a user meets them on an Engine or Intercom device. Devices use 127.0.0.40-49.
+''' The Vmix pages (v_mix), the console strips (fader_strip), the intercom LCD panel (lcd_panel)
+''' and the PDM panel as a user meets them on an Engine, Intercom or PDM device. Devices use
+''' 127.0.0.40-49.
 ''' </summary>
 Public Class UiTests
 
@@ -172,6 +173,27 @@ Public Class UiTests
             End Using
             App.Ui(Sub() menu_console.control_console("all", False))
             Assert.True(App.Ui(Function() strips.All(Function(s) Not s.pgm_2.Checked AndAlso Not s.prev.Checked AndAlso Not s.button_on_state)))
+        Finally
+            App.ClearDevices()
+        End Try
+    End Sub
+
+    <Fact>
+    Sub PdmCoughLampIsLitWhileTheButtonShowsOnAndGoesOutOnRelease()
+        Try
+            Dim dev = App.AddDevice("127.0.0.49", "ui49", "PDM")
+            Dim pdm = App.Ui(Function() App.Main.pdms.First(Function(p) p.ver_device Is dev))
+            Dim press = Sub(method As String) GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pdm.coughbutton, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            Dim lamp = Function() CStr(pdm.gpi.Rows(0).Cells(1).Value)
+            App.Ui(Sub()
+                       CType(pdm.Panel1.Controls("port1_gpo_pin1"), ComboBox).SelectedItem = "CoughLamp"
+                       press("OnMouseDown")
+                   End Sub)
+            ' While held, the lamp flashes with the button: lit (L) when it shows its on colour.
+            Dim colour = App.WaitFor(Function() App.Ui(Function() If(lamp() = "L", CObj(pdm.coughbutton.BackColor), Nothing)))
+            Assert.Equal(Drawing.Color.FromArgb(192, 192, 255), colour)
+            App.Ui(Sub() press("OnMouseUp"))
+            App.WaitFor(Function() App.Ui(Function() lamp() = "H"))
         Finally
             App.ClearDevices()
         End Try
