@@ -425,6 +425,13 @@ Public Class LivewireAdvertismentClient
 
         Catch ex1 As ObjectDisposedException
             ''the socket was closed. Exception will automatically get raised
+        Catch ex2 As SocketException When ex2.SocketErrorCode = SocketError.ConnectionReset
+            ' A reset left by an earlier send to an unreachable node fails only this receive; the
+            ' next one is armed as after a datagram, unless the socket was closed meanwhile.
+            Try
+                DirectCast(ar.AsyncState, UdpClient).BeginReceive(AddressOf ReceiveMulticastCallback, ar.AsyncState)
+            Catch ex3 As ObjectDisposedException
+            End Try
         Catch ex2 As Exception
         End Try
     End Sub
@@ -584,24 +591,24 @@ Public Class LivewireAdvertismentClient
 
                 If lwTerminal.CachedSourceMessages.Count > 0 AndAlso Date.UtcNow - lwTerminal.CachedSourceMessagesChanged > TimeSpan.FromSeconds(10) Then
                     lwTerminal.CachedSourceMessages.Clear()
+                    lwTerminal.ProcessCount = 0
                 End If
                 ''add the source messages to the list. 
                 ''we are only going to process the messages when we have aquired all of them as 
                 ''there is information in the latter half that affects the first half.
                 For Each msg As KeyValuePair(Of String, Object) In cMsg.Values
-                    ' Every mS entry adds to ProcessCount, even one whose FSID is already cached.
-                    ' A repeated datagram therefore counts twice toward wNUMS while caching its
-                    ' sources only once.
+                    ' Only an mS entry whose FSID is not cached yet adds to ProcessCount, so a
+                    ' repeated datagram counts its sources once toward wNUMS.
                     If msg.Key.StartsWith("mS") Then
                         Dim sourceAdvertisement As CMsgPacket = DirectCast(msg.Value, CMsgPacket)
                         Dim psid As Integer = Convert.ToInt32(sourceAdvertisement.Values("dPSID"))
                         Dim fsid As Net.IPAddress = Common.GetIp(Convert.ToInt32(sourceAdvertisement.Values("dFSID")))
                         ''the keys are unimportant, we will be processing them again later
-                        lwTerminal.ProcessCount += 1
                         ''add the LivewireSource to a list
                         If lwTerminal.CachedSourceMessages.ContainsKey(fsid) Then
 
                         Else
+                            lwTerminal.ProcessCount += 1
                             lwTerminal.CachedSourceMessages.Add(fsid, sourceAdvertisement)
                             lwTerminal.CachedSourceMessagesChanged = Date.UtcNow
                         End If
@@ -781,6 +788,7 @@ Public Class LivewireAdvertismentClient
             _NodeUdp = Nothing
         End If
         RemoveHandler _Timer_CheckTerminals.Elapsed, AddressOf _Timer_CheckTerminals_Elapsed
+        _Timer_CheckTerminals.Stop()
 
     End Sub
 

@@ -98,7 +98,7 @@ Public Class NetTests
     <Fact>
     Sub DevicesLearnEachOthersSourcesFromAdvertisements()
         Try
-            TwoAdvertisingDevices()
+            Dim devs = TwoAdvertisingDevices()
             Dim found = Opens(Of terminal_dialog)(Sub() App.Main.ShowLearntDevicesToolStripMenuItem.PerformClick())
             App.WaitFor(Function() App.Ui(Function() found.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(0).Value = "NET-ADV-B" AndAlso r.Cells(1).Value = "127.0.0.32" AndAlso r.Cells(2).Value = 2)))
             App.Ui(Sub() found.Close())
@@ -109,6 +109,20 @@ Public Class NetTests
                        Assert.Equal(2, learnt.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells(2).Value = "NET-ADV-B" AndAlso r.Cells(3).Value = "127.0.0.32"))
                        learnt.Close()
                    End Sub)
+            ' A node's full advertisement of two sources, sent one source a datagram with the first
+            ' datagram repeated, is applied once both sources are in.
+            Dim datagram = Function(n As Integer)
+                               Dim term As New CMsgPacket("INDI"), src As New CMsgPacket("INDI"), nest As New CMsgPacket("NEST")
+                               term.Values.Add("ADVV", 1) : term.Values.Add("HWID", CShort(77)) : term.Values.Add("INIP", Common.EncodeIp(Net.IPAddress.Parse("127.0.0.77")))
+                               term.Values.Add("UDPC", CUShort(4000)) : term.Values.Add("NUMS", CUShort(2)) : term.Values.Add("ATRN", Common.EncodeString("NODE-77", 32))
+                               src.Values.Add("PSID", n) : src.Values.Add("FSID", Common.EncodeIp(Net.IPAddress.Parse("239.192.7." & n))) : src.Values.Add("FAST", CByte(0))
+                               src.Values.Add("BSID", 0) : src.Values.Add("PSNM", Common.EncodeString("Node " & n, 32))
+                               nest.Values.Add("ADVT", CByte(1)) : nest.Values.Add("TERM", term) : nest.Values.Add("S001", src)
+                               Return CMsgPacket.GetCMsg(nest.ToBytes)
+                           End Function
+            Dim client = App.Ui(Function() App.Main.mcast_advd_list.First(Function(c) c.ver_device Is devs(0)))
+            App.Ui(Sub() Array.ForEach({1, 1, 2}, Sub(n) client.ProcessFullAdvertisment(datagram(n), "127.0.0.77")))
+            Assert.Equal(2, App.Ui(Function() client.Terminals(77).Sources.Count))
         Finally
             App.ClearDevices()
         End Try
