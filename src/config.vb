@@ -956,6 +956,7 @@ Public Class config
                             If MainForm.f.check_ip_avail(ip) = True Or offline = True Then
                                 address_ok = 1
                             Else
+                                address_ok = 0
                             End If
 
                             Dim ver As String = cfg.SelectSingleNode("ver").InnerText
@@ -1135,7 +1136,7 @@ Public Class config
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
     ''' <summary>

@@ -155,6 +155,13 @@ Public Class MainWindowTests
                 Assert.Equal(If(sockets, "127.0.0.64", "127.0.0.64 (Config Only)"), App.Ui(Function() App.Main.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text))
                 Assert.True(If(sockets, Ver(back).Contains("LWRP"), Port93Closed("127.0.0.64")))
             Next
+            ' A device the load cannot read (here one without its type) is reported.
+            IO.File.WriteAllText(file, "<Devices><Device><guid>g</guid><ip>127.0.0.64</ip><dns>bad</dns><ver>VER DEVN:""X""</ver></Device></Devices>")
+            Click(App.Main.VirtualConfigNoSocketsToolStripMenuItem)
+            App.AnswerFile(App.Main.config_load, file)
+            Dim bad = App.Shown(Of device_load)()
+            App.Ui(Sub() bad.Button1.PerformClick())
+            Assert.Contains("NullReferenceException", App.CloseMessageBox())
         Finally
             App.ClearDevices()
             IO.File.Delete(file)
