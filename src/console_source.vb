@@ -95,7 +95,7 @@ Public Class console_source
 
                     Next
                 ElseIf obj.Name.ToLower.Contains("vmix") Then
-                    Dim vmixers As List(Of v_mix) = get_utils.get_vmixers(ver_device.tabcontrol)
+                    Dim vmixers As New List(Of v_mix) From {obj.Controls(0)}
                     For Each vmixer In vmixers
                         If TryCast(vmixer.Controls("vmix_sub_outsrctype"), ComboBox).SelectedItem <> Nothing Then
 

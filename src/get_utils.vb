@@ -1061,9 +1061,8 @@ Public Class get_utils
                         End If
                     Next
                 ElseIf c_tabpage.Name.ToLower.Contains("vmix") Then
-                    ' get_vmixers scans every tab page of the device whose text contains vmix, not
-                    ' only this page.
-                    Dim c_vmixer As List(Of v_mix) = get_vmixers(c_tabs)
+                    ' Each mixer has its own page, so only this page's mixer is read here.
+                    Dim c_vmixer As New List(Of v_mix) From {c_tabpage.Controls(0)}
                     For Each c_mixer In c_vmixer
                         ' TryCast gives Nothing when the control is not a ComboBox, so these names
                         ' must refer to ComboBoxes.
@@ -1703,7 +1702,7 @@ Public Class get_utils
                 For Each c_sub_param As XmlNode In c_sub_item.ChildNodes
                     ' A dotted XML name maps to a property with underscores.
                     If Not l_scene.GetType().GetProperty(c_sub_param.Name.Replace(".", "_")) Is Nothing Then
-                        If l_scene.GetType().GetProperty(c_sub_param.Name.Replace(".", "_")) Is GetType(String) Then
+                        If l_scene.GetType().GetProperty(c_sub_param.Name.Replace(".", "_")).PropertyType Is GetType(String) Then
                             l_scene.GetType().GetProperty(c_sub_param.Name.Replace(".", "_")).SetValue(l_scene, c_sub_param.Attributes("v").Value)
                         Else
                             For Each l_chan_prop As Object In c_sub_param.ChildNodes
@@ -1733,6 +1732,7 @@ Public Class get_utils
                 l_shows.Add(l_scene)
             End If
         Next
+        Return l_shows
     End Function
 
     Shared Function CrackPropertyName(ByVal name As String, ByRef namePart As String, ByRef indexPart As Object) As Boolean
@@ -1767,7 +1767,7 @@ Public Class get_utils
         End If
 
         p = obj.GetType().GetProperty(namePart)
-        Return p
+        Return p.GetValue(obj)
     End Function
 
 
@@ -1775,7 +1775,7 @@ Public Class get_utils
 
         Dim namePart As String = Nothing
         Dim indexPart As Object = Nothing
-        Dim p As Object = obj.GetProperty(name)
+        Dim p As Object = obj.GetType().GetProperty(name)
         p.SetValue(obj, newValue)
     End Sub
     Shared Sub SetPropertyValueByPath(ByVal obj As Object, ByVal path As String, newValue As Object)
@@ -2092,7 +2092,7 @@ Public Class get_utils
                 ' Contains is an ordinal substring test, unaffected by Option Compare Text. When
                 ' several nodes match, the last one wins.
                 If c_node.InnerText.Contains(search) Then
-                    Dim ln As String = get_lwrpval(c_node.InnerText, "ADDR")
+                    Dim ln As String = get_lwrpquotes(c_node.InnerText, "ADDR")
                     Dim name As String = split_dstname_dst(ln)
                     Dim addr As String = split_multicast_dst(ln)
                     list(i).Source_Name = name
@@ -2116,7 +2116,7 @@ Public Class get_utils
                 ' This test is case-sensitive, because String.Contains ignores Option Compare
                 ' Text.
                 If c_node.InnerText.Contains(search) Then
-                    Dim ln As String = get_lwrpval(c_node.InnerText, "ADDR")
+                    Dim ln As String = get_lwrpquotes(c_node.InnerText, "ADDR")
                     Dim name As String = split_dstname_dst(ln)
                     Dim addr As String = split_multicast_dst(ln)
                     list(i).Source_Name = name
@@ -2746,9 +2746,8 @@ Public Class get_utils
 
             Do
                 blockLength = decompressionStream.Read(buffer, 0, 65536)
-            Loop While blockLength = 65536
-
-            decompressedStream.Write(buffer, 0, blockLength)
+                decompressedStream.Write(buffer, 0, blockLength)
+            Loop While blockLength > 0
         End Using
 
         Return decompressedStream.ToArray()

@@ -132,7 +132,7 @@ Public Class source_dialog
                     Next
 
                 ElseIf tp.Name.ToLower.Contains("vmix") Then
-                    Dim mixers As List(Of v_mix) = get_utils.get_vmixers(dev.tabcontrol)
+                    Dim mixers As New List(Of v_mix) From {tp.Controls(0)}
                     For Each mix As v_mix In mixers
                         'check sub
                         If TryCast(mix.Controls("vmix_sub_outsrctype"), ComboBox).SelectedItem <> Nothing Then

@@ -2,8 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The Vmix pages (v_mix), the console strips (fader_strip), the intercom LCD panel (lcd_panel)
-''' and the PDM panel as a user meets them on an Engine, Intercom or PDM device. Devices use
-''' 127.0.0.40-49.
+''' and the PDM panel as a user meets them on an Engine, Intercom or PDM device, and the readers of
+''' packed engine configs. Devices use 127.0.0.40-49.
 ''' </summary>
 Public Class UiTests
 
@@ -206,8 +206,19 @@ Public Class UiTests
             IO.File.Delete(file) ' a file left by an earlier run would make the save ask first
             Dim dev = App.AddDevice("127.0.0.46", "ui46", "Engine")
             Dim names = App.Ui(Function() get_utils.load_virtualdevicesources.Select(Function(s) s.primarySourceId & " " & s.sourceName).ToList)
-            Assert.Contains("152 Vmix 1 Out 2", names)
+            ' each output once, though the device has a page for each of its mixers
+            Assert.Single(names.Where(Function(n) n = "152 Vmix 1 Out 2"))
             Assert.Contains("155 Vmix 1 Out 5", names)
+            App.Ui(Sub() App.Main.SourcesToolStripMenuItem1.PerformClick())
+            Dim list = App.Shown(Of source_dialog)(Function(w) w.Text = "Virtual Device Sources")
+            Assert.Equal(1, App.Ui(Function() list.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(1).Value) = "Vmix 1 Out 2")))
+            App.Ui(Sub() list.Close())
+            Dim consoleList = App.Ui(Function() CType(dev.tabcontrol.Controls("consolesrc").Controls(0), console_source))
+            App.Ui(Sub()
+                       dev.tabcontrol.SelectedTab = consoleList.Parent
+                       consoleList.Button3.PerformClick()
+                   End Sub)
+            Assert.Equal(1, App.Ui(Function() consoleList.ListView1.Items.Cast(Of ListViewItem).Count(Function(i) i.Text = "Vmix 1 Out 2")))
             App.AnswerFile(App.Main.config_save, file, App.Main.BeginInvoke(Sub() config.save_device_templates(dev.guid, "Engine")))
             Dim lines = App.Ui(Function()
                                    Dim xml As New System.Xml.XmlDocument
@@ -222,6 +233,30 @@ Public Class UiTests
             IO.File.Delete(file)
         End Try
     End Sub
+    <Fact>
+    Sub EngineConfigReadersReturnShowsAndVmixNamesAndUnpackWholeData()
+        Dim xml As New System.Xml.XmlDocument
+        xml.LoadXml("<configuration><shows><show t=""Morning"" x=""1""><ENBL v=""1""/><CH01><A1GN v=""3""/></CH01></show></shows><audioDestinations>" &
+                    "<lwrpCommand>DST 64 NAME:""VMIX 1 in 1"" ADDR:""239.192.0.103 &lt;Mic 3&gt;"" NCHN:2</lwrpCommand></audioDestinations></configuration>")
+        ' The console shows, with their settings and channels, go back to the caller.
+        Dim show = CType(get_utils.GetConsoleShows(xml, Nothing), List(Of ConsoleShowProfile)).Single
+        Assert.Equal({"Morning", "1", "3"}, {show.ShowName, show.ENBL, show.channellist.Single.A1GN})
+        get_utils.SetPropertyValueByPath(show, "CHXX.FSSG", "7")
+        Assert.Equal("7", show.CHXX.FSSG)
+        ' A Vmix input keeps the name that follows its address.
+        Dim input As New VMIX_Dst("[vmix_1-1]", New Device With {.devicetype = "Quasar"})
+        App.Ui(Sub() get_utils.ExtractVmixAddressQuasar(xml, New List(Of VMIX_Dst) From {input}))
+        Assert.Equal({"<Mic 3>", "103"}, {input.Source_Name.Trim, input.Channel})
+        ' Gzip data longer than one 64 KB block comes back whole.
+        Dim data = Enumerable.Range(0, 200000).Select(Function(i) CByte(i Mod 251)).ToArray
+        Dim packed As New IO.MemoryStream
+        Using z As New IO.Compression.GZipStream(packed, IO.Compression.CompressionMode.Compress, True)
+            z.Write(data, 0, data.Length)
+        End Using
+        packed.Position = 0
+        Assert.Equal(data, get_utils.Decompress(packed))
+    End Sub
+
     <Fact>
     Sub UploadToDeviceSendsTheVmixPages()
         Try
