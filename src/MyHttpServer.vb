@@ -63,73 +63,93 @@ Public Class MyHttpServer
 
         ElseIf p.http_url.Contains("/polldevice.php") Then
 
+            p.writeSuccess("text/html", "")
             p.outputStream.WriteLine(buildJsonArray_devicecfg(ver_device))
 
 
         ElseIf p.http_url.Equals("/bin/www/css/bootstrap.min.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\bootstrap.min.css", p)
         ElseIf p.http_url.Equals("/bin/www/js/jquery.min.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\jquery.min.js", p)
         ElseIf p.http_url.Equals("/bin/www/js/vdm.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\vdm.js", p)
 
         ElseIf p.http_url.Equals("/bin/www/js/bootstrap.min.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\bootstrap.min.js", p)
         ElseIf p.http_url.Equals("/bin/www/js/bootstrap-toggle.min.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\bootstrap-toggle.min.js", p)
         ElseIf p.http_url.Equals("/bin/www/js/dataTables.scroller.min.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\dataTables.scroller.min.js", p)
 
         ElseIf p.http_url.Equals("/bin/www/js/jquery.dataTables.min.js") Then
 
+            p.writeSuccess("application/javascript", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\js\jquery.dataTables.min.js", p)
 
         ElseIf p.http_url.Equals("/bin/www/css/jquery.dataTables.min.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\jquery.dataTables.min.css", p)
         ElseIf p.http_url.Equals("/bin/www/css/scroller.dataTables.min.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\scroller.dataTables.min.css", p)
         ElseIf p.http_url.Equals("/bin/www/css/bootstrap-toggle.min.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\bootstrap-toggle.min.css", p)
         ElseIf p.http_url.Equals("/bin/www/css/font-awesome.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\font-awesome.css", p)
 
         ElseIf p.http_url.Equals("/bin/www/css/font-awesome.min.css") Then
 
+            p.writeSuccess("text/css", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\css\font-awesome.min.css", p)
 
         ElseIf p.http_url.Equals("/bin/www/fonts/fontawesome-webfont.ttf?v=4.7.0") Then
 
+            p.writeSuccess("font/ttf", "")
             sendBinaryFile(reader_binary, My.Application.Info.DirectoryPath & "\bin\www\fonts\fontawesome-webfont.ttf", p)
 
         ElseIf p.http_url.Equals("/bin/www/fonts/fontawesome-webfont.woff?v=4.7.0") Then
 
+            p.writeSuccess("font/woff", "")
             sendBinaryFile(reader_binary, My.Application.Info.DirectoryPath & "\bin\www\fonts\fontawesome-webfont.woff", p)
 
         ElseIf p.http_url.Equals("/bin/www/fonts/fontawesome-webfont.woff2?v=4.7.0") Then
 
+            p.writeSuccess("font/woff2", "")
             sendBinaryFile(reader_binary, My.Application.Info.DirectoryPath & "\bin\www\fonts\fontawesome-webfont.woff2", p)
 
         ElseIf p.http_url.Equals("/srcpopup.html") Then
 
+            p.writeSuccess("text/html", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\srcpopup.html", p)
 
         ElseIf p.http_url.Contains("/updatesource.php") Then
+            p.writeSuccess("text/html", "")
             p.outputStream.WriteLine(buildJsonArray_devicesrc(ver_device))
 
         ElseIf p.http_url.Contains("/updateadvdsource.php") Then
+            p.writeSuccess("text/html", "")
             p.outputStream.WriteLine(buildJsonArray_deviceadvdsrc(ver_device))
 
         ElseIf p.http_url.Contains("/updatedest.php") Then
+            p.writeSuccess("text/html", "")
             p.outputStream.WriteLine(buildJsonArray_devicedst(ver_device))
 
         ElseIf p.http_url.Equals("/device.html") Then
@@ -138,6 +158,7 @@ Public Class MyHttpServer
             p.outputStream.WriteLine("</body></html>")
 
         ElseIf p.http_url.Equals("/2.0") Then
+            p.writeSuccess("text/html", "")
             sendHttpFile(reader, My.Application.Info.DirectoryPath & "\bin\www\new.html", p)
 
         Else
@@ -480,7 +501,8 @@ $('#myTable tbody').on( 'click', 'tr', function () {
 
     Private Sub sendBinaryFile(r As IO.BinaryReader, filetoopen As String, p As HttpProcessor)
         Dim x() As Byte = File.ReadAllBytes(filetoopen)
-
+        ' The headers wait in the text writer; they go out before the bytes.
+        p.outputStream.Flush()
 
         p.binaryStream.Write(x)
 

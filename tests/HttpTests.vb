@@ -29,6 +29,13 @@ Public Class HttpTests
         Return Encoding.UTF8.GetString(Fetch(ip, path, body))
     End Function
 
+    ''' <summary>A GET answered 200 with this content type; returns what follows the headers.</summary>
+    Private Shared Function Body(ip As String, path As String, type As String) As String
+        Dim all = Latin1.GetString(Fetch(ip, path))
+        Assert.StartsWith("HTTP/1.0 200 OK" & vbCrLf & "Content-Type: " & type & vbCrLf, all)
+        Return all.Substring(all.IndexOf(vbCrLf & vbCrLf) + 4)
+    End Function
+
     Private Shared Function Cells(grid As DataGridView, row As Integer) As String()
         Return App.Ui(Function() grid.Rows(row).Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)).ToArray)
     End Function
@@ -57,15 +64,15 @@ Public Class HttpTests
     Sub AnswersJsonAndAssetsWithTheQueryStringKept()
         Try
             App.AddDevice("127.0.0.21", "WEB21", "Xnode_Analog")
-            Assert.Contains("""dns"": ""WEB21""", Text("127.0.0.21", "/polldevice.php?_=17"))
-            Assert.Contains("""psnm"": ""Source 1""", Text("127.0.0.21", "/updatesource.php?_=18"))
-            Assert.Contains("""destintation2"": {", Text("127.0.0.21", "/updatedest.php"))
-            Assert.StartsWith("{", Text("127.0.0.21", "/updateadvdsource.php"))
-            Assert.Contains("function postsourcedata()", Text("127.0.0.21", "/bin/www/js/vdm.js"))
-            Assert.Contains("jQuery", Text("127.0.0.21", "/bin/www/js/jquery.min.js"))
-            Assert.Contains("/bin/www/js/dataTables.scroller.min.js", Text("127.0.0.21", "/srcpopup.html"))
+            Assert.Contains("""dns"": ""WEB21""", Body("127.0.0.21", "/polldevice.php?_=17", "text/html"))
+            Assert.Contains("""psnm"": ""Source 1""", Body("127.0.0.21", "/updatesource.php?_=18", "text/html"))
+            Assert.Contains("""destintation2"": {", Body("127.0.0.21", "/updatedest.php", "text/html"))
+            Assert.StartsWith("{", Body("127.0.0.21", "/updateadvdsource.php", "text/html"))
+            Assert.Contains("function postsourcedata()", Body("127.0.0.21", "/bin/www/js/vdm.js", "application/javascript"))
+            Assert.Contains("jQuery", Body("127.0.0.21", "/bin/www/js/jquery.min.js", "application/javascript"))
+            Assert.Contains("/bin/www/js/dataTables.scroller.min.js", Body("127.0.0.21", "/srcpopup.html", "text/html"))
             Dim font = IO.File.ReadAllBytes(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bin/www/fonts/fontawesome-webfont.woff2"))
-            Assert.Equal(font, Fetch("127.0.0.21", "/bin/www/fonts/fontawesome-webfont.woff2?v=4.7.0"))
+            Assert.Equal(Latin1.GetString(font), Body("127.0.0.21", "/bin/www/fonts/fontawesome-webfont.woff2?v=4.7.0", "font/woff2"))
         Finally
             App.ClearDevices()
         End Try
